@@ -1,0 +1,52 @@
+Partial Class frmTHSensors
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Public WithEvents chkTHSensor_15 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_14 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_13 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_12 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_11 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_10 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_9 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_8 As System.Windows.Forms.CheckBox
+    Public WithEvents txtTHSensor_8 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_9 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_10 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_11 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_12 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_13 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_14 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_15 As System.Windows.Forms.TextBox
+    Public WithEvents GroupBox18 As System.Windows.Forms.GroupBox
+    Public WithEvents TextBox14 As System.Windows.Forms.TextBox
+    Public WithEvents TextBox13 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_23 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox12 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_22 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox11 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_21 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox10 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_20 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox9 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_19 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox8 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_18 As System.Windows.Forms.CheckBox
+    Public WithEvents TextBox7 As System.Windows.Forms.TextBox
+    Public WithEvents chkTHSensor_17 As System.Windows.Forms.CheckBox
+    Public WithEvents chkTHSensor_16 As System.Windows.Forms.CheckBox
+    Public WithEvents txtTHSensor_16 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_17 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_18 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_19 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_20 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_21 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_22 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_23 As System.Windows.Forms.TextBox
+    Public WithEvents GroupBox19 As System.Windows.Forms.GroupBox
+    Public WithEvents txtTHSensor_0 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_1 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_2 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_3 As System.Windows.Forms.TextBox
+    Public WithEvents txtTHSensor_4 As System.Windows.Forms.TextBox
+End Class
