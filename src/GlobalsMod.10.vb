@@ -3,7 +3,7 @@ Option Explicit On
 
 
 Imports Microsoft.VisualBasic.Compatibility
-Module GlobalsMod
+Partial Module GlobalsMod
     Public GlobalRecSamps As Integer
 
     Public XData(,,) As Single
@@ -13,27 +13,8 @@ Module GlobalsMod
     Public TestStartTime As Single
     Public ReportingAddresses(,) As String
     Public FutureSingle As Single
-    Public PT As PTInfo
     Public PT2 As PTInfo2
 
-    Public SignalNameStr As VB6.FixedLengthString
-    Public BlockNameStr As VB6.FixedLengthString
-    Public FutureString200 As VB6.FixedLengthString
-    Public LogNameStr As VB6.FixedLengthString
-    Public CustNameStr As VB6.FixedLengthString
-    Public SpecStr As VB6.FixedLengthString
-    Public EngNameStr As VB6.FixedLengthString
-    Public StartDateStr As VB6.FixedLengthString
-    Public ProjectStr As VB6.FixedLengthString
-    Public PartNumStr As VB6.FixedLengthString
-    Public EMailAddressStr As VB6.FixedLengthString
-    Public EMailAddressStr255 As VB6.FixedLengthString
-    Public SpkrIDD As VB6.FixedLengthString
-    Public THSensorID As VB6.FixedLengthString
-    Public PwrStepUnitsStr As VB6.FixedLengthString
-    Public PowerUnitsStr As VB6.FixedLengthString
-    Public cmt As VB6.FixedLengthString
-    Public maxchannels As Short
 
 
     Public Sub ReadArchivedBlock25(ByVal fname As String)

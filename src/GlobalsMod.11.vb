@@ -98,10 +98,9 @@ Partial Module GlobalsMod
                     PT.LogName(PT.Block(lp)) = Trim(PT.BlockName(PT.Block(lp))) & "_" & Trim(VB6.Format(Date.Today, "00-00-00"))
                 End If
 
-                ' Empty arguments mean no record number, so the value is appended at the current
-                ' position.
-                FilePut(12, lp, , ) 'store the TR array index, if >maxblocks, no more data follows
-                FilePut(12, PT.Block(lp), , ) 'store the block in this ch
+                ' Both are Shorts, 2 bytes each, appended at the current position.
+                FilePut(12, lp) 'store the TR array index, if >maxblocks, no more data follows
+                FilePut(12, PT.Block(lp)) 'store the block in this ch
 
                 ' Row 0 of TempStrArray is never written to the CSV, because the CSV loop starts
                 ' at row 1.
@@ -117,7 +116,7 @@ Partial Module GlobalsMod
                     FilePut(12, PT.VCR0_Old(lp))
                     FilePut(12, PT.VCT0(lp))
                     FilePut(12, PT.RefImpAvgs(lp))
-                    FilePut(12, PT2.PilotToneNextMeasTimeInMinutes(lp), , )
+                    FilePut(12, PT2.PilotToneNextMeasTimeInMinutes(lp))
                     FilePut(12, PT.VCR0(lp))
                     FilePut(12, PT.VCRO_FirstReReading(lp))
                     FilePut(12, PT.VCRO_FirstRefImpReading(lp))

@@ -88,7 +88,7 @@ Partial Module GlobalsMod
         End Try
     End Function
 
-    Public Sub WriteDutyCycleFailDebug(ByVal Msg As String, ByVal NewFile As Boolean, ByVal chn As Short)
+    Public Sub WriteDutyCycleFailDebug(ByVal Msg As String, Optional ByVal NewFile As Boolean = False, Optional ByVal chn As Short = 99)
         'Watch out the MkDur msg is called many times in PartnerISR so should skip the write to disk or be possitive that it doesn't
         'slow the CPU ISR execution of the client machine
         Dim Sometext As String

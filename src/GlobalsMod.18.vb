@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 Imports System.Drawing.Printing
-Module GlobalsMod
+Partial Module GlobalsMod
     Public Structure WaveInf
         Public ClickLevel As Short
     End Structure

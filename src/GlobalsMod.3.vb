@@ -7,49 +7,9 @@ Imports System.Runtime.InteropServices
 Imports Exocortex.DSP
 
 Partial Module GlobalsMod
-
-    Public AxisInfo As AxInfo
-
-	Public CMonOnly As Boolean
-
-	Public WaveFreqResp(,) As Double
-	Public MTFreqResp(,) As Double
-	Public WaveComplexConjugate(,) As Complex
-
-	Public IEQTable(,,) As Single
-	Public VEQTable(,,) As Single
-	Public ZEQTable(,,) As Single
-
-	Public PTDBug As Boolean
-	Public PTDBug2 As Boolean
-
     Public PT As PTInfo
 
     '   THSensorData is the variable to store the sensor data
-	Public THSensorDataChn0(,) As Single
-	Public THSensorDataChn1(,) As Single
-	Public THSensorDataChn2(,) As Single
-	Public THSensorDataChn3(,) As Single
-	Public THSensorDataChn4(,) As Single
-	Public THSensorDataChn5(,) As Single
-	Public THSensorDataChn6(,) As Single
-	Public THSensorDataChn7(,) As Single
-	Public THSensorDataChn8(,) As Single
-	Public THSensorDataChn9(,) As Single
-	Public THSensorDataChn10(,) As Single
-	Public THSensorDataChn11(,) As Single
-	Public THSensorDataChn12(,) As Single
-	Public THSensorDataChn13(,) As Single
-	Public THSensorDataChn14(,) As Single
-	Public THSensorDataChn15(,) As Single
-	Public THSensorDataChn16(,) As Single
-	Public THSensorDataChn17(,) As Single
-	Public THSensorDataChn18(,) As Single
-	Public THSensorDataChn19(,) As Single
-	Public THSensorDataChn20(,) As Single
-	Public THSensorDataChn21(,) As Single
-	Public THSensorDataChn22(,) As Single
-	Public THSensorDataChn23(,) As Single
 
 	''' <summary>
 	''' In CMonOnly mode the channel number is used directly; otherwise four channels map onto even
@@ -69,7 +29,6 @@ Partial Module GlobalsMod
 		End If
 	End Function
 
-	Public RelayState() As Short
 
     Private al As Boolean
 	Public Function RelayIsAlreadySet(ByVal chn As Short) As Boolean
@@ -80,9 +39,6 @@ Partial Module GlobalsMod
         If RelayMask(chn) = 1 Then RelayIsAlreadySet = True
     End Function
 
-    Public RelayMask() As Integer
-    Public writerelaystatus As Boolean
-	Public NoUSB As Boolean
 
 	Sub SetRelayToRecVandI(ByVal chn)
 #If Not NoTilde Then
@@ -112,14 +68,14 @@ Partial Module GlobalsMod
 			If Not (Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))) Is Nothing) Then
 GetCapNotify:
 				' Timer is truncated to whole seconds here, so the 5 s limit is only approximate.
-				Dim capStart As Long = Timer
+				Dim capStart As Long = DateAndTime.Timer
 				' Relays are not switched while this input is still capturing; DoEvents keeps the
 				' form responsive meanwhile.
 				Do Until Not Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))).Capturing()
 					My.Application.DoEvents()
 
-					If Timer - capStart > 5 Then
-						Debug.Print(Timer.ToString & " " & capStart.ToString)
+					If DateAndTime.Timer - capStart > 5 Then
+						Debug.Print(DateAndTime.Timer.ToString & " " & capStart.ToString)
 
 
 						' The first timeout stops the capture and waits again; a second timeout
@@ -267,10 +223,10 @@ GetCapNotify:
 		Dim StartTime As Double
 		Dim EndTime As Double
 
-		StartTime = Timer        ' Set start time.
+		StartTime = DateAndTime.Timer        ' Set start time.
 
 		Do While EndTime - StartTime < WaitTimeInSeconds
-			EndTime = Timer
+			EndTime = DateAndTime.Timer
 			' Timer restarts at midnight, so a pause spanning midnight ends early instead of
 			' hanging.
 			If EndTime - StartTime < 0 Then
@@ -280,10 +236,7 @@ GetCapNotify:
 		Loop
 	End Sub
 
-	Public DataStoreRoot As String
 
-	Public Top16Handle() As Integer
-	Public maxchannels As Short
 
     Sub LoadWaveFreqResponse(ByVal blk As Short)
         Dim i As Single, j As Single, Loc As Long, Loc2 As Long, HighIndex As Long, LowIndex As Long, val As Single, Fd As Long, Fd1 As Long, k As Long, Cnt As Long
@@ -422,7 +375,6 @@ GetCapNotify:
 		End Try
 	End Sub
 
-	Public SoundCardFailure As Boolean
 
     Public Function SignalIsToneBurst(ByVal blk As Short) As Boolean
         ' The match is case-sensitive and may fall anywhere in the name; otherwise the function

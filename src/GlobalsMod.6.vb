@@ -196,7 +196,7 @@ Partial Module GlobalsMod
                         TotalDays += 31
                 End Select
             Next
-            Dim days As Double = TotalDays + Day(theDay)
+            Dim days As Double = TotalDays + DateAndTime.Day(theDay)
             Dim mins As Double = days + (Right(theDay.Year, 3) - 9) * 365
 
             ' For example, at 01:30:30 this adds 60 + 30 + 0.5 = 90.5 minutes to days * 1440.

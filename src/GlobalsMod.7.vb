@@ -140,7 +140,7 @@ ExitV:
         Next Ch
         MaxPTTimerPointNum = MaxTimerPointNum
     End Function
-    Sub LogError(ByVal ErrorSTring As String, ByVal ShowMessage As Boolean, ByVal ChNum As Short, ByVal BlkNum As Short)
+    Sub LogError(ByVal ErrorSTring As String, Optional ByVal ShowMessage As Boolean = False, Optional ByVal ChNum As Short = 99, Optional ByVal BlkNum As Short = 99)
         Dim ErrorSTr As String
         Try
             ErrorSTr = "Ch=" & ChNum.ToString & " Blk = " & BlkNum.ToString & " " & Date.Now.ToString & " " & ErrorSTring & vbCrLf
@@ -163,14 +163,17 @@ ExitV:
         Try
             FileOpen(1, SettingsFile, OpenMode.Binary)
             ' The order of these writes is the settings file layout, so reordering them changes
-            ' the format. TotalTraces is inclusive, so TotalTraces + 1 trace blocks are written.
-            For j = 0 To GlobalsMod.PT.TotalTraces
+            ' the format. Y traces 0 to 2, the left and both right axes, are written, as
+            ' WriteGraphSettings writes them.
+            For j = 0 To 2
 
                 GSU.NMeas(I, j) = True
 
+                ' NMeas, ShowUpperLimits, ShowLowerLimits and YAutoScale.
                 FilePut(1, True)
                 FilePut(1, True)
-                FilePut(1, True) ' Yaxis Visible/UseLeft/UseRight
+                FilePut(1, True)
+                FilePut(1, False)
                 GSU.YMax(I, j) = 10
                 FilePut(1, GSU.YMax(I, j))
                 ' Graph AX gets a Y range of 0 to 10, and other graphs get -90 to 10.
@@ -189,7 +192,7 @@ ExitV:
             ' starts at byte 10000. The Y-axis block written above has to fit in the bytes before
             ' it.
             FilePut(1, GSU.X1Visible(I), 10000)
-            For j = 0 To GlobalsMod.PT.TotalTraces 'Only 1 X Axis for the PT
+            For j = 0 To 0 'Only 1 X Axis for the PT
                 ' X-Axis Settings
                 GSU.XUM(I, j) = 1.0!
                 FilePut(1, GSU.XUM(I, j))
@@ -222,11 +225,9 @@ ExitV:
             PT.ViewParameter1 = 10000
             PT.ViewParameter2 = 10000
 
-            ' Only graph AX has the two view parameters appended.
-            If I = AX Then
-                FilePut(1, PT.ViewParameter1)
-                FilePut(1, PT.ViewParameter2)
-            End If
+            FilePut(1, PT.ViewParameter1)
+            FilePut(1, PT.ViewParameter2)
+            FilePut(1, PlotVData)
 
             FileClose(1)
         Catch

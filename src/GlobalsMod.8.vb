@@ -29,7 +29,7 @@ Partial Module GlobalsMod
 
                 ' The order and types of these puts are the file format; a reader has to get the
                 ' same fields in the same order.
-                For vcnt = 0 To 1
+                For vcnt = 0 To 2
                     FilePut(1, GSU.NMeas(I, vcnt))
                     FilePut(1, GSU.ShowUpperLimits(I, vcnt))
                     FilePut(1, GSU.ShowLowerLimits(I, vcnt))

@@ -74,6 +74,10 @@ Partial Module GlobalsMod
     Public PlayThisSignalFromList(100) As Short
     Public KTString As String = ""
     Public TestIO As Boolean = False
+    ' Set by the Stop button while the test is being stopped, so the run loop ends.
+    Public AbortPT As Boolean = False
+    ' First index of XData: the test time of each point.
+    Public Const PressureIndex As Short = 0
     Public writerelaystatus As Boolean = False
     ''' <summary>
     ''' Typed As Object, so each slot starts as Nothing and holds whatever is assigned. With Option

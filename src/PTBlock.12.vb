@@ -10,7 +10,7 @@ Partial Class PTBlock
 	''' fills MTArray with Maxbin 16-bit samples.
 	''' </summary>
 	Public Function MakeSSPMTWave(ByVal blk As Short, ByRef MTArray() As Short, ByVal Maxbin As Integer) As Single
-		Dim CWArray(Maxbin - 1) As Complex
+		Dim CWArray(Maxbin - 1) As Exocortex.DSP.Complex
 		ReDim MTArray(Maxbin - 1)
 
 		Dim fhigh As Object

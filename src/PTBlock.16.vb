@@ -216,10 +216,11 @@ Partial Friend Class PTBlock
                 PT2.MTHiResFHigh(cmbBlockName.SelectedIndex) = CSng(Val(txtMTHiResFreqHigh.Text))
                 PT2.MTHiResFLow(cmbBlockName.SelectedIndex) = CSng(Val(txtMTHiResFreqLow.Text))
                 ' The limits must be stored for the selected block before these calls run. The
-                ' setup file is written last so it holds the new range.
+                ' setup file is written last so it holds the new range. The channel records go in
+                ' too, since ReadTestSetupInfo reads this file as the full layout.
                 PrepareMTForSSPMeas(cmbBlockName.SelectedIndex)
                 LoadMTFreqResponse(cmbBlockName.SelectedIndex)
-                WritePTBlockSetup(DataStoreRoot & "\PTBlockSetup.dat", 99, False)
+                WritePTBlockSetup(DataStoreRoot & "\PTBlockSetup.dat", 99, True)
             End If
         End If
 

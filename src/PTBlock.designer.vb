@@ -9,6 +9,7 @@ Partial Friend Class PTBlock
 	End Sub
 	'Form overrides dispose to clean up the component list.
 	<System.Diagnostics.DebuggerNonUserCode()> Protected Overloads Sub Dispose(ByVal Disposing As Boolean)
+		Static ax As Boolean
 		If Disposing Then
 			If Not ax Then ax = True
 			If Not components Is Nothing Then

@@ -53,8 +53,8 @@ Friend Class PTGraphSetup
             PTMainForm.BringToFront()
         Else
             If GNN = 1 Then
-                frmSigMakerOld.PlotData(1, 0, 2, False)
-                frmSigMakerOld.BringToFront()
+                frmSigMaker.PlotData(1, 0, 2, False)
+                frmSigMaker.BringToFront()
             Else
                 frmSSPGraph.PlotData(2, 0, 0, False)
             End If
@@ -211,13 +211,13 @@ Friend Class PTGraphSetup
                 ' Must run before ViewParameter and GSU are read below.
                 ReadGraphSettings(GN) ''load graph data
 
-                ' View codes: 1 to 99 are SSP labels, 100 and up are temperature sensors (sensor
-                ' index = code - 100), 200 and up are humidity sensors (index = code - 200), 300
-                ' is RefImp, 400 is VCT(RefImp) and 401 is VCT(Re).
+                ' View codes: 1 to 99 are SSP labels, 100 to 199 are temperature sensors (sensor
+                ' index = code - 100), 200 to 299 are humidity sensors (index = code - 200), 300
+                ' is RefImp, 400 is VCT(RefImp), 401 is VCT(Re) and 10000 is none.
                 If PT.ViewParameter1 < 100 And PlotOK And PT.ViewParameter1 > 0 Then
                     ComboBox1.Text = PT.SSPLabels(PT.ViewParameter1) & "[" & PT.SSPLabelUnits(PT.ViewParameter1) & "]"
                 Else
-                    If PT.ViewParameter1 > 199 And aNum Then
+                    If PT.ViewParameter1 > 199 And PT.ViewParameter1 < 300 And aNum Then
                         ' THSensorID is indexed by code minus 200.
                         ComboBox1.Text = "Humidity(" & PT.ViewParameter1 - 199.ToString & ") - " & PT.THSensorID(PT.ViewParameter1 - 200)
                     Else
@@ -230,7 +230,7 @@ Friend Class PTGraphSetup
                                 If PT.ViewParameter1 = 401 And Thand Then
                                     ComboBox1.Text = "VCT(Re)[C]"
                                 Else
-                                    If aNum And PT.ViewParameter1 > 99 Then
+                                    If aNum And PT.ViewParameter1 > 99 And PT.ViewParameter1 < 200 Then
                                         ' THSensorID is indexed by code minus 100.
                                         ComboBox1.Text = "Temp(" & PT.ViewParameter1 - 99.ToString & ") - " & PT.THSensorID(PT.ViewParameter1 - 100)
                                     Else
@@ -246,8 +246,7 @@ Friend Class PTGraphSetup
                     End If
                 End If
 
-                ' Same mapping for the second right axis, except humidity is limited to codes 200
-                ' to 299 here.
+                ' Same mapping for the second right axis.
                 If PT.ViewParameter2 < 100 And PlotOK And PT.ViewParameter2 > 0 Then
                     ComboBox2.Text = PT.SSPLabels(PT.ViewParameter2) & "[" & PT.SSPLabelUnits(PT.ViewParameter2) & "]"
                 Else
@@ -263,7 +262,7 @@ Friend Class PTGraphSetup
                                 If PT.ViewParameter2 = 401 And Thand Then
                                     ComboBox2.Text = "VCT(Re)[C]"
                                 Else
-                                    If aNum And PT.ViewParameter2 > 99 Then
+                                    If aNum And PT.ViewParameter2 > 99 And PT.ViewParameter2 < 200 Then
                                         ComboBox2.Text = "Temp(" & PT.ViewParameter2 - 99.ToString & ") - " & PT.THSensorID(PT.ViewParameter2 - 100)
                                     Else
                                         If aNum Or (PlotOK) Then
@@ -541,8 +540,8 @@ Friend Class PTGraphSetup
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub ComboBox1Update()
@@ -606,8 +605,8 @@ Friend Class PTGraphSetup
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub ComboBox2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox2.SelectedIndexChanged
@@ -650,8 +649,8 @@ Friend Class PTGraphSetup
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub AutoSetY0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSetY0.Click
@@ -703,8 +702,8 @@ ScanDone:
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub AutoSetY1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSetY1.Click
@@ -752,8 +751,8 @@ ScanDone:
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub AutoSetY2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AutoSetY2.Click
@@ -798,8 +797,8 @@ ScanDone:
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
     End Sub
     Private Sub HS_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles HS.Scroll
@@ -888,8 +887,8 @@ ScanDone:
             PTMainForm.PlotData(0, 0, 99, False)
             PTMainForm.BringToFront()
         Else
-            frmSigMakerOld.PlotData(1, 0, 2, False)
-            frmSigMakerOld.BringToFront()
+            frmSigMaker.PlotData(1, 0, 2, False)
+            frmSigMaker.BringToFront()
         End If
 
     End Sub
@@ -969,8 +968,8 @@ ScanDone:
 
         Else
             If GNN = 1 Then
-                frmSigMakerOld.PlotData(1, 0, 2, False)
-                frmSigMakerOld.BringToFront()
+                frmSigMaker.PlotData(1, 0, 2, False)
+                frmSigMaker.BringToFront()
 
             Else
                 frmSSPGraph.PlotData(1, 0, 2, False)

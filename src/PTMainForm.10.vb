@@ -123,8 +123,8 @@ Partial Friend Class PTMainForm
     Dim IOpenShortDevice As Integer
     Dim BytesToRead As Integer
     Dim BufferBytesSaved As Integer
-    Dim IFFTData() As Complex
-    Dim VFFTData() As Complex
+    Dim IFFTData() As Exocortex.DSP.Complex
+    Dim VFFTData() As Exocortex.DSP.Complex
     Dim id As UShort
     Dim ivar() As Short 'value is used as a dummy for passing arguments that require some value
 
@@ -250,7 +250,7 @@ Partial Friend Class PTMainForm
 
   'This is also being used for the Reference Channel to get the current magnitude for trouble shooting this way ISample and VSample are inter spaced I then V
   '5.8.7
-  Function GetCurrentMagFromFFT(ByVal chn As Short, ByVal FFTLength As Integer, ByRef FFTData() As Complex) As Single
+  Function GetCurrentMagFromFFT(ByVal chn As Short, ByVal FFTLength As Integer, ByRef FFTData() As Exocortex.DSP.Complex) As Single
     ' Returns the RMS current, summed from equalized FFT bins between FirstIndex and LastIndex.
     ' FFTData and IEQLookUp must reach LastIndex, or the error is logged and 0 is returned.
     Dim EndofCaptureBufPos As Short
@@ -260,8 +260,8 @@ Partial Friend Class PTMainForm
     Dim SampleRate As Single  'Sample Rate
     Dim NomImp As Single  'Nominal Impedance
     Dim AmpsNow, VoltsNow, OhmsNow As Single
-    Dim AmpsXX, VoltsXX As Complex
-    Dim AmpsXY, VoltsXY As Complex
+    Dim AmpsXX, VoltsXX As Exocortex.DSP.Complex
+    Dim AmpsXY, VoltsXY As Exocortex.DSP.Complex
     Dim SampleNum As Single  'Present Sample number  Pos At Present Volts Maybe sign problems when Pt.Points > LenData / Xinvl
     Dim VoltsPos As Single
     Dim WorkingAverage As Integer 'How many impedances to average together to eliminate the effect of power line noise at 60 Hz

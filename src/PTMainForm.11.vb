@@ -323,7 +323,7 @@ beep300:        StartTime = CLng(VB.Timer)
         Dim Humid1, Temp1 As Single
         Dim TNum As Long
 
-        If PT.TestStatus = Standby Then
+        If PT.TestStatus = TestState.Stopped Then
         End If
         If Not My.Computer.FileSystem.DirectoryExists(GlobalsMod.DataStoreRoot & "\Sensor Data\") Then
             Exit Sub

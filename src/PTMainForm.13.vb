@@ -923,7 +923,7 @@ Jump2:
                 ReDimSSPArrays()
             End If
 
-            If PT.TestStatus = TestStatusENUM.teTesting Then
+            If PT.TestStatus = TestState.Running Then
                 ' A timer point of zero starts the history again at row 0.
                 If PT.TimerPointNum(chn) = 0 Then PT.SSPPntNumber(chn) = 0
                 ' The time stamp is the current test-time point. It falls back to the previous
@@ -1213,7 +1213,7 @@ FoundFLow:
 
             End If
 
-            If PT.TestStatus = TestStatusENUM.teTesting Then
+            If PT.TestStatus = TestState.Running Then
                 SaveSSPsToFile(chn)
                 ' This points the SSP table's channel selector at this channel; the items are
                 ' 1-based channel numbers.

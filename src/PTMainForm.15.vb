@@ -268,7 +268,7 @@ Partial Friend Class PTMainForm
             Catch
                 ' Errors in the StartH state return quietly. CalcV keeps whatever was assigned
                 ' before the error, or 0.
-                If PT.TestStatus = TestStates.StartH Then
+                If PT.TestStatus = TestState.Stopped Then
                     Exit Function
                 End If
                 ' Any other error is logged and the function returns the current CalcV.

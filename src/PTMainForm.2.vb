@@ -154,7 +154,7 @@ Partial Friend Class PTMainForm
 			AbortPT = True
 			
 			For i = 0 To PT.TotBlocks - 1
-                If PT.BlockStatus(i) = PTBlockStatus.Running Then NumRunning += 1
+                If PT.BlockStatus(i) = PTBlockStatus.BlockInProgress Then NumRunning += 1
             Next i
 
             ' Confirmation is asked only when more than one block is running and ResetChannel is

@@ -114,7 +114,7 @@ Partial Friend Class PTMainForm
                 ElseIf PT.ChStatus(ch) = PTStatus.InProgress Then
                     ' An InProgress channel reads Paused whenever the overall TestStatus is not
                     ' Wave.
-                    If PT.TestStatus = TestStatusType.Wave Then
+                    If PT.TestStatus = TestState.Running Then
                         If cmbMainStatusPageBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) Then SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/In Progress", Color.Chartreuse) Else SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/In Progress", BackColor)
                     Else
                         If cmbMainStatusPageBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) Then SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/Paused", Color.Yellow) Else SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/Paused", BackColor)
@@ -220,8 +220,10 @@ Partial Friend Class PTMainForm
 
             Next ch
             GlobalsMod.RefreshPTGraph = True
-            ' Clear dropped the old selection, so the filter is reset to "Show All".
+            ' Clear dropped the old selection, so the filter is reset to "Show All". The filter's
+            ' handler plots only when its text changes, so the graph is drawn here as well.
             cmbMainMeasFilter.SelectedIndex = 0
+            PlotData(0, 0, 99, False)
         Catch ex As Exception
             LogError("Error cmbPTPlotControl_TextChanged Error = " & ErrorToString(), True, ch + 1, PT.Block(ch))
         End Try

@@ -23,9 +23,9 @@ Partial Friend Class PTMainForm
                 For N = 0 To maxchannels - 1
                     If cmbMainBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(N)))) Then
 
-                        If PT.BlockStatus(PT.Block(N)) = BlockStatuses.Idle Or PT.ChStatus(N) = PTStatus.BlockPause Then
+                        If PT.BlockStatus(PT.Block(N)) = PTBlockStatus.Blockpaused Or PT.ChStatus(N) = PTStatus.BlockPause Then
                             _cmdPTBlockControl_0.Text = "Resume"
-                        ElseIf PT.BlockStatus(PT.Block(N)) = BlockStatuses.InProgress Then
+                        ElseIf PT.BlockStatus(PT.Block(N)) = PTBlockStatus.BlockInProgress Then
                             _cmdPTBlockControl_0.Text = "Start"
                         ElseIf PT.ChStatus(N) = PTStatus.NewBlockWaitingToStart Then
                             _cmdPTBlockControl_0.Text = "Start"
@@ -138,8 +138,10 @@ Partial Friend Class PTMainForm
                 And PT.ChStatus(Index) <> PTStatus.Finished _
                 And PT.ChStatus(Index) <> PTStatus.NotUsed Then
 
-                ' ResetChannel is set before ResetForm is shown.
+                ' ResetChannel and InfoChannel, the channel ResetForm shows, are set before
+                ' ResetForm is shown.
                 ResetChannel = Index
+                InfoChannel = Index
                 ResetForm.Show()
             End If
         Catch

@@ -6,18 +6,6 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Friend Class PTMainForm
     Inherits System.Windows.Forms.Form
 
-    Public ChangingXUnits As Boolean
-    Dim GN As Int16
-
-    Public WithEvents lblPTStat As VB6.LabelArray
-    Public WithEvents Label1 As System.Windows.Forms.Label
-    Public WithEvents cmbMainStatusPageBlockSelector As System.Windows.Forms.ComboBox
-    Public WithEvents XUnitsBtn As System.Windows.Forms.Button
-    Friend WithEvents PTPlotXMax As System.Windows.Forms.TextBox
-    Friend WithEvents PTPlotRange As System.Windows.Forms.TextBox
-    Public WithEvents Run_PowerTest As System.Windows.Forms.Button
-    Public WithEvents SSTab2 As System.Windows.Forms.TabControl
-    Friend WithEvents XUnitsBtn2 As System.Windows.Forms.Button
 
     Private Sub mnuExit_Click()
         Dim RY As Int16
@@ -39,7 +27,7 @@ Partial Friend Class PTMainForm
                 Exit Sub
             End If
 
-            PT.TestStatus = PTStatus.Stopped
+            PT.TestStatus = TestState.Stopped
             WriteTestSetupInfo()
             For FN = 0 To maxchannels - 1
             Next FN

@@ -325,7 +325,7 @@ Partial Friend Class PTMainForm
         Exit Sub
     End Sub
 
-    Private Sub IOSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub IOSetupToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IOSetupToolStripMenuItem.Click
         Dim input As String
 
         If SetupPassword <> "" Then
@@ -338,7 +338,7 @@ Partial Friend Class PTMainForm
         IOSetup.Show()
     End Sub
 
-    Private Sub CalibrationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CalibrationToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CalibrationToolStripMenuItem.Click
         Dim input As String
         If SetupPassword <> "" Then
             input = InputBox("Enter the password to proceed to Calibration.", "Password Required")

@@ -155,8 +155,8 @@ Partial Friend Class PTMainForm
 						Else
 							PT.ChStatus(k) = PTStatus.NewBlockWaitingToStart 'i want to restart with the blocks readjusting currents
 						End If
-						PT.BlockStatus(PT.Block(k)) = BlockStatus_Renamed.PreparingForMeas
-						PT.BlockStatus(PT.Block(k)) = BlockStatus_Renamed.Stopped
+						PT.BlockStatus(PT.Block(k)) = PTBlockStatus.NewBlock
+						PT.BlockStatus(PT.Block(k)) = PTBlockStatus.Blockpaused
 						_cmdPTBlockControl_0.Text = "Start"
 						PT.TimerPointNum(k) = 0
 						PT.BlockMaxTimerPoint(PT.Block(k)) = 0

@@ -13,7 +13,7 @@ Imports System.Security.Cryptography
 Partial Friend Class PTMainForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub HelpToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpToolStripMenuItem1.Click
         UserManualToLoad = "Main Help"
         frmUsersManual.Show()
         If frmUsersManual.Text = "Unable to open User Manual" Then frmUsersManual.Dispose()

@@ -83,7 +83,7 @@ Partial Friend Class PTMainForm
                     End If
                     Application.DoEvents()
 GoToNext:
-                    If PT.TestStatus = PTTestStatus.Done Then
+                    If PT.TestStatus = TestState.Stopped Then
 						Exit Do
 					End If
 

@@ -470,7 +470,7 @@ ProcessError:
                             Else
                                 If (PT.ChStatus(CH) = PTStatus.InProgress And PT.TestStatus = 1) Then
                                     'rec => rev status when paused, changed 3-2009
-                                    FilePut(77, PTStatus.Paused,)
+                                    FilePut(77, PTStatus.PauseAll,)
                                 Else
                                     FilePut(77, PT.ChStatus(CH),)
                                 End If

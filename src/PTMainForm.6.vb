@@ -193,13 +193,13 @@ Partial Friend Class PTMainForm
 
             Dim looptimer As Double
             If VandI = True Then
-                looptimer = Timer
+                looptimer = DateAndTime.Timer
                 ' In VandI mode this only waits on the Capturing flag. If the wait runs longer
                 ' than one record length, it leaves with False.
                 Do While Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(CurDev * 2)).Capturing
 
                     Application.DoEvents()
-                    If Timer - looptimer > Play_Rec.GetRecSamples(CShort(2 * CurDev)) / AxisInfo.SampRate Then
+                    If DateAndTime.Timer - looptimer > Play_Rec.GetRecSamples(CShort(2 * CurDev)) / AxisInfo.SampRate Then
                         Exit Try
                     End If
                 Loop
@@ -209,7 +209,7 @@ Partial Friend Class PTMainForm
             End If
 
             WaitForCurrentDeviceToFinishRecordingOK = False
-            looptimer2 = Timer
+            looptimer2 = DateAndTime.Timer
             buffer1start = LastRecStart(CurDev)
             samples = Play_Rec.GetRecSamples(CShort(2 * CurDev))
             BuffBytes = Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(2 * CurDev)).Caps.BufferBytes
@@ -303,7 +303,7 @@ Partial Friend Class PTMainForm
         End If
         If SSPMeasuringChannel = chn Then Return recok
         Try
-            looptimer = Timer
+            looptimer = DateAndTime.Timer
 
             ' A disposed capture buffer returns False without waiting.
             If Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(chn))).Disposed = True Then
@@ -319,7 +319,7 @@ Partial Friend Class PTMainForm
                     Exit Try
                 End If
                 ' The timeout is 2.1 record lengths. Still capturing after that returns False.
-                If Timer - looptimer > 2.1 * PT.RecSamples(PT.Block(chn)) / AxisInfo.SampRate Then
+                If DateAndTime.Timer - looptimer > 2.1 * PT.RecSamples(PT.Block(chn)) / AxisInfo.SampRate Then
                     If Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(chn))).Capturing Then
                         Exit Try
                     End If

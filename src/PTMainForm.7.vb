@@ -38,7 +38,7 @@ Partial Friend Class PTMainForm
 					If SignalIsToneBurst(PT.Block((CurDev * 2))) Then
 						
 						Dim CMTB((PT.TBBurstSamples(PT.Block(CurDev * 2)) - 1)) As Short
-						Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(CurDev * 2)) - 1)) As Complex
+						Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(CurDev * 2)) - 1)) As Exocortex.DSP.Complex
 						channel = (CurDev * 2)
 						ACrms = 0
 						MaxAmp = 0
@@ -83,7 +83,7 @@ Partial Friend Class PTMainForm
 						CalcI(MaxAmpDiffArrayTB, channel, ACrms, MaxAmp)
 					Else
 						
-						Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(CurDev * 2)) - 1)) As Complex
+						Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(CurDev * 2)) - 1)) As Exocortex.DSP.Complex
 						Dim CMTB2(PT.RecSamples(PT.Block(CurDev * 2)) - 1) As Short
 						channel = (CurDev * 2)
 						ACrms = 0
@@ -109,7 +109,7 @@ Partial Friend Class PTMainForm
 				If SignalIsToneBurst(PT.Block(CurDev * 2 + 1)) Then
 					
 					Dim CMTB3((PT.TBBurstSamples(PT.Block(CurDev * 2 + 1)) - 1)) As Short
-					Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(CurDev * 2 + 1)) - 1)) As Complex
+					Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(CurDev * 2 + 1)) - 1)) As Exocortex.DSP.Complex
 					channel = (CurDev * 2 + 1)
 					ACrms = 0
 					MaxAmp = 0
@@ -144,7 +144,7 @@ Partial Friend Class PTMainForm
 					CalcI(MaxAmpDiffArrayTB, channel, ACrms, MaxAmp)
 				Else
 					
-					Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(CurDev * 2 + 1)) - 1)) As Complex
+					Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(CurDev * 2 + 1)) - 1)) As Exocortex.DSP.Complex
 					Dim CMTB4(PT.RecSamples(PT.Block(CurDev * 2 + 1)) - 1) As Short
 					channel = (CurDev * 2 + 1)
 					ACrms = 0
@@ -194,7 +194,7 @@ Partial Friend Class PTMainForm
 			If SignalIsToneBurst(PT.Block(chn)) Then
 				
 				Dim CMTB4((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Short
-				Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Complex
+				Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Exocortex.DSP.Complex
 				chn = chn
 				
 				ACrms = 0
@@ -229,7 +229,7 @@ Partial Friend Class PTMainForm
 				CalcI(MaxAmpDiffArrayTB, chn, ACrms, MaxAmp)
 			Else
 				
-				Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(chn)) - 1)) As Complex
+				Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(chn)) - 1)) As Exocortex.DSP.Complex
 				Dim CMTB(PT.RecSamples(PT.Block(chn)) - 1) As Short
 				chn = chn
 				
@@ -334,7 +334,7 @@ Partial Friend Class PTMainForm
 			If SignalIsToneBurst(PT.Block(chn)) Then
 				
 				Dim CMTB6((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Short
-				Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Complex
+				Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Exocortex.DSP.Complex
 				chn = chn
 				
 				ACrms = 0
@@ -369,7 +369,7 @@ Partial Friend Class PTMainForm
 				CalcI(MaxAmpDiffArrayTB, chn, ACrms, MaxAmp)
 			Else
 				
-				Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(chn)) - 1)) As Complex
+				Dim MaxAmpDiffArray((PT.RecSamples(PT.Block(chn)) - 1)) As Exocortex.DSP.Complex
 				Dim CMTB7(PT.RecSamples(PT.Block(chn)) - 1) As Short
 				chn = chn
 				

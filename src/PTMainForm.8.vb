@@ -2,7 +2,7 @@ Imports Exocortex.DSP
 Imports Microsoft.DirectX.DirectSound
 Imports Microsoft.DirectX
 
-Partial Public Class PTMainForm
+Partial Friend Class PTMainForm
     Inherits System.Windows.Forms.Form
 
 
@@ -148,7 +148,7 @@ Partial Public Class PTMainForm
     Function GetInitalRefImpReading(ByVal Chn As Short) As Single
         Dim AvgNumber As Short, j As Integer
         Dim TestSum, FRes As Single
-        Dim TempTimeArray(), TempFreqArray() As Complex
+        Dim TempTimeArray(), TempFreqArray() As Exocortex.DSP.Complex
         Dim OldStrg As String
         Dim TempTimeArrayReal() As Short
         Dim HireLoopIndex As Short

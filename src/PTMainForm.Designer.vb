@@ -1319,6 +1319,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_0.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_0.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_0.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_0, CType(0, Short))
         Me._lblPTStat_0.Location = New System.Drawing.Point(69, 32)
         Me._lblPTStat_0.Name = "_lblPTStat_0"
         Me._lblPTStat_0.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1371,6 +1372,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_1.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_1.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_1.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_1, CType(1, Short))
         Me._lblPTStat_1.Location = New System.Drawing.Point(69, 56)
         Me._lblPTStat_1.Name = "_lblPTStat_1"
         Me._lblPTStat_1.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1397,6 +1399,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_2.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_2.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_2.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_2, CType(2, Short))
         Me._lblPTStat_2.Location = New System.Drawing.Point(69, 80)
         Me._lblPTStat_2.Name = "_lblPTStat_2"
         Me._lblPTStat_2.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1423,6 +1426,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_3.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_3.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_3.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_3, CType(3, Short))
         Me._lblPTStat_3.Location = New System.Drawing.Point(69, 104)
         Me._lblPTStat_3.Name = "_lblPTStat_3"
         Me._lblPTStat_3.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1449,6 +1453,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_4.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_4.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_4, CType(4, Short))
         Me._lblPTStat_4.Location = New System.Drawing.Point(69, 128)
         Me._lblPTStat_4.Name = "_lblPTStat_4"
         Me._lblPTStat_4.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1475,6 +1480,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_5.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_5.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_5.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_5, CType(5, Short))
         Me._lblPTStat_5.Location = New System.Drawing.Point(69, 152)
         Me._lblPTStat_5.Name = "_lblPTStat_5"
         Me._lblPTStat_5.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1501,6 +1507,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_6.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_6.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_6.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_6, CType(6, Short))
         Me._lblPTStat_6.Location = New System.Drawing.Point(69, 176)
         Me._lblPTStat_6.Name = "_lblPTStat_6"
         Me._lblPTStat_6.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1527,6 +1534,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_7.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_7.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_7.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_7, CType(7, Short))
         Me._lblPTStat_7.Location = New System.Drawing.Point(69, 200)
         Me._lblPTStat_7.Name = "_lblPTStat_7"
         Me._lblPTStat_7.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1553,6 +1561,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_8.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_8.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_8.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_8, CType(8, Short))
         Me._lblPTStat_8.Location = New System.Drawing.Point(69, 224)
         Me._lblPTStat_8.Name = "_lblPTStat_8"
         Me._lblPTStat_8.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1579,6 +1588,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_9.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_9.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_9.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_9, CType(9, Short))
         Me._lblPTStat_9.Location = New System.Drawing.Point(69, 248)
         Me._lblPTStat_9.Name = "_lblPTStat_9"
         Me._lblPTStat_9.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1605,6 +1615,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_10.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_10.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_10.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_10, CType(10, Short))
         Me._lblPTStat_10.Location = New System.Drawing.Point(69, 272)
         Me._lblPTStat_10.Name = "_lblPTStat_10"
         Me._lblPTStat_10.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1631,6 +1642,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_11.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_11.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_11.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_11, CType(11, Short))
         Me._lblPTStat_11.Location = New System.Drawing.Point(69, 296)
         Me._lblPTStat_11.Name = "_lblPTStat_11"
         Me._lblPTStat_11.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1710,6 +1722,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_23.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_23.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_23.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_23, CType(23, Short))
         Me._lblPTStat_23.Location = New System.Drawing.Point(481, 296)
         Me._lblPTStat_23.Name = "_lblPTStat_23"
         Me._lblPTStat_23.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1736,6 +1749,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_22.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_22.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_22.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_22, CType(22, Short))
         Me._lblPTStat_22.Location = New System.Drawing.Point(481, 272)
         Me._lblPTStat_22.Name = "_lblPTStat_22"
         Me._lblPTStat_22.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1762,6 +1776,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_21.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_21.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_21.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_21, CType(21, Short))
         Me._lblPTStat_21.Location = New System.Drawing.Point(481, 248)
         Me._lblPTStat_21.Name = "_lblPTStat_21"
         Me._lblPTStat_21.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1788,6 +1803,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_20.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_20.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_20.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_20, CType(20, Short))
         Me._lblPTStat_20.Location = New System.Drawing.Point(481, 224)
         Me._lblPTStat_20.Name = "_lblPTStat_20"
         Me._lblPTStat_20.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1814,6 +1830,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_19.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_19.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_19.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_19, CType(19, Short))
         Me._lblPTStat_19.Location = New System.Drawing.Point(481, 200)
         Me._lblPTStat_19.Name = "_lblPTStat_19"
         Me._lblPTStat_19.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1840,6 +1857,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_18.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_18.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_18.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_18, CType(18, Short))
         Me._lblPTStat_18.Location = New System.Drawing.Point(481, 176)
         Me._lblPTStat_18.Name = "_lblPTStat_18"
         Me._lblPTStat_18.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1866,6 +1884,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_17.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_17.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_17.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_17, CType(17, Short))
         Me._lblPTStat_17.Location = New System.Drawing.Point(481, 152)
         Me._lblPTStat_17.Name = "_lblPTStat_17"
         Me._lblPTStat_17.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1892,6 +1911,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_16.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_16.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_16.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_16, CType(16, Short))
         Me._lblPTStat_16.Location = New System.Drawing.Point(481, 128)
         Me._lblPTStat_16.Name = "_lblPTStat_16"
         Me._lblPTStat_16.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1918,6 +1938,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_15.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_15.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_15.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_15, CType(15, Short))
         Me._lblPTStat_15.Location = New System.Drawing.Point(481, 104)
         Me._lblPTStat_15.Name = "_lblPTStat_15"
         Me._lblPTStat_15.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1944,6 +1965,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_14.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_14.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_14.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_14, CType(14, Short))
         Me._lblPTStat_14.Location = New System.Drawing.Point(481, 80)
         Me._lblPTStat_14.Name = "_lblPTStat_14"
         Me._lblPTStat_14.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1970,6 +1992,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_13.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_13.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_13.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_13, CType(13, Short))
         Me._lblPTStat_13.Location = New System.Drawing.Point(481, 56)
         Me._lblPTStat_13.Name = "_lblPTStat_13"
         Me._lblPTStat_13.RightToLeft = System.Windows.Forms.RightToLeft.No
@@ -1996,6 +2019,7 @@ Partial Friend Class PTMainForm
         Me._lblPTStat_12.Cursor = System.Windows.Forms.Cursors.Default
         Me._lblPTStat_12.Font = New System.Drawing.Font("Arial", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me._lblPTStat_12.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.lblPTStat.SetIndex(Me._lblPTStat_12, CType(12, Short))
         Me._lblPTStat_12.Location = New System.Drawing.Point(481, 32)
         Me._lblPTStat_12.Name = "_lblPTStat_12"
         Me._lblPTStat_12.RightToLeft = System.Windows.Forms.RightToLeft.No

@@ -75,12 +75,87 @@ Partial Friend Class PTMainForm
 	Public WithEvents mnuHelpFile As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
 	Public WithEvents mnuIOSetup As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
 	Public WithEvents mnuPTSetup As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+	Public WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+	Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents HelpToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents SetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents IOSetupToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents CalibrationToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+	Public WithEvents Timer1 As System.Windows.Forms.Timer
+	Public WithEvents Timer2 As System.Windows.Forms.Timer
+	Public WithEvents Timer3 As System.Windows.Forms.Timer
+	Public WithEvents Timer4 As System.Windows.Forms.Timer
+	Public WithEvents Timer5 As System.Windows.Forms.Timer
+	Public WithEvents Timer6 As System.Windows.Forms.Timer
+	Public WithEvents Timer7 As System.Windows.Forms.Timer
+	Public WithEvents Timer8 As System.Windows.Forms.Timer
+	Public WithEvents Timer9 As System.Windows.Forms.Timer
+	Public WithEvents Timer10 As System.Windows.Forms.Timer
+	Public WithEvents Timer11 As System.Windows.Forms.Timer
+	Public WithEvents Timer12 As System.Windows.Forms.Timer
+	Public WithEvents Timer13 As System.Windows.Forms.Timer
+	Public WithEvents Timer14 As System.Windows.Forms.Timer
+	Public WithEvents Timer15 As System.Windows.Forms.Timer
+	Public WithEvents Timer16 As System.Windows.Forms.Timer
+	Public WithEvents Timer17 As System.Windows.Forms.Timer
+	Public WithEvents Timer18 As System.Windows.Forms.Timer
+	Public WithEvents Timer19 As System.Windows.Forms.Timer
+	Public WithEvents Timer20 As System.Windows.Forms.Timer
+	Public WithEvents Timer21 As System.Windows.Forms.Timer
+	Public WithEvents Timer22 As System.Windows.Forms.Timer
+	Public WithEvents Timer23 As System.Windows.Forms.Timer
+	Public WithEvents Timer24 As System.Windows.Forms.Timer
+	Public WithEvents Timer25 As System.Windows.Forms.Timer
+	Public WithEvents Timer26 As System.Windows.Forms.Timer
+	Public WithEvents Timer27 As System.Windows.Forms.Timer
+	Public WithEvents Timer28 As System.Windows.Forms.Timer
+	Public WithEvents Timer29 As System.Windows.Forms.Timer
+	Public WithEvents Timer30 As System.Windows.Forms.Timer
+	Public WithEvents Timer31 As System.Windows.Forms.Timer
+	Public WithEvents Timer32 As System.Windows.Forms.Timer
+	Public WithEvents Timer33 As System.Windows.Forms.Timer
+	Public WithEvents Timer34 As System.Windows.Forms.Timer
+	Public WithEvents Timer35 As System.Windows.Forms.Timer
+	Public WithEvents Timer36 As System.Windows.Forms.Timer
+	Public WithEvents GroupBoxArray1 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+	Public WithEvents LabelArray1 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray2 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray3 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray4 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray5 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray6 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents RadioButtonArray1 As Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray
+	Public WithEvents TimerArray1 As Microsoft.VisualBasic.Compatibility.VB6.TimerArray
+	Public WithEvents LabelArray7 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray8 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray9 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray10 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents ComboBoxArray1 As Microsoft.VisualBasic.Compatibility.VB6.ComboBoxArray
+	Public WithEvents ButtonArray1 As Microsoft.VisualBasic.Compatibility.VB6.ButtonArray
+	Public WithEvents LabelArray11 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray12 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents LabelArray13 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents ToolStripMenuItemArray1 As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+	Public WithEvents ToolStripMenuItemArray2 As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+	Public WithEvents ToolStripMenuItemArray3 As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+	Public WithEvents ToolStripMenuItemArray4 As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+	Public WithEvents LabelArray14 As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public lblReadings As New System.Windows.Forms.Label
 #End Region 
 
     Public SaveLicenseInfo As Boolean = True
     Public SkipIt As Boolean = False
     Public ChangingXUnits As Boolean = False
     Public AlreadyUpdatingHighLight As Boolean = False
+    ' Set while CalcSSPs works on the second channel of a pair.
+    Private DoingSecondChannel As Boolean = False
+    ' Retry state of the SSP fit in GetParamsFromMultiTone, kept across calls until a fit succeeds.
+    Private FitRetried As Boolean = False
+    Private FitRestarted As Boolean = False
 
     Private GN As Short = 0 'GraphPT number 0 or 1 in the table, not control number
 
@@ -93,15 +168,15 @@ Partial Friend Class PTMainForm
     ''' Upper bound 16383 gives 16384 = 2^14 elements, a power of two as a radix-2 FFT length must
     ''' be.
     ''' </summary>
-    Public IFFTData(16383) As Complex
-    Public VFFTData(16383) As Complex
+    Public IFFTData(16383) As Exocortex.DSP.Complex
+    Public VFFTData(16383) As Exocortex.DSP.Complex
 
     ''' <summary>
     ''' The second pair has the same 16384 length as the first, so data can move between the two
     ''' sets without resizing.
     ''' </summary>
-    Public IFFTData2(16383) As Complex
-    Public VFFTData2(16383) As Complex
+    Public IFFTData2(16383) As Exocortex.DSP.Complex
+    Public VFFTData2(16383) As Exocortex.DSP.Complex
     Public ResartRecAfterSSP(24) As Boolean
 
     Public CalcPilotToneImpNow(24) As Boolean

@@ -41,9 +41,9 @@ Partial Friend Class frmPTCal
         Dim X2 As Single
         Dim Y1 As Single
         Dim Y2 As Single
-        Dim CalError As Complex()
-        Dim FFTDeCalArr As Complex()
-        Dim FFTArr As Complex()
+        Dim CalError As Exocortex.DSP.Complex()
+        Dim FFTDeCalArr As Exocortex.DSP.Complex()
+        Dim FFTArr As Exocortex.DSP.Complex()
         Dim SamplesPerBlock As Integer
         Dim FFTArrayLengthForCal As Integer
         Dim ARRAMP As Single()

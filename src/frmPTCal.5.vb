@@ -38,8 +38,8 @@ Partial Friend Class frmPTCal
         Dim ChanIEQCalcTable As Single
 
         Dim RMSValue As Single
-        Dim CalFFT() As Complex
-        Dim CalVolt() As Complex
+        Dim CalFFT() As Exocortex.DSP.Complex
+        Dim CalVolt() As Exocortex.DSP.Complex
         Dim ChanAGC() As Short
 
         ReDim CalVolts(0 To 33)

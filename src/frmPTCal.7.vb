@@ -345,11 +345,11 @@ CleanupCalTone:
 
     End Function
 
-    Private Sub frmPTCal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub frmPTCal_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         PTMainForm.BringToFront()
     End Sub
 
-	Private Sub frmPTCal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub frmPTCal_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim i As Short
 		Dim temp As Short
 
@@ -390,8 +390,9 @@ CleanupCalTone:
 
 
         calPath = DataStoreRoot & "\Cal\"
-        ' Directory.GetFiles throws if the Cal folder is missing, so it must exist before the form
-        ' loads.
+        ' Directory.GetFiles throws if the Cal folder is missing, so it is made first, as the
+        ' routines that write into it do.
+        If My.Computer.FileSystem.DirectoryExists(calPath) = False Then My.Computer.FileSystem.CreateDirectory(calPath)
         calFileList = System.IO.Directory.GetFiles(calPath, "*_L.wav")
 
         For i = 0 To calFileList.Length - 1
@@ -409,7 +410,7 @@ CleanupCalTone:
 
     End Sub
 
-    Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
         ' A running test tone is stopped through its own click handler before closing. This check
         ' depends on the button caption text.
         If Command1(1).Text = "Stop Test Tone" Then
@@ -419,14 +420,14 @@ CleanupCalTone:
 	End Sub
 
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         MsgBox("This value determines the level of the first of two calibration tones.  " & _
         "Start with the default value(-70 dBFS).  If the first voltage reading at the calibration load is not sufficiently above the noise floor " & _
         "(you don't see much of an increase over the no-signal condition), then increase the value " & _
         "(make it less negative, e.g change from -70dBFS to -60dBFS.)  Be careful not to make it too big - high voltage levels at the load may result!")
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAmpFreqResp.CheckedChanged
         If chkAmpFreqResp.Checked = True Then
             txtAmpFreqResp.Enabled = True
             btnBrowseAmpFreqResp.Enabled = True
@@ -436,7 +437,7 @@ CleanupCalTone:
         End If
     End Sub
 
-    Private Sub btnBrowseAmpFreqResp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnBrowseAmpFreqResp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseAmpFreqResp.Click
         ' The dialog opens in the AmpResponse folder under the data store root.
         OpenFileDialog1.InitialDirectory = DataStoreRoot & "\AmpResponse"
         OpenFileDialog1.Filter = "Text Files (*.csv)|*.csv"
@@ -448,7 +449,7 @@ CleanupCalTone:
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         MsgBox("Only check this button if the amplifier you are using does not have a flat frequency response (+/-0.3dB) " & _
         "over the bandwidth where there is significant energy in the test signal.  " & _
         "In this mode, you will be prompted for the voltage at the load at each calibration frequency.  " & _

@@ -65,8 +65,8 @@ Friend Class frmPTSetup
         txtBaseChannel.Text = BaseChannel.ToString
         ' SelectedIndex is log2 of the sample count minus 12, e.g. 4096 gives 0 and 65536 gives 4;
         ' setting it fires SelectedIndexChanged, which reapplies the count and reruns
-        ' SetUpAudioDevices.
-        ComboBox1.SelectedIndex = (Math.Log(GlobalRecSamps, 2) - 12)
+        ' SetUpAudioDevices. With no record length set yet (0) nothing is selected.
+        If GlobalRecSamps > 0 Then ComboBox1.SelectedIndex = (Math.Log(GlobalRecSamps, 2) - 12)
         txtResetPeriodInHours.Text = (AutoResetPeriod.ToString)
 
         chkUseAutoReset.Checked = AutoReset
@@ -110,10 +110,13 @@ Friend Class frmPTSetup
                 GlobalRecSamps = 65536
         End Select
 
-        ' RecSamples needs an entry for every index of PT.Block.
-        For i = 0 To UBound(PT.Block)
-            PT.RecSamples(i) = GlobalRecSamps
-        Next i
+        ' RecSamples needs an entry for every index of PT.Block. At the first start this form opens
+        ' before InitGlobals sizes the arrays; the blocks then take GlobalRecSamps as they are read.
+        If Not PT.Block Is Nothing Then
+            For i = 0 To UBound(PT.Block)
+                PT.RecSamples(i) = GlobalRecSamps
+            Next i
+        End If
         SetUpAudioDevices()
 
 

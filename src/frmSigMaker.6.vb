@@ -346,7 +346,7 @@ Partial Public Class frmSigMaker
         Dim tSum33 As Single
         Dim SineRampData(MaxBin) As Short
         Dim tNewData(MaxBin) As Single
-        Dim tspect(MaxBin - 1) As Complex
+        Dim tspect(MaxBin - 1) As Exocortex.DSP.Complex
         Dim Pn As Single
         Dim ip As Short
         Dim MaxAmp As Short = 30000

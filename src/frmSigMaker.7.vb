@@ -27,7 +27,7 @@ Partial Public Class frmSigMaker
         Dim n As Integer
         Dim StartPhase As Single
         Try
-            Dim FFTData() As Complex
+            Dim FFTData() As Exocortex.DSP.Complex
             Dim MaxMag As Single
             Dim PeakVal, RMSVal As Single
             If Cycles < 0.5 Then
@@ -122,7 +122,7 @@ Partial Public Class frmSigMaker
 
     Private Sub CalcSpectrum()
         Dim FilteredPower As Single
-        Dim FFTBuf() As Complex
+        Dim FFTBuf() As Exocortex.DSP.Complex
         Dim Atten, LossFactor, BandPower As Single
         Dim i, BandIdx, LowBin As Integer
         Dim LowEdge As Single

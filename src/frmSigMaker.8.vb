@@ -9,7 +9,7 @@ Partial Public Class frmSigMaker
 
     Private Sub GenerateNoise()
 
-        Dim Phasor() As Complex
+        Dim Phasor() As Exocortex.DSP.Complex
         Dim SmoothSpectBin As Integer
         Dim RMS As Single
         Dim SineArray() As Single
@@ -47,7 +47,7 @@ Partial Public Class frmSigMaker
             SYDataPhas(0, 0, k) = SYDataPhas(0, 0, MaxBin - k - 1)
         Next
 
-        ReDim SFData(0, 2, (2 ^ FFTOrder))
+        ReDim Preserve SFData(0, 2, (2 ^ FFTOrder))
         SFData(0, 0, 0) = 0.01
 
         Text = "Calculating Inverse FFT ..."

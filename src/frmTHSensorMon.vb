@@ -118,7 +118,7 @@ Public Class frmTHSensorMon
     End Function
 
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
-        If PT.TestStatus = TestStatusTypes.TestStopped Then
+        If PT.TestStatus = TestState.Stopped Then
             UpDateSensorsNow = True
         Else
             PTMainForm.ReadTHSensors()
