@@ -642,10 +642,10 @@ Partial Module GlobalsMod
             For i = 1 To 18
                 csvline = ""
                 ' The loop runs to maxchannels inclusive: column 0 is the label and columns 1 to
-                ' maxchannels are the channels. Every cell in that range was filled above, so Trim
-                ' has a value to work on.
+                ' maxchannels are the channels. A name or comment never set is Nothing, which Trim
+                ' turns into an empty cell.
                 For lp = 0 To maxchannels
-                    csvline = csvline & TempStrArray(i, lp).Trim & ","
+                    csvline = csvline & Trim(TempStrArray(i, lp)) & ","
                 Next lp
                 csvfile.WriteLine(csvline)
             Next i

@@ -40,10 +40,8 @@ tryagain:
                     If PT.BlockName(i) = PTBlock.cmbBlockName.Text AndAlso PTBlock._Command1_3.Enabled Then
                         Continue For
                     End If
-                Else
-                    WriteBlockSetupOnly(DataStoreRoot & "\BlockInfo\Block Headers\" & Trim(PT.BlockName(i)) & ".bsu", i)
-                    Continue For
                 End If
+                WriteBlockSetupOnly(DataStoreRoot & "\BlockInfo\Block Headers\" & Trim(PT.BlockName(i)) & ".bsu", i)
             Next i
             ' ShowWarning becomes True if any used channel is in the DutyOff state.
             ShowWarning = False

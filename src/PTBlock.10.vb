@@ -87,7 +87,7 @@ Partial Friend Class PTBlock
 
             GetBlock = True
             For K = 0 To GlobalsMod.maxchannels - 1
-                If GlobalsMod.PT.Block(K) = cmbBlockName.SelectedIndex And (GlobalsMod.PT.ChStatus(K) <> GlobalsMod.PTStatus.NotUsed Or GlobalsMod.PT.ChStatus(K) <> GlobalsMod.PTStatus.NewBlockWaitingToStart) Then
+                If GlobalsMod.PT.Block(K) = cmbBlockName.SelectedIndex And (GlobalsMod.PT.ChStatus(K) <> GlobalsMod.PTStatus.NotUsed Or GlobalsMod.PT.ChStatus(K) = GlobalsMod.PTStatus.NewBlockWaitingToStart) Then
                     GetBlock = False
                 End If
                 ' Unused channels get an empty speaker ID. Every other channel's ID is refreshed
@@ -825,6 +825,9 @@ Partial Friend Class PTBlock
             GlobalsMod.PT.UsePwrRamp(Me.cmbBlockName.SelectedIndex) = Me.chkPwrRamp.Checked
             GlobalsMod.PT.CheckMinMaxCurrentReading(Me.cmbBlockName.SelectedIndex) = Me.chkMinAmpsReading.CheckState
             GlobalsMod.PT.UseDutyCycle(Me.cmbBlockName.SelectedIndex) = Me.chkDutyCycling.Checked
+            ' Stored here too: a box cleared from code (ClearSettings) raises no CheckStateChanged
+            ' under Mono, and a new block's slot may still hold a removed block's choice.
+            GlobalsMod.PT.UseDataSmooth(Me.cmbBlockName.SelectedIndex) = Me.chkDataSmooth.Checked
 
 
             GlobalsMod.PT.LogVoltage(Me.cmbBlockName.SelectedIndex) = Me.chkSaveVoltageData.Checked

@@ -121,10 +121,9 @@ Partial Friend Class PTBlock
         Try
             'save Block
             If Index = 3 Then
-                SaveBlock()
-                ' This is cleared only after SaveBlock returns. If SaveBlock throws, the catch
-                ' skips it and the flag stays set.
+                ' Cleared before SaveBlock, so the setup it writes includes this block's header.
                 BlockNotSaveYet(cmbBlockName.SelectedIndex) = False
+                SaveBlock()
             ElseIf Index = 2 Then
                 ' The flag is set at index PT.TotBlocks before AddNewBlock runs.
                 BlockNotSaveYet(PT.TotBlocks) = True

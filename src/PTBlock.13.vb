@@ -183,10 +183,6 @@ Partial Friend Class PTBlock
 
         BlockFormLoading = True
 
-        ' If BlockName(0) is Nothing, everything below is skipped, including the reset of
-        ' BlockFormLoading and the tab removal, so the form keeps every tab.
-        If PT.BlockName(0) Is Nothing Then GoTo EndEarly
-
         If PT.TotBlocks > 0 Then
             ' A positive block count with a blank first name is treated as bad setup data. The
             ' count is reset to zero and saved before any channel is read.

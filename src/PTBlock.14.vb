@@ -187,7 +187,7 @@ Partial Friend Class PTBlock
         If PT.SyncPwrRampAndDutyOn(BlockNum) Then
             chkSyncRampDuty.Checked = True
         Else
-            chkSyncRampDuty.Checked = True
+            chkSyncRampDuty.Checked = False
         End If
 
         TBRmsRefV.Text = CStr(PT.TBPeakV(BlockNum))

@@ -41,7 +41,7 @@ Partial Class PTBlock
 
     End Sub
 
-    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbWireType.SelectedIndexChanged
 
         Select Case cmbWireType.Text
 
@@ -64,7 +64,7 @@ Partial Class PTBlock
 
 
     End Sub
-    Private Sub txtAlpha_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtAlpha_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtAlpha.TextChanged
 
         ' These strings must match the ones set in ComboBox1_SelectedIndexChanged exactly. Any
         ' other positive value shows "Other". Zero or text that Val cannot read clears the wire
@@ -83,7 +83,7 @@ Partial Class PTBlock
         End Select
 
     End Sub
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ZMinBlock = cmbBlockName.SelectedIndex
         FillZBlock = "ZMin"
         frmZMinSetup.Show()
@@ -94,7 +94,7 @@ Partial Class PTBlock
 
     End Sub
 
-    Private Sub cmbRecPeriod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cmbRecPeriod_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbRecPeriod.SelectedIndexChanged
 
         If cmbBlockName.SelectedIndex < 0 Then Exit Sub
         ' This stores the shared GlobalRecSamps value for this block, not the combo box text.
@@ -375,6 +375,48 @@ Partial Class PTBlock
         End If
 
 
+    End Sub
+
+    ''' <summary>
+    ''' The smoothing fields follow the box, and the choice is stored for the selected block, which
+    ''' the run reads to reduce its data. While the box is locked the fields stay locked too.
+    ''' </summary>
+    Private Sub chkDataSmooth_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDataSmooth.CheckStateChanged
+        SmoothEveryMins.Enabled = chkDataSmooth.Checked And chkDataSmooth.Enabled
+        SmoothAfterMins.Enabled = chkDataSmooth.Checked And chkDataSmooth.Enabled
+        DontSmoothLastMins.Enabled = chkDataSmooth.Checked And chkDataSmooth.Enabled
+
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
+        PT.UseDataSmooth(cmbBlockName.SelectedIndex) = chkDataSmooth.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The duty on and off times follow the box. SaveBlock stores the choice, so nothing is stored
+    ''' here; FillBlockFormValues clears this box before it selects the next block.
+    ''' </summary>
+    Private Sub chkDutyCycling_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkDutyCycling.CheckStateChanged
+        DutyOn.Enabled = chkDutyCycling.Checked And chkDutyCycling.Enabled
+        DutyOff.Enabled = chkDutyCycling.Checked And chkDutyCycling.Enabled
+    End Sub
+
+    ''' <summary>
+    ''' The final power, step, step time, step units and the sync box follow the box. As with duty
+    ''' cycling, SaveBlock stores the choice.
+    ''' </summary>
+    Private Sub chkPwrRamp_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkPwrRamp.CheckStateChanged
+        fpwr.Enabled = chkPwrRamp.Checked And chkPwrRamp.Enabled
+        PStep.Enabled = chkPwrRamp.Checked And chkPwrRamp.Enabled
+        StepDur.Enabled = chkPwrRamp.Checked And chkPwrRamp.Enabled
+        btnPowerStep.Enabled = chkPwrRamp.Checked And chkPwrRamp.Enabled
+        chkSyncRampDuty.Enabled = chkPwrRamp.Checked And chkPwrRamp.Enabled
+    End Sub
+
+    ''' <summary>
+    ''' Stores for the selected block whether the power ramp follows the duty cycle.
+    ''' </summary>
+    Private Sub chkSyncRampDuty_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkSyncRampDuty.CheckStateChanged
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
+        PT.FollowDutyCycle(cmbBlockName.SelectedIndex) = chkSyncRampDuty.Checked
     End Sub
 
     Private Sub btnSSPMon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSSPMon.Click

@@ -44,6 +44,40 @@ Partial Friend Class PTBlock
 
     End Sub
 
+    ''' <summary>
+    ''' A channel box ticked by the operator puts its channel in the selected block, waiting to
+    ''' start. Unticked, the channel is released the way a removed block releases it: NotUsed, block
+    ''' maxchannels, its plain label and an empty ID. Ticks made from code while the form loads or
+    ''' while a block is shown or removed (SkipCheck, SkipBlockName) are ignored. CheckedChanged is
+    ''' joined too: Mono raises only that one when code sets Checked (Select All, SetCheckstate),
+    ''' and a second call for the same state changes nothing.
+    ''' </summary>
+    Private Sub Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _Check1_0.CheckStateChanged, _Check1_0.CheckedChanged, _Check1_1.CheckStateChanged, _Check1_1.CheckedChanged, _Check1_2.CheckStateChanged, _Check1_2.CheckedChanged, _Check1_3.CheckStateChanged, _Check1_3.CheckedChanged, _Check1_4.CheckStateChanged, _Check1_4.CheckedChanged, _Check1_5.CheckStateChanged, _Check1_5.CheckedChanged, _Check1_6.CheckStateChanged, _Check1_6.CheckedChanged, _Check1_7.CheckStateChanged, _Check1_7.CheckedChanged, _Check1_8.CheckStateChanged, _Check1_8.CheckedChanged, _Check1_9.CheckStateChanged, _Check1_9.CheckedChanged, _Check1_10.CheckStateChanged, _Check1_10.CheckedChanged, _Check1_11.CheckStateChanged, _Check1_11.CheckedChanged, _Check1_12.CheckStateChanged, _Check1_12.CheckedChanged, _Check1_13.CheckStateChanged, _Check1_13.CheckedChanged, _Check1_14.CheckStateChanged, _Check1_14.CheckedChanged, _Check1_15.CheckStateChanged, _Check1_15.CheckedChanged, _Check1_16.CheckStateChanged, _Check1_16.CheckedChanged, _Check1_17.CheckStateChanged, _Check1_17.CheckedChanged, _Check1_18.CheckStateChanged, _Check1_18.CheckedChanged, _Check1_19.CheckStateChanged, _Check1_19.CheckedChanged, _Check1_20.CheckStateChanged, _Check1_20.CheckedChanged, _Check1_21.CheckStateChanged, _Check1_21.CheckedChanged, _Check1_22.CheckStateChanged, _Check1_22.CheckedChanged, _Check1_23.CheckStateChanged, _Check1_23.CheckedChanged
+        ' Check1 has no members registered, so the channel is read from the box's name: "_Check1_5"
+        ' is channel 5.
+        Dim Index As Short = CShort(CType(eventSender, CheckBox).Name.Substring(8))
+
+        If SkipCheck Or SkipBlockName Or BlockFormLoading Then Exit Sub
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
+
+        If GetCheckState(Index) Then
+            PT.Block(Index) = cmbBlockName.SelectedIndex
+            PT.ChStatus(Index) = PTStatus.NewBlockWaitingToStart
+            SetCheckText(Index, "Ch" & Str(Index + 1 + BaseChannel) & "/" & Trim(PT.BlockName(cmbBlockName.SelectedIndex)))
+            EnableSpkrID(Index, True)
+        Else
+            PT.ChStatus(Index) = PTStatus.NotUsed
+            PT.Block(Index) = maxchannels
+            SetCheckText(Index, "Ch" & Str(Index + 1 + BaseChannel))
+            SetIDText(Index, "")
+            EnableSpkrID(Index, False)
+        End If
+        ' The block's signals are made again for its new set of channels when it is saved.
+        SignalChange(cmbBlockName.SelectedIndex) = True
+        BlockNotSaved = True
+        SetCheck1Font(Index)
+    End Sub
+
     Private Sub chkTH_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles chkTH0.CheckedChanged, chkTH1.CheckedChanged, chkTH2.CheckedChanged, chkTH3.CheckedChanged, chkTH4.CheckedChanged, chkTH5.CheckedChanged, chkTH6.CheckedChanged, chkTH7.CheckedChanged, chkTH8.CheckedChanged, chkTH9.CheckedChanged, chkTH10.CheckedChanged, chkTH11.CheckedChanged, chkTH12.CheckedChanged, chkTH13.CheckedChanged, chkTH14.CheckedChanged, chkTH15.CheckedChanged, chkTH16.CheckedChanged, chkTH17.CheckedChanged, chkTH18.CheckedChanged, chkTH19.CheckedChanged, chkTH20.CheckedChanged, chkTH21.CheckedChanged, chkTH22.CheckedChanged, chkTH23.CheckedChanged
 
         ' The array must already hold at least 24 entries. Every change copies all 24 boxes.

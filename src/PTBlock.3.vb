@@ -309,6 +309,9 @@ SetChosenCheck1:
     ''' after the refresh and button updates.
     ''' </summary>
     Private Sub cmbBlockName_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmbBlockName.SelectedIndexChanged
+        ' Nothing is selected once the selected block leaves the list (Mono reports that as a
+        ' change), and -1 indexes no block.
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
 
         ReadingOrChangingBlock = True 'Added 1-28-09
 

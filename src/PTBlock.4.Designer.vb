@@ -641,6 +641,7 @@ Partial Class PTBlock
 		_Impp_0.Cursor = System.Windows.Forms.Cursors.IBeam
 		_Impp_0.Font = New System.Drawing.Font("Arial", 8!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
 		_Impp_0.ForeColor = System.Drawing.SystemColors.WindowText
+		Impp.SetIndex(_Impp_0, CType(0, Short))
         _Impp_0.Location = New System.Drawing.Point(-40, 64)
         _Impp_0.MaxLength = 0
 		_Impp_0.Name = "_Impp_0"

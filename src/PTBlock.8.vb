@@ -52,7 +52,7 @@ Partial Friend Class PTBlock
 		Next i
 
 		For i = cmbBlockName.Items.Count - 1 To 0 Step -1
-			cmbBlockName.SelectedItem = i
+			' The selection stays on the block being removed; moving it would change the block removed below.
 			If cmbBlockName.Text = "" Then cmbBlockName.Items.Remove(i)
 		Next i
 		SkipCheck = True

@@ -138,6 +138,7 @@ Final:
 		' Cleared so the next prompt starts empty; an empty name creates no block.
 		NewBlockName = ""
 		If Len(BlockName) = 0 Then
+			SkipBlockName = False
 			Exit Sub
 		End If
 		

@@ -2,10 +2,9 @@ Public Class StartTests
     <Fact>
     Public Sub ProgramStartsToItsMainWindowInDemoMode()
         Dim main = Program.Main()
-        Ui.Run(Sub()
-                   Assert.Equal("LifeTest - Main", main.Text)
-                   Assert.True(main.Visible)
-               End Sub)
+        ' The title as Load left it; later windows (block setup's Save) change it.
+        Assert.Equal("LifeTest - Main", Program.StartTitle)
+        Ui.Run(Sub() Assert.True(main.Visible))
         ' No licence file: the check says so and the program runs in demo/view mode.
         Assert.Contains(Program.StartMessages, Function(m) m.StartsWith("A license code is required"))
         Assert.True(GlobalsMod.PTDBug)

@@ -97,6 +97,7 @@ End Class
 ''' </summary>
 Friend NotInheritable Class Program
     Public Shared StartMessages As List(Of String)
+    Public Shared StartTitle As String
     Private Shared Window As PTMainForm
 
     Public Shared Function Main() As PTMainForm
@@ -105,6 +106,7 @@ Friend NotInheritable Class Program
             Ui.Run(Sub()
                        Window = Global.LifeTest.My.MyProject.Forms.PTMainForm
                        Window.Show()
+                       StartTitle = Window.Text
                    End Sub)
             Ui.Answer = Nothing
             StartMessages = Ui.TakeMessages()
