@@ -745,7 +745,7 @@ Public Class ExportData
 
             ' The value is divided by 60 and printed with "hrs" as literal text, so 150 gives
             ' "2.50hrs".
-            PrintLine(1, "Test Duration:" & Format((PT.TotTestTime(0) / 60), "0.00hrs"))
+            PrintLine(1, "Test Duration:" & Format((PT.TotTestTime(ExportBlockIndex) / 60), "0.00hrs"))
             PrintLine(1, "Test Completed: " & isfinishedText)
             PrintLine(1, "Data Reduction: " & Format(PT.ReduceExportData, "0 points"))
             Dim smoothtext As String

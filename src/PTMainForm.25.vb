@@ -325,9 +325,9 @@ Partial Friend Class PTMainForm
 
         Catch
             MsgBox("EQ Table not found or corrupt.  Calibration is required.")
-            ' FileClose with no argument closes every open file, including unit 16 left open by a
-            ' failed read.
-            FileClose()
+            ' Only unit 16, left open by a failed read, is closed: the callers may be in the middle of
+            ' reading a file of their own (an archive read calls InitGlobals).
+            FileClose(16)
         End Try
         ' This runs whether or not loading succeeded.
         LogError("LoadEQTable", False, 0, 0)

@@ -271,7 +271,7 @@ Partial Friend Class PTMainForm
 			For k = 0 To maxchannels - 1
 				If PT.Block(k) = maxchannels Then
 				Else
-					If PT.BlockName(PT.Block(k)) = cmbMainBlockSelector.Text Or cmbMainBlockSelector.Text = "All" Then Call SaveSSPsToFile(k)
+					If PT.Block(k) = ResetBlock Or ResetBlock = 100 Then Call SaveSSPsToFile(k)
 				End If
 			Next k
 			RefreshPTGraph = True

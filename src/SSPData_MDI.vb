@@ -85,6 +85,10 @@ Public Class SSPData_MDI
     ''' not exist yet.
     ''' </summary>
     Private Sub SSPData_MDI_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        ' The children are made children before they are shown, as in ShowNewForm; a runtime that
+        ' rebuilds the window when its Load changes the parent would otherwise load it twice.
+        frmSSPGraph.MdiParent = Me
+        SSPTable.MdiParent = Me
         frmSSPGraph.Show()
         SSPTable.Show()
         ArrangeForms()

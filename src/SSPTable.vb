@@ -169,6 +169,10 @@ Public Class SSPTable
                     ' -1000 in column 0 is shown as "NA".
                     If Col = 0 And PT.SSPs(CurrentChannel, Col, Rw) = -1000 Then
                         grdSSPs(Col, Rw).Value = "NA"
+                    ElseIf Col >= 15 Then
+                        ' Columns 15 and 16 show SSP indices 17 and 18, as their headers say and
+                        ' as AddNewMeasurement fills them.
+                        grdSSPs(Col, Rw).Value = Format(PT.SSPs(CurrentChannel, Col + 2, Rw), FormatString(PT.SSPs(CurrentChannel, Col + 2, Rw)))
                     Else
                         grdSSPs(Col, Rw).Value = Format(PT.SSPs(CurrentChannel, Col, Rw), FormatString(PT.SSPs(CurrentChannel, Col, Rw)))
                     End If
@@ -372,13 +376,13 @@ Public Class SSPTable
         Try
             SettingsFile = DataStoreRoot & "\Settings\Chst.bin"
             FileOpen(1, SettingsFile, OpenMode.Binary)
-            ' SetChkBoxState is 1-based, so chan 0 matches no box: the first stored value is read
-            ' and dropped, and the next 16 go to CheckBox1 to CheckBox16.
-            For chan = 0 To 16
+            ' The 17 stored states are in column order, as BoxIsChecked numbers them, while
+            ' SetChkBoxState is 1-based: the first 16 go to CheckBox1 to CheckBox16.
+            For chan = 1 To 16
                 FileGet(1, i)
                 SetChkBoxState(chan, i)
             Next
-            ' The flag is cleared before the 18th value is applied with chan at 17, so a change to
+            ' The flag is cleared before the 17th value is applied with chan at 17, so a change to
             ' CheckBox17 runs the check-state handler.
             AutoChangeTxtBox = False
             FileGet(1, i)
@@ -388,7 +392,9 @@ Public Class SSPTable
             SSPData_MDI.ArrangeForms()
         Catch
             FileClose(1)
-
+            ' With no states stored yet (a new Chst.bin is empty) the boxes keep their states,
+            ' and the handler must still save the next change.
+            AutoChangeTxtBox = False
         End Try
     End Sub
 

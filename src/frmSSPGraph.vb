@@ -69,7 +69,7 @@ Public Class frmSSPGraph
                         ' comes out negative.
                         lll = -10000000
                         hh = 10000000
-                        jjj = UBound(XData, 4)
+                        jjj = UBound(XData, 3)
                         For j = 0 To jjj
                             ' Both -9999 and -9998 mark the end of valid samples, and the scan
                             ' stops at the first one found.
@@ -148,7 +148,7 @@ Public Class frmSSPGraph
                         Dim jjj As Integer
                         lll = -10000000
                         hh = 10000000
-                        jjj = UBound(YData, 4)
+                        jjj = UBound(YData, 3)
                         Dim ii As Integer
                         ' The Y range is taken over every channel, so all channels share one scale
                         ' whichever channel is shown.

@@ -133,6 +133,9 @@ Partial Public Class frmSigMaker
     lblMTActCF.Text = CrestFactor1.ToString("0.00")
 
     WriteMonoWaveFile(MaxBin, TimeDataInt16, DataStoreRoot & "\Temp.wav")
+    ' The new Temp.wav is loaded for Listen; the buffer of the last signal is released first.
+    If Not _buffer Is Nothing Then _buffer.Dispose()
+    _buffer = New Microsoft.DirectX.DirectSound.SecondaryBuffer(DataStoreRoot & "\Temp.wav", New Microsoft.DirectX.DirectSound.BufferDescription(), _dev)
     'Plot Signal Spectrum
     DataMaxMag = -10000
     For i = 0 To MaxBin - 1

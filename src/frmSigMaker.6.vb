@@ -261,12 +261,15 @@ Partial Public Class frmSigMaker
                 ' Cuts the grid down to one row before re-adding, so loading twice does not
                 ' duplicate entries.
                 grdSpect.RowCount = 1
+                ' As in btnAddMTRange, CellValueChanged is held off while rows are added.
+                ChangingGrid = True
                 For L1 = 0 To NumEntries - 1
                     FileGet(33, PkMag)
                     FileGet(33, CF)
                     FileGet(33, Warn)
                     grdSpect.Rows.Add(PkMag, CF, Warn)
                 Next L1
+                ChangingGrid = False
                 FileGet(33, NumBQ)
                 grdBQ.RowCount = 1
                 ' NumBQ is a highest index, not a count, so the inclusive bound is required.
@@ -409,6 +412,9 @@ Partial Public Class frmSigMaker
                 SineRampData(MaxBin - x) = CShort(A * Cos(TwoPi * x / 44100 * tFreq1 ^ (1 + ExpPar * x / HalfX / 2)) + E * Cos(TwoPi * (MaxBin - x) * tFreq2 / 44100))
             Next
             WriteMonoWaveFile(MaxBin, SineRampData, DataStoreRoot & "\Temp.wav")
+            ' The new Temp.wav is loaded for Listen; the buffer of the last signal is released first.
+            If Not _buffer Is Nothing Then _buffer.Dispose()
+            _buffer = New Microsoft.DirectX.DirectSound.SecondaryBuffer(DataStoreRoot & "\Temp.wav", New Microsoft.DirectX.DirectSound.BufferDescription(), _dev)
 
 
             ReDim SFData(0, 2, (MaxBin / 2))

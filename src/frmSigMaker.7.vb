@@ -80,6 +80,9 @@ Partial Public Class frmSigMaker
                 End If
             Next
             WriteWaveFile(n, 1, WaveData, DataStoreRoot & "\Temp.wav")
+            ' The new Temp.wav is loaded for Listen; the buffer of the last signal is released first.
+            If Not _buffer Is Nothing Then _buffer.Dispose()
+            _buffer = New Microsoft.DirectX.DirectSound.SecondaryBuffer(DataStoreRoot & "\Temp.wav", New Microsoft.DirectX.DirectSound.BufferDescription(), _dev)
             ReDim SYDataMag(0, 2, CInt(2 ^ FFTOrder))
             ReDim SFData(0, 2, CInt(2 ^ FFTOrder))
             ReDim FFTData(CInt(2 ^ FFTOrder - 1))

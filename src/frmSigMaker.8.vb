@@ -112,6 +112,9 @@ Partial Public Class frmSigMaker
         Fourier.FFT(Phasor, MaxBin, FourierDirection.Forward)
 
         WriteMonoWaveFile(MaxBin, WaveData, DataStoreRoot & "\Temp.wav")
+        ' The new Temp.wav is loaded for Listen; the buffer of the last signal is released first.
+        If Not _buffer Is Nothing Then _buffer.Dispose()
+        _buffer = New Microsoft.DirectX.DirectSound.SecondaryBuffer(DataStoreRoot & "\Temp.wav", New Microsoft.DirectX.DirectSound.BufferDescription(), _dev)
 
         ' Starts below any dB value so the first bin sets the maximum. Both spectra are then
         ' shifted to peak at 0 dB for plotting.
@@ -233,11 +236,6 @@ Partial Public Class frmSigMaker
                 GenerateSineRamp()
             ElseIf cmbSpec.Text = "Tone Burst" Then
                 GenerateToneBurst()
-            End If
-
-            ' Releases any DirectSound buffer still held from earlier playback.
-            If Not _buffer Is Nothing Then
-                _buffer.Dispose()
             End If
         Catch
             MsgBox("Error in ProcessWave = " & ErrorToString())

@@ -201,15 +201,18 @@ Partial Public Class frmSigMaker
             Loop
             '
             ' Load the frequencies and levels into a the datagridview grid.
-            ' CAREFUL... The CellValueChanged event also loads the
-            ' values into the MTBins array.
+            ' MTBins and MTPhase are already set and MTLevel is set with each row, so
+            ' CellValueChanged, which some runtimes raise for each cell of a row still being
+            ' added, is held off.
             FromAddTones = True
             grdSpect.RowCount = 0
             FromAddTones = False
+            ChangingGrid = True
             For MTFreqIndex = 0 To MTFreqIndex
                 MTLevel(MTFreqIndex) = 1  'Set same level to each tone.
                 grdSpect.Rows.Add(((MTBins(MTFreqIndex)) * DeltaF).ToString("0.00"), (20 * Math.Log10(MTLevel(MTFreqIndex))).ToString("0.00"), MTPhase(MTFreqIndex).ToString("0.00000"))
             Next
+            ChangingGrid = False
             If grdSpect.RowCount > 1 Then
                 cmbMTFFTOrder.Enabled = False
             End If

@@ -118,7 +118,9 @@ Public Class frmTHSensorMon
     End Function
 
     Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
-        If PT.TestStatus = TestState.Stopped Then
+        ' During a run the run loop reads the sensors on its next pass; otherwise they are read
+        ' now.
+        If PT.TestStatus = TestState.Running Then
             UpDateSensorsNow = True
         Else
             PTMainForm.ReadTHSensors()

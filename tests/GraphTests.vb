@@ -338,7 +338,7 @@ Public Class GraphTests
         Dim main = Program.Main()
         Ui.Run(Sub()
                    Dim restore = TwoBlocks(main)
-                   Dim logs = GlobalsMod.PT.LogVoltage(0)
+                   Dim logs = (GlobalsMod.PT.LogVoltage(0), GlobalsMod.PT.LogVoltage(1))
                    Dim setup As PTGraphSetup = Nothing
                    Try
                        ' Channel 1 at 2 A and 5 V, so 10 W.
@@ -349,6 +349,7 @@ Public Class GraphTests
                        GlobalsMod.WriteGraphSettings(0)
                        main.cmbMainBlockSelector.SelectedIndex = 1
                        GlobalsMod.PT.LogVoltage(0) = False
+                       GlobalsMod.PT.LogVoltage(1) = False
                        main.GraphToolStripMenuItem.PerformClick()
                        setup = Global.LifeTest.My.MyProject.Forms.PTGraphSetup
 
@@ -370,7 +371,8 @@ Public Class GraphTests
                    Finally
                        If setup IsNot Nothing Then setup.Close()
                        Global.LifeTest.My.MyProject.Forms.frmMyOKBox.Close()
-                       GlobalsMod.PT.LogVoltage(0) = logs
+                       GlobalsMod.PT.LogVoltage(0) = logs.Item1
+                       GlobalsMod.PT.LogVoltage(1) = logs.Item2
                        restore()
                    End Try
                End Sub)
