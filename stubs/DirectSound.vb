@@ -7,7 +7,6 @@
 
 Option Strict On
 
-Imports System.Collections
 Imports System.Collections.Generic
 Imports System.Diagnostics
 
@@ -16,7 +15,6 @@ Namespace Microsoft.DirectX.DirectSound
     Public Enum CooperativeLevel
         Normal = 1
         Priority = 2
-        WritePrimary = 3
     End Enum
 
     <Flags>
@@ -28,150 +26,65 @@ Namespace Microsoft.DirectX.DirectSound
     <Flags>
     Public Enum LockFlag
         None = 0
-        FromWriteCursor = 1
         EntireBuffer = 2
     End Enum
 
     Public Enum WaveFormatTag
         Pcm = 1
-        IeeeFloat = 3
     End Enum
 
     Public Structure WaveFormat
-        Public Property FormatTag As WaveFormatTag
-        Public Property Channels As Short
-        Public Property SamplesPerSecond As Integer
-        Public Property AverageBytesPerSecond As Integer
-        Public Property BlockAlign As Short
-        Public Property BitsPerSample As Short
+        Public FormatTag As WaveFormatTag
+        Public Channels As Short
+        Public SamplesPerSecond As Integer
+        Public AverageBytesPerSecond As Integer
+        Public BlockAlign As Short
+        Public BitsPerSample As Short
     End Structure
 
-    ''' <summary>
-    ''' The speaker layout of an output device, one layout at a time.
-    ''' </summary>
+    ''' <summary>The speaker layout of an output device.</summary>
     Public Structure Speakers
-        Private _layout As Integer
-
-        Public Property Mono As Boolean
-            Get
-                Return _layout = 1
-            End Get
-            Set(value As Boolean)
-                SetLayout(1, value)
-            End Set
-        End Property
-
-        Public Property Stereo As Boolean
-            Get
-                Return _layout = 2
-            End Get
-            Set(value As Boolean)
-                SetLayout(2, value)
-            End Set
-        End Property
-
-        Public Property Headphone As Boolean
-            Get
-                Return _layout = 3
-            End Get
-            Set(value As Boolean)
-                SetLayout(3, value)
-            End Set
-        End Property
-
-        Public Property Quad As Boolean
-            Get
-                Return _layout = 4
-            End Get
-            Set(value As Boolean)
-                SetLayout(4, value)
-            End Set
-        End Property
-
-        Public Property Surround As Boolean
-            Get
-                Return _layout = 5
-            End Get
-            Set(value As Boolean)
-                SetLayout(5, value)
-            End Set
-        End Property
-
-        Private Sub SetLayout(layout As Integer, value As Boolean)
-            If value Then
-                _layout = layout
-            ElseIf _layout = layout Then
-                _layout = 0
-            End If
-        End Sub
+        Public Stereo As Boolean
     End Structure
 
     Public Structure DeviceInformation
-        Private ReadOnly _description As String
-        Private ReadOnly _driverGuid As Guid
+        Public ReadOnly Description As String
+        Public ReadOnly DriverGuid As Guid
 
         Friend Sub New(description As String, driverGuid As Guid)
-            _description = description
-            _driverGuid = driverGuid
+            Me.Description = description
+            Me.DriverGuid = driverGuid
         End Sub
-
-        Public ReadOnly Property Description As String
-            Get
-                Return _description
-            End Get
-        End Property
-
-        Public ReadOnly Property DriverGuid As Guid
-            Get
-                Return _driverGuid
-            End Get
-        End Property
     End Structure
 
     Public Structure BufferStatus
-        Private ReadOnly _playing As Boolean
-        Private ReadOnly _looping As Boolean
+        Public ReadOnly Playing As Boolean
+        Public ReadOnly Looping As Boolean
 
         Friend Sub New(playing As Boolean, looping As Boolean)
-            _playing = playing
-            _looping = looping
+            Me.Playing = playing
+            Me.Looping = looping
         End Sub
-
-        Public ReadOnly Property Playing As Boolean
-            Get
-                Return _playing
-            End Get
-        End Property
-
-        Public ReadOnly Property Looping As Boolean
-            Get
-                Return _looping
-            End Get
-        End Property
     End Structure
 
     Public Structure CaptureBufferCaps
-        Private ReadOnly _bufferBytes As Integer
+        Public ReadOnly BufferBytes As Integer
 
         Friend Sub New(bufferBytes As Integer)
-            _bufferBytes = bufferBytes
+            Me.BufferBytes = bufferBytes
         End Sub
-
-        Public ReadOnly Property BufferBytes As Integer
-            Get
-                Return _bufferBytes
-            End Get
-        End Property
     End Structure
 
     ''' <summary>
-    ''' The output devices: the one sound card output.
+    ''' A list of devices, walked with MoveNext as the program does.
     ''' </summary>
-    Public Class DevicesCollection
-        Implements IEnumerable, IEnumerator
-
-        Private ReadOnly _devices As DeviceInformation() = {SoundCard.Output}
+    Public MustInherit Class DeviceList
+        Private ReadOnly _devices As DeviceInformation()
         Private _index As Integer = -1
+
+        Protected Sub New(device As DeviceInformation)
+            _devices = {device}
+        End Sub
 
         Public ReadOnly Property Count As Integer
             Get
@@ -185,79 +98,35 @@ Namespace Microsoft.DirectX.DirectSound
             End Get
         End Property
 
-        Public ReadOnly Property Current As Object Implements IEnumerator.Current
-            Get
-                If _index < 0 OrElse _index >= _devices.Length Then Throw New InvalidOperationException("The enumeration is not on a device.")
-                Return _devices(_index)
-            End Get
-        End Property
-
-        Public Function MoveNext() As Boolean Implements IEnumerator.MoveNext
+        Public Function MoveNext() As Boolean
             If _index < _devices.Length Then _index += 1
             Return _index < _devices.Length
-        End Function
-
-        Public Sub Reset() Implements IEnumerator.Reset
-            _index = -1
-        End Sub
-
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Reset()
-            Return Me
         End Function
     End Class
 
-    ''' <summary>
-    ''' The capture devices: the one sound card input.
-    ''' </summary>
-    Public Class CaptureDevicesCollection
-        Implements IEnumerable, IEnumerator
+    ''' <summary>The output devices: the one sound card output.</summary>
+    Public Class DevicesCollection
+        Inherits DeviceList
 
-        Private ReadOnly _devices As DeviceInformation() = {SoundCard.Input}
-        Private _index As Integer = -1
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return _devices.Length
-            End Get
-        End Property
-
-        Default Public ReadOnly Property Item(index As Integer) As DeviceInformation
-            Get
-                Return _devices(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Current As Object Implements IEnumerator.Current
-            Get
-                If _index < 0 OrElse _index >= _devices.Length Then Throw New InvalidOperationException("The enumeration is not on a device.")
-                Return _devices(_index)
-            End Get
-        End Property
-
-        Public Function MoveNext() As Boolean Implements IEnumerator.MoveNext
-            If _index < _devices.Length Then _index += 1
-            Return _index < _devices.Length
-        End Function
-
-        Public Sub Reset() Implements IEnumerator.Reset
-            _index = -1
+        Public Sub New()
+            MyBase.New(SoundCard.Output)
         End Sub
+    End Class
 
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Reset()
-            Return Me
-        End Function
+    ''' <summary>The capture devices: the one sound card input.</summary>
+    Public Class CaptureDevicesCollection
+        Inherits DeviceList
+
+        Public Sub New()
+            MyBase.New(SoundCard.Input)
+        End Sub
     End Class
 
     ''' <summary>
     ''' The output device. Its buffers play only after a cooperative level has been set.
     ''' </summary>
     Public Class Device
-        Implements IDisposable
-
-        Private _level As CooperativeLevel
-        Private _disposed As Boolean
+        Friend CooperativeLevelSet As Boolean
 
         Public Sub New()
             Me.New(SoundCard.Output.DriverGuid)
@@ -265,58 +134,20 @@ Namespace Microsoft.DirectX.DirectSound
 
         Public Sub New(driverGuid As Guid)
             If driverGuid <> SoundCard.Output.DriverGuid Then Throw New ArgumentException("There is no output device with that driver guid.", "driverGuid")
-            SpeakerConfig = New Speakers With {.Stereo = True}
+            SpeakerConfig.Stereo = True
         End Sub
 
-        Public Property SpeakerConfig As Speakers
+        Public SpeakerConfig As Speakers
 
         Public Sub SetCooperativeLevel(owner As IntPtr, level As CooperativeLevel)
-            If owner = IntPtr.Zero Then Throw New ArgumentException("A window handle is needed.", "owner")
-            If level < CooperativeLevel.Normal OrElse level > CooperativeLevel.WritePrimary Then Throw New ArgumentOutOfRangeException("level")
-            _level = level
-        End Sub
-
-        Friend ReadOnly Property CooperativeLevelSet As Boolean
-            Get
-                Return _level <> 0
-            End Get
-        End Property
-
-        Friend ReadOnly Property Disposed As Boolean
-            Get
-                Return _disposed
-            End Get
-        End Property
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _disposed = True
+            CooperativeLevelSet = True
         End Sub
     End Class
 
-    ''' <summary>
-    ''' The capture device.
-    ''' </summary>
+    ''' <summary>The capture device.</summary>
     Public Class Capture
-        Implements IDisposable
-
-        Private _disposed As Boolean
-
-        Public Sub New()
-            Me.New(SoundCard.Input.DriverGuid)
-        End Sub
-
         Public Sub New(driverGuid As Guid)
             If driverGuid <> SoundCard.Input.DriverGuid Then Throw New ArgumentException("There is no capture device with that driver guid.", "driverGuid")
-        End Sub
-
-        Friend ReadOnly Property Disposed As Boolean
-            Get
-                Return _disposed
-            End Get
-        End Property
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            _disposed = True
         End Sub
     End Class
 
@@ -334,15 +165,12 @@ Namespace Microsoft.DirectX.DirectSound
             Me.Format = format
         End Sub
 
-        Public Property Format As WaveFormat
-        Public Property BufferBytes As Integer
-        Public Property ControlVolume As Boolean
-        Public Property ControlPan As Boolean
-        Public Property ControlFrequency As Boolean
-        Public Property ControlPositionNotify As Boolean
-        Public Property CanGetCurrentPosition As Boolean
-        Public Property GlobalFocus As Boolean
-        Public Property StickyFocus As Boolean
+        Public Format As WaveFormat
+        Public BufferBytes As Integer
+        Public ControlVolume As Boolean
+        Public ControlPan As Boolean
+        Public CanGetCurrentPosition As Boolean
+        Public GlobalFocus As Boolean
 
         ' A description holds nothing that needs releasing.
         Public Sub Dispose() Implements IDisposable.Dispose
@@ -350,8 +178,8 @@ Namespace Microsoft.DirectX.DirectSound
     End Class
 
     Public Class CaptureBufferDescription
-        Public Property Format As WaveFormat
-        Public Property BufferBytes As Integer
+        Public Format As WaveFormat
+        Public BufferBytes As Integer
     End Class
 
     ''' <summary>
@@ -376,21 +204,12 @@ Namespace Microsoft.DirectX.DirectSound
         Private _startTime As Double
         Private _disposed As Boolean
 
-        Friend Sub New(sound As PcmSound, desc As BufferDescription, parent As Device)
-            If desc Is Nothing Then Throw New ArgumentNullException("desc")
-            If parent Is Nothing Then Throw New ArgumentNullException("parent")
-            If parent.Disposed Then Throw New ObjectDisposedException("Device")
+        Friend Sub New(sound As PcmSound, parent As Device)
             _device = parent
             _format = sound.Format
             _data = sound.Data
             _frames = _data.Length \ _format.BlockAlign
         End Sub
-
-        Public ReadOnly Property Format As WaveFormat
-            Get
-                Return _format
-            End Get
-        End Property
 
         Public Property Volume As Integer
             Get
@@ -483,8 +302,6 @@ Namespace Microsoft.DirectX.DirectSound
         ''' </summary>
         Public Sub Write(bufferStartingLocation As Integer, data As Array, flag As LockFlag)
             CheckNotDisposed()
-            If data Is Nothing Then Throw New ArgumentNullException("data")
-            If (flag And LockFlag.FromWriteCursor) <> 0 Then bufferStartingLocation = PlayPosition
             If bufferStartingLocation < 0 OrElse bufferStartingLocation >= _data.Length Then Throw New ArgumentOutOfRangeException("bufferStartingLocation", bufferStartingLocation, "The position lies outside the buffer.")
             SoundCard.CatchUp()
             Dim count As Integer = Math.Min(System.Buffer.ByteLength(data), _data.Length)
@@ -560,14 +377,14 @@ Namespace Microsoft.DirectX.DirectSound
         ''' long as the file's data.
         ''' </summary>
         Public Sub New(fileName As String, desc As BufferDescription, parent As Device)
-            MyBase.New(PcmSound.FromFile(fileName), desc, parent)
+            MyBase.New(PcmSound.FromFile(fileName), parent)
         End Sub
 
         ''' <summary>
         ''' An empty (silent) buffer of desc.BufferBytes bytes in desc.Format.
         ''' </summary>
         Public Sub New(desc As BufferDescription, parent As Device)
-            MyBase.New(PcmSound.Silence(desc), desc, parent)
+            MyBase.New(PcmSound.Silence(desc), parent)
         End Sub
     End Class
 
@@ -590,21 +407,11 @@ Namespace Microsoft.DirectX.DirectSound
         Private _disposed As Boolean
 
         Public Sub New(desc As CaptureBufferDescription, parent As Capture)
-            If desc Is Nothing Then Throw New ArgumentNullException("desc")
-            If parent Is Nothing Then Throw New ArgumentNullException("parent")
-            If parent.Disposed Then Throw New ObjectDisposedException("Capture")
             SoundCard.CheckFormat(desc.Format)
-            If desc.BufferBytes < desc.Format.BlockAlign Then Throw New ArgumentException("The buffer must hold at least one sample frame.", "desc")
             _format = desc.Format
             _data = New Byte(desc.BufferBytes - 1) {}
             _frames = desc.BufferBytes \ _format.BlockAlign
         End Sub
-
-        Public ReadOnly Property Format As WaveFormat
-            Get
-                Return _format
-            End Get
-        End Property
 
         Public ReadOnly Property Caps As CaptureBufferCaps
             Get
@@ -663,15 +470,10 @@ Namespace Microsoft.DirectX.DirectSound
         ''' </summary>
         Public Function Read(bufferStartingLocation As Integer, returnedDataType As Type, flag As LockFlag, ParamArray ranks As Integer()) As Array
             CheckNotDisposed()
-            If returnedDataType Is Nothing Then Throw New ArgumentNullException("returnedDataType")
-            If Not returnedDataType.IsPrimitive Then Throw New ArgumentException("Only a primitive element type can be read.", "returnedDataType")
-            If ranks IsNot Nothing AndAlso ranks.Length > 1 Then Throw New ArgumentException("Only one-dimensional arrays can be read.", "ranks")
-            If bufferStartingLocation < 0 OrElse bufferStartingLocation >= _data.Length Then Throw New ArgumentOutOfRangeException("bufferStartingLocation", bufferStartingLocation, "The position lies outside the buffer.")
             If _capturing Then CatchUp(SoundCard.Now())
             Dim size As Integer = System.Buffer.ByteLength(Array.CreateInstance(returnedDataType, 1))
             Dim count As Integer = _data.Length \ size
             If (flag And LockFlag.EntireBuffer) = 0 AndAlso ranks IsNot Nothing AndAlso ranks.Length = 1 Then count = ranks(0)
-            If count < 0 OrElse CLng(count) * size > _data.Length Then Throw New ArgumentOutOfRangeException("ranks", count, "Cannot read more than the buffer holds.")
             Dim result As Array = Array.CreateInstance(returnedDataType, count)
             Dim bytes As Integer = count * size
             Dim first As Integer = Math.Min(bytes, _data.Length - bufferStartingLocation)
@@ -798,9 +600,7 @@ Namespace Microsoft.DirectX.DirectSound
         End Sub
 
         Friend Shared Function Silence(desc As BufferDescription) As PcmSound
-            If desc Is Nothing Then Throw New ArgumentNullException("desc")
             SoundCard.CheckFormat(desc.Format)
-            If desc.BufferBytes < desc.Format.BlockAlign Then Throw New ArgumentException("The buffer must hold at least one sample frame.", "desc")
             Return New PcmSound(desc.Format, New Byte(desc.BufferBytes - 1) {})
         End Function
 

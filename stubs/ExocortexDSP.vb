@@ -62,13 +62,6 @@ Namespace Global.Exocortex.DSP
         ''' <summary>Transforms the first length elements of data in place, without scaling
         ''' in either direction. Elements from length on are left alone.</summary>
         Public Shared Sub FFT(data As Complex(), length As Integer, direction As FourierDirection)
-            If data Is Nothing Then Throw New ArgumentNullException(NameOf(data))
-            If length < 0 OrElse length > data.Length Then
-                Throw New ArgumentOutOfRangeException(NameOf(length), length, "length must be from 0 to the length of data.")
-            End If
-            If direction <> FourierDirection.Forward AndAlso direction <> FourierDirection.Backward Then
-                Throw New ArgumentOutOfRangeException(NameOf(direction), direction, "direction must be Forward or Backward.")
-            End If
             If length = 0 Then Return
 
             Dim re(length - 1) As Double

@@ -17,14 +17,8 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         Private _value As String
 
         Public Sub New(ByVal MaxChars As Integer)
-            If MaxChars < 0 Then Throw New ArgumentOutOfRangeException("MaxChars")
             _length = MaxChars
             _value = New String(" "c, MaxChars)
-        End Sub
-
-        Public Sub New(ByVal MaxChars As Integer, ByVal InitialValue As String)
-            Me.New(MaxChars)
-            Value = InitialValue
         End Sub
 
         Public Property Value() As String
@@ -59,31 +53,10 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         ''' handed on to Strings.Format.
         ''' </summary>
         Public Function Format(ByVal Expression As Object, Optional ByVal Style As String = "") As String
-            If TypeOf Expression Is Date AndAlso IsNumberStyle(Style) Then
+            If TypeOf Expression Is Date AndAlso Style.IndexOfAny({"0"c, "#"c}) >= 0 Then
                 Return Strings.Format(CDate(Expression).ToOADate(), Style)
             End If
             Return Strings.Format(Expression, Style)
-        End Function
-
-        ' True when the style has a digit placeholder (0 or #) outside quoted text and \ escapes.
-        Private Function IsNumberStyle(ByVal style As String) As Boolean
-            If String.IsNullOrEmpty(style) Then Return False
-            Dim quoted As Boolean = False
-            Dim i As Integer = 0
-            While i < style.Length
-                Dim c As Char = style(i)
-                If c = """"c Then
-                    quoted = Not quoted
-                ElseIf quoted Then
-                    ' literal text
-                ElseIf c = "\"c Then
-                    i += 1
-                ElseIf c = "0"c OrElse c = "#"c Then
-                    Return True
-                End If
-                i += 1
-            End While
-            Return False
         End Function
 
         ''' <summary>A copy of the font, bold or not bold.</summary>
@@ -145,9 +118,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Private ReadOnly _items As New Dictionary(Of Short, T)
 
-        Protected Sub New()
-        End Sub
-
         Protected Sub New(ByVal Container As IContainer)
             If Container IsNot Nothing Then Container.Add(Me)
         End Sub
@@ -155,11 +125,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
         ''' <summary>The member at Index.</summary>
         Default Public ReadOnly Property Item(ByVal Index As Short) As T
             Get
-                Dim member As T = Nothing
-                If Not _items.TryGetValue(Index, member) Then
-                    Throw New ArgumentOutOfRangeException("Index", "No member has index " & Index & ".")
-                End If
-                Return member
+                Return _items(Index)
             End Get
         End Property
 
@@ -172,11 +138,7 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         ''' <summary>Puts the member at Index and wires its events to the array.</summary>
         Public Sub SetIndex(ByVal o As T, ByVal Index As Short)
-            If o Is Nothing Then Throw New ArgumentNullException("o")
-            Dim oldIndex As Short = GetIndex(o)
-            If oldIndex >= 0 Then Remove(oldIndex)
-            If _items.ContainsKey(Index) Then Remove(Index)
-            _items.Add(Index, o)
+            _items(Index) = o
             HookEvents(o)
         End Sub
 
@@ -188,33 +150,14 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
             Return -1
         End Function
 
-        Private Sub Remove(ByVal Index As Short)
-            UnhookEvents(_items(Index))
-            _items.Remove(Index)
-        End Sub
-
         ''' <summary>Adds the array's handlers to a member's events.</summary>
         Protected Overridable Sub HookEvents(ByVal o As T)
-        End Sub
-
-        ''' <summary>Takes the array's handlers off a member's events.</summary>
-        Protected Overridable Sub UnhookEvents(ByVal o As T)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
-
-        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
-            If disposing Then
-                For Each member As T In _items.Values
-                    UnhookEvents(member)
-                Next
-                _items.Clear()
-            End If
-            MyBase.Dispose(disposing)
         End Sub
     End Class
 
@@ -223,23 +166,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event Click As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As Label)
-            AddHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As Label)
-            RemoveHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Private Sub MemberClick(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Click(sender, e)
+            AddHandler o.Click, Sub(sender, e) RaiseEvent Click(sender, e)
         End Sub
     End Class
 
@@ -248,23 +180,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event Click As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As Button)
-            AddHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As Button)
-            RemoveHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Private Sub MemberClick(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Click(sender, e)
+            AddHandler o.Click, Sub(sender, e) RaiseEvent Click(sender, e)
         End Sub
     End Class
 
@@ -273,23 +194,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event TextChanged As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As TextBox)
-            AddHandler o.TextChanged, AddressOf MemberTextChanged
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As TextBox)
-            RemoveHandler o.TextChanged, AddressOf MemberTextChanged
-        End Sub
-
-        Private Sub MemberTextChanged(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent TextChanged(sender, e)
+            AddHandler o.TextChanged, Sub(sender, e) RaiseEvent TextChanged(sender, e)
         End Sub
     End Class
 
@@ -298,23 +208,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event SelectedIndexChanged As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As ComboBox)
-            AddHandler o.SelectedIndexChanged, AddressOf MemberSelectedIndexChanged
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As ComboBox)
-            RemoveHandler o.SelectedIndexChanged, AddressOf MemberSelectedIndexChanged
-        End Sub
-
-        Private Sub MemberSelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent SelectedIndexChanged(sender, e)
+            AddHandler o.SelectedIndexChanged, Sub(sender, e) RaiseEvent SelectedIndexChanged(sender, e)
         End Sub
     End Class
 
@@ -323,31 +222,17 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event CheckedChanged As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As RadioButton)
-            AddHandler o.CheckedChanged, AddressOf MemberCheckedChanged
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As RadioButton)
-            RemoveHandler o.CheckedChanged, AddressOf MemberCheckedChanged
-        End Sub
-
-        Private Sub MemberCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent CheckedChanged(sender, e)
+            AddHandler o.CheckedChanged, Sub(sender, e) RaiseEvent CheckedChanged(sender, e)
         End Sub
     End Class
 
     Public Class CheckBoxArray
         Inherits ControlArrayBase(Of CheckBox)
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
@@ -357,9 +242,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Class GroupBoxArray
         Inherits ControlArrayBase(Of GroupBox)
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
@@ -367,9 +249,6 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
     Public Class PanelArray
         Inherits ControlArrayBase(Of Panel)
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
@@ -379,36 +258,22 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Class PictureBoxArray
         Inherits ControlArrayBase(Of PictureBox)
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
     End Class
 
     Public Class TimerArray
-        Inherits ControlArrayBase(Of System.Windows.Forms.Timer)
+        Inherits ControlArrayBase(Of Timer)
 
         Public Event Tick As EventHandler
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
-        Protected Overrides Sub HookEvents(ByVal o As System.Windows.Forms.Timer)
-            AddHandler o.Tick, AddressOf MemberTick
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As System.Windows.Forms.Timer)
-            RemoveHandler o.Tick, AddressOf MemberTick
-        End Sub
-
-        Private Sub MemberTick(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Tick(sender, e)
+        Protected Overrides Sub HookEvents(ByVal o As Timer)
+            AddHandler o.Tick, Sub(sender, e) RaiseEvent Tick(sender, e)
         End Sub
     End Class
 
@@ -417,23 +282,12 @@ Namespace Microsoft.VisualBasic.Compatibility.VB6
 
         Public Event Click As EventHandler
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal Container As IContainer)
             MyBase.New(Container)
         End Sub
 
         Protected Overrides Sub HookEvents(ByVal o As ToolStripMenuItem)
-            AddHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Protected Overrides Sub UnhookEvents(ByVal o As ToolStripMenuItem)
-            RemoveHandler o.Click, AddressOf MemberClick
-        End Sub
-
-        Private Sub MemberClick(ByVal sender As Object, ByVal e As EventArgs)
-            RaiseEvent Click(sender, e)
+            AddHandler o.Click, Sub(sender, e) RaiseEvent Click(sender, e)
         End Sub
     End Class
 
