@@ -684,7 +684,7 @@ Partial Friend Class PTBlock
                 ' For tone burst signals the reference voltage entered by the user is the set
                 ' voltage for the block and for every channel in it.
                 GlobalsMod.PT.BlkVoltage(Me.cmbBlockName.SelectedIndex) = Val(Me.TBRmsRefV.Text)
-                GlobalsMod.PT.FinalPwr(Me.cmbBlockName.SelectedIndex) = Me.fpwr.Text
+                GlobalsMod.PT.FinalPwr(Me.cmbBlockName.SelectedIndex) = Val(Me.fpwr.Text)
                 For K = 0 To GlobalsMod.maxchannels - 1
                     If GlobalsMod.PT.Block(K) = cmbBlockName.SelectedIndex Then
                         GlobalsMod.PT.CrestFactorDB(K) = GlobalsMod.PT.BlkCrestFactorDB(Me.cmbBlockName.SelectedIndex)

@@ -235,6 +235,9 @@ Partial Friend Class PTBlock
         TempStr = Dir(DataStoreRoot & "\PTest Signals\*.wav")
 
         Do While Not (TempStr = "")
+            ' Only the name after the last "\" is the signal's: where the folder part comes back in
+            ' the name (a backslash is no separator under Mono), it is cut off as Save Wave does.
+            TempStr = TempStr.Substring(TempStr.LastIndexOf("\") + 1)
 
             If InStr(TempStr, "Ch") = 0 Then
                 cmbTestSignal.Items.Add(TempStr)

@@ -10,7 +10,7 @@ Public Class BlockSetupTests
     Private Const Signal As String = "BlockSetupTests Sine CF(dB)3.01.wav"
 
     ' Opens block setup with the state a finished I/O setup leaves (a sound device and limits for
-    ' every channel) and one test signal, listed the way the signal maker adds it to the box.
+    ' every channel) and one test signal.
     Private Shared Function OpenBlockSetup() As PTBlock
         Dim main = Program.Main()
         Dim f As PTBlock = Nothing
@@ -29,7 +29,8 @@ Public Class BlockSetupTests
                    WriteWaveFile(wave.Length, 1, wave, DataStoreRoot & "\PTest Signals\" & Signal)
                    main.cmdPTBlock.PerformClick()
                    f = Global.LifeTest.My.MyProject.Forms.PTBlock
-                   If Not f.cmbTestSignal.Items.Contains(Signal) Then f.cmbTestSignal.Items.Add(Signal)
+                   ' The form lists the wave files under "PTest Signals" by their names.
+                   Assert.True(f.cmbTestSignal.Items.Contains(Signal))
                End Sub)
         Ui.Answer = AddressOf AnswerBlockSetup
         Ui.TakeMessages()
@@ -135,6 +136,36 @@ Public Class BlockSetupTests
             Assert.True(File.Exists(DataStoreRoot & "\PTest Signals\Ch 3_ 4.wav"))
         Finally
             Finish(f, "BST New")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ToneBurstBlockIsSavedAtItsReferenceVoltageWithoutAPowerRamp()
+        Const Burst As String = "TB-BlockSetupTests-1000Hz -10CF(dB)3.0.wav"
+        Dim f = OpenBlockSetup()
+        Try
+            Ui.Run(Sub()
+                       Dim wave(22049) As Short
+                       For i = 0 To 440
+                           wave(i) = CShort(30000 * Math.Sin(2 * Math.PI * 1000 * i / 44100))
+                       Next
+                       WriteWaveFile(wave.Length, 1, wave, DataStoreRoot & "\PTest Signals\" & Burst)
+                       If Not f.cmbTestSignal.Items.Contains(Burst) Then f.cmbTestSignal.Items.Add(Burst)
+                   End Sub)
+            NewBlock(f, "BST Burst", 0, 1)
+            Ui.Run(Sub()
+                       f.cmbTestSignal.SelectedItem = Burst
+                       f.TBRmsRefV.Text = "10"
+                       f._Command1_3.PerformClick()
+                       Dim blk = f.cmbBlockName.SelectedIndex
+                       ' The final power box stays empty when no power ramp is used.
+                       Assert.Equal(10.0!, PT.BlkVoltage(blk))
+                       Assert.Equal(10.0!, PT.Voltage(0))
+                       Assert.Equal(10.0!, PT.Voltage(1))
+                   End Sub)
+            Assert.True(File.Exists(Header("BST Burst")))
+        Finally
+            Finish(f, "BST Burst")
         End Try
     End Sub
 
