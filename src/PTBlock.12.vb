@@ -327,7 +327,7 @@ Partial Class PTBlock
 
 
 
-	Private Sub CustName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CustName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CustName.TextChanged
 
 		' Edits are ignored while no block is selected.
 		If cmbBlockName.SelectedIndex = -1 Then Exit Sub
@@ -335,7 +335,7 @@ Partial Class PTBlock
 		PT.CustName(cmbBlockName.SelectedIndex) = CustName.Text
 	End Sub
 
-	Private Sub EngName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub EngName_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EngName.TextChanged
 
 		If cmbBlockName.SelectedIndex = -1 Then Exit Sub
 

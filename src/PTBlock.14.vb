@@ -439,14 +439,14 @@ Partial Friend Class PTBlock
         SignalChange(cmbBlockName.SelectedIndex) = True
     End Sub
 
-    Private Sub PN_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub PN_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles PN.TextChanged
 
         If cmbBlockName.SelectedIndex = -1 Then Exit Sub
 
         PT.PartNum(cmbBlockName.SelectedIndex) = PN.Text
     End Sub
 
-    Private Sub Project_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Project_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Project.TextChanged
 
         If cmbBlockName.SelectedIndex = -1 Then Exit Sub
 

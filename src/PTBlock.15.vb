@@ -2,7 +2,7 @@ Imports Microsoft.VisualBasic.Compatibility
 
 Partial Class PTBlock
     Inherits System.Windows.Forms.Form
-    Private Sub Spec_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Spec_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Spec.TextChanged
 
         ' PT arrays are indexed by the selected block. With no block selected there is nothing to
         ' store.
@@ -13,7 +13,7 @@ Partial Class PTBlock
         PT.Spec(cmbBlockName.SelectedIndex) = Spec.Text
 
     End Sub
-    Private Sub StartDate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub StartDate_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles StartDate.TextChanged
         If cmbBlockName.SelectedIndex = -1 Then
             Exit Sub
         End If
