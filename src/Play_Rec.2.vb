@@ -202,26 +202,13 @@ Partial Public Class Play_Rec
 
     ''' <summary>
     ''' Starts one recording, without waiting, on the sound card input of every channel in progress
-    ''' (channels below ActualCh), each in a new buffer sized for its block's RecSamples. Run_PT
-    ''' then waits for each input and reads it in turn.
+    ''' (channels below ActualCh), each sized for its block's RecSamples. Run_PT then waits for each
+    ''' input and reads it in turn. A channel and its NextCh partner share one input, which is then
+    ''' simply started twice.
     ''' </summary>
     Public Shared Sub StartPTLoopRec()
-        Dim ch As Short
-        Dim Dev As Integer
-        Try
-            For ch = 0 To ActualCh - 1
-                If PT.ChStatus(ch) = PTStatus.InProgress Then
-                    ' A channel and its NextCh partner share one input, which is then simply
-                    ' started twice.
-                    Dev = ADev.CapDeviceForChannel(SCChan(ch))
-                    If ADev.CapBuf(Dev) IsNot Nothing Then ADev.CapBuf(Dev).Dispose()
-                    ADev.CapBufdesc(Dev).BufferBytes = 4 * PT.RecSamples(PT.Block(ch)) + 8000
-                    ADev.CapBuf(Dev) = New CaptureBuffer(ADev.CapBufdesc(Dev), ADev.CapDevice(Dev))
-                    ADev.CapBuf(Dev).Start(False)
-                End If
-            Next
-        Catch ex As Exception
-            LogError("Error in StartPTLoopRec " & ErrorToString(), True, ch + 1, PT.Block(ch))
-        End Try
+        For ch As Short = 0 To ActualCh - 1
+            If PT.ChStatus(ch) = PTStatus.InProgress Then StartRec(ch, False, PT.RecSamples(PT.Block(ch)), False)
+        Next
     End Sub
 End Class
