@@ -212,6 +212,8 @@ Partial Module GlobalsMod
                     PT.PwrStepUnits(i) = Trim(PwrStepUnitsStr.Value)
                     FileGet(12, PT.FollowDutyCycle(i))
                     FileGet(12, PT.TimeUnitsMult(i))
+                    ' The units' name goes with the multiplier as block setup pairs them.
+                    PT.TestTimeUnits(i) = If(PT.TimeUnitsMult(i) = 1, "mins", If(PT.TimeUnitsMult(i) = 60, "secs", "hrs."))
                     FileGet(12, PowerUnitsStr.Value, , False)
                     PT.PowerUnits(i) = Trim(PowerUnitsStr.Value)
                     FileGet(12, PT.SavePowerProfile(i))

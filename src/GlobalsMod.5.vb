@@ -197,7 +197,8 @@ Partial Module GlobalsMod
                 ' 20 dB.
                 Cf = 20 * Math.Log10(MaximumValue / Sum)
                 ' A peak above 32765 is treated as already full scale. The file is only renamed
-                ' with its crest factor, and no samples are changed.
+                ' with its crest factor in the same folder, no samples are changed, and the list
+                ' takes the new name.
                 If MaximumValue > 32765 Then
                     reader.Close()
                     DestFileOld = WaveNameWithPath.Substring(WaveNameWithPath.LastIndexOf("\") + 1)  'original signal shortname
@@ -208,7 +209,10 @@ Partial Module GlobalsMod
                     If My.Computer.FileSystem.FileExists(DataStoreRoot & "\PTest Signals\" & DestFileOld) Then
                         My.Computer.FileSystem.DeleteFile(DataStoreRoot & "\PTest Signals\" & DestFileOld)
                     End If
-                    My.Computer.FileSystem.RenameFile(WaveNameWithPath, DestFileOld)
+                    My.Computer.FileSystem.MoveFile(WaveNameWithPath, DataStoreRoot & "\PTest Signals\" & DestFileOld)
+                    PTBlock.cmbTestSignal.Items.Remove(PTBlock.cmbTestSignal.SelectedIndex)
+                    PTBlock.cmbTestSignal.Items.Add(DestFileOld)
+                    PTBlock.cmbTestSignal.Text = DestFileOld
                     Return Cf
                 End If
 

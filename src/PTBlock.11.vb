@@ -77,8 +77,8 @@ Partial Friend Class PTBlock
                 ' Cancel leaves the form and the selection unchanged.
                 If .ShowDialog() = System.Windows.Forms.DialogResult.Cancel Then Exit Sub
 
-                'OK clicked
-                Call ReadBlockSetupOnly(.SafeFileName, lValid, cmbBlockName.SelectedIndex)
+                'OK clicked; only the name after the last "\" is the block's (a backslash is no separator under Mono)
+                Call ReadBlockSetupOnly(.SafeFileName.Substring(.SafeFileName.LastIndexOf("\") + 1), lValid, cmbBlockName.SelectedIndex)
             End With
 
             ' This runs even when lValid is False. Only the selection is put back afterwards.

@@ -144,7 +144,7 @@ Final:
 		
         ' A name whose header file already exists is refused and the operator is prompted again;
         ' the name is trimmed the same way here as when it is added to the list.
-        If My.Computer.FileSystem.FileExists(DataStoreRoot & "\blockinfo\block headers\" & BlockName.Trim() & ".bsu") Then
+        If My.Computer.FileSystem.FileExists(DataStoreRoot & "\BlockInfo\Block Headers\" & BlockName.Trim() & ".bsu") Then
 			MsgBox("A file with this name already exists.  Choose a different block name.")
 			GoTo Final
 		End If

@@ -111,9 +111,8 @@ Partial Public Class frmSigMaker
         FilePut(33, TT, , False)
         TT = XAxisMax.Text
         FilePut(33, TT, , False)
-        ' The last grid row is left out, and the loader adds rows after a single remaining row, so
-        ' saved rows and reloaded rows line up.
-        NumEntries = grdSpect.RowCount - 1
+        ' The grid has no new-row, so every row is saved.
+        NumEntries = grdSpect.RowCount
         FilePut(33, NumEntries)
         For L1 = 0 To NumEntries - 1
             PkMag = grdSpect.Item(0, L1).Value
@@ -258,9 +257,8 @@ Partial Public Class frmSigMaker
                 FileGet(33, Temp, , False)
                 XAxisMax.Text = Temp
                 FileGet(33, NumEntries)
-                ' Cuts the grid down to one row before re-adding, so loading twice does not
-                ' duplicate entries.
-                grdSpect.RowCount = 1
+                ' Empties the grid before re-adding, so loading twice does not duplicate entries.
+                grdSpect.RowCount = 0
                 ' As in btnAddMTRange, CellValueChanged is held off while rows are added.
                 ChangingGrid = True
                 For L1 = 0 To NumEntries - 1
@@ -277,7 +275,7 @@ Partial Public Class frmSigMaker
                     FileGet(33, BQuadF(L1))
                     FileGet(33, BQuadG(L1))
                     FileGet(33, BQuadQ(L1))
-                    grdBQ.Rows.Add(BQuadG(L1), BQuadF(L1), BQuadQ(L1))
+                    grdBQ.Rows.Add(L1 + 1, BQuadG(L1), BQuadF(L1), BQuadQ(L1))
                 Next L1
 
                 FileGet(33, NumPz)

@@ -37,7 +37,7 @@ Public Class BlockSetupTests
         Return f
     End Function
 
-    ' The new block's name goes into the prompt. The form's notices (frmMyOKBox without a text box)
+    ' The new block's name goes into the prompt once; a prompt shown again gets an empty name. The form's notices (frmMyOKBox without a text box)
     ' wait for nobody and are left open: the program shows its next prompt in the same window.
     Private Shared NewName As String
     Private Shared Function AnswerBlockSetup(ByVal f As Form) As Action
@@ -45,6 +45,7 @@ Public Class BlockSetupTests
         If box Is Nothing OrElse Not box.TextBox1.Visible Then Return Nothing
         Return Sub()
                    box.TextBox1.Text = NewName
+                   NewName = ""
                    box.btnOK.PerformClick()
                End Sub
     End Function
@@ -110,21 +111,28 @@ Public Class BlockSetupTests
     End Function
 
     <Fact>
-    Public Sub NewBlockWithThreeChannelsIsSavedWithItsHeaderAndSignals()
+    Public Sub NewBlockWithThreeChannelsAndASineRampIsSavedWithItsHeaderAndSignals()
         Dim f = OpenBlockSetup()
+        ' A full-scale sine ramp as the signal maker saves it, without its crest factor in the name.
+        Dim ramp = "SR-BST New CF(dB)3.01.wav"
+        File.Copy(DataStoreRoot & "\PTest Signals\" & Signal, DataStoreRoot & "\PTest Signals\SR-BST New.wav", True)
         Try
             File.Delete(DataStoreRoot & "\PTest Signals\Ch 1_ 2.wav")
             NewBlock(f, "BST New", 0, 1, 2)
             Ui.Run(Sub()
                        Dim blk = f.cmbBlockName.SelectedIndex
                        Assert.Equal("BST New", PT.BlockName(blk))
+                       ' Choosing it renames the file with its crest factor, and the block takes the new name.
+                       f.cmbTestSignal.Items.Add("SR-BST New.wav")
+                       f.cmbTestSignal.SelectedItem = "SR-BST New.wav"
+                       Assert.Equal(ramp, f.cmbTestSignal.Text)
                        f._Command1_3.PerformClick()
+                       Assert.Equal(ramp, PT.SignalName(blk))
                        For ch = 0 To 2
                            Assert.Equal(blk, CInt(PT.Block(ch)))
                            Assert.Equal(PTStatus.NewBlockWaitingToStart, PT.ChStatus(ch))
                        Next
                        Assert.Equal(PTStatus.NotUsed, PT.ChStatus(3))
-                       Assert.Equal(Signal, PT.SignalName(blk))
                        Assert.Equal(8.0!, PT.NomImp(blk))
                        Assert.Equal(20.0!, PT.Voltage(0), 3)
                        Assert.Equal(2, PT.BlockStatus(blk))
@@ -134,6 +142,16 @@ Public Class BlockSetupTests
             Assert.True(File.Exists(Header("BST New")))
             Assert.True(File.Exists(DataStoreRoot & "\PTest Signals\Ch 1_ 2.wav"))
             Assert.True(File.Exists(DataStoreRoot & "\PTest Signals\Ch 3_ 4.wav"))
+            Assert.True(File.Exists(DataStoreRoot & "\PTest Signals\" & ramp))
+            ' Reopened, the block reads its signal.
+            Ui.Run(Sub()
+                       f.mnuExit.PerformClick()
+                       Program.Main().cmdPTBlock.PerformClick()
+                       f = Global.LifeTest.My.MyProject.Forms.PTBlock
+                       f.cmbBlockName.SelectedItem = "BST New"
+                       Assert.Equal(ramp, f.cmbTestSignal.Text)
+                   End Sub)
+            Assert.Empty(Ui.TakeMessages())
         Finally
             Finish(f, "BST New")
         End Try
@@ -223,9 +241,8 @@ Public Class BlockSetupTests
                        f._Command1_3.PerformClick()
                    End Sub)
             NewBlock(f, "BST Target", 2, 3)
-            ' The dialog lists a real folder of that name; on Windows the header is in it.
-            File.Copy(Header("BST Source"), Path.Combine(DataStoreRoot & "\BlockInfo\Block Headers", "BST Source.bsu"), True)
-            Ui.Answer = AnswerFileDialog("BST Source.bsu")
+            ' The operator picks the header file; here its name holds the folder part too.
+            Ui.Answer = AnswerFileDialog(Path.GetFullPath(Header("BST Source")))
             Ui.Run(Sub()
                        f._Command1_4.PerformClick()
                        Assert.Equal("90.000", f.TestTime.Text)
@@ -237,7 +254,7 @@ Public Class BlockSetupTests
             Const Other As String = "BlockSetupTests Other CF(dB)3.01.wav"
             Dim lst = Path.Combine(DataStoreRoot & "\PTest Signals\Signal Lists", "BST.lst")
             File.Delete(lst)
-            Ui.Answer = AnswerFileDialog("BST.lst")
+            Ui.Answer = AnswerFileDialog(Path.GetFullPath(lst))
             Ui.Run(Sub()
                        f.cmdEditBlock.PerformClick()
                        f.chkUseSignalList.CheckState = CheckState.Checked
@@ -308,16 +325,26 @@ Public Class BlockSetupTests
     End Sub
 
     <Fact>
-    Public Sub MistakenSaveWithoutChannelsOrWithoutANameIsRefused()
+    Public Sub MistakenSaveWithoutChannelsOrWithoutANameAndASavedBlocksNameAreRefused()
         Dim f = OpenBlockSetup()
         Try
             NewBlock(f, "BST Empty")
             Ui.Run(Sub() f._Command1_3.PerformClick())
             Assert.Equal({"No channels selected.  Block will not be saved."}, Ui.TakeMessages())
             Assert.False(File.Exists(Header("BST Empty")))
-            RemoveBlock(f, "BST Empty")
+            ' Once saved with a channel, its name is refused for a new block.
+            Ui.Run(Sub()
+                       Box(f, 0).CheckState = CheckState.Checked
+                       f._Command1_3.PerformClick()
+                   End Sub)
+            Assert.True(File.Exists(Header("BST Empty")))
+            Ui.TakeMessages()
             Dim blocks As Integer
             Ui.Run(Sub() blocks = f.cmbBlockName.Items.Count)
+            NewBlock(f, "BST Empty")
+            Assert.Equal({"A file with this name already exists.  Choose a different block name."}, Ui.TakeMessages())
+            RemoveBlock(f, "BST Empty")
+            blocks -= 1
             NewBlock(f, "")
             Ui.Run(Sub()
                        Assert.Equal(blocks, f.cmbBlockName.Items.Count)

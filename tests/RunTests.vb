@@ -333,6 +333,8 @@ Public Class RunTests
         Ui.Run(Sub()
                    SetUpBlocks("RunJob4A", "RunJob4B")
                    GlobalsMod.PT.TotTestTime(1) = 120
+                   GlobalsMod.PT.TimeUnitsMult(1) = 1 / 60
+                   GlobalsMod.PT.TestTimeUnits(1) = "hrs."
                    GlobalsMod.PT.SpkrID(3) = "Woofer 17"
                    GlobalsMod.WriteTestSetupInfo()
                    main.cmbMainBlockSelector.SelectedIndex = 0
@@ -368,6 +370,7 @@ Public Class RunTests
                    Assert.Equal(2, GlobalsMod.PT.TotBlocks)
                    Assert.Equal({"RunJob4A", "RunJob4B"}, {GlobalsMod.PT.BlockName(0), GlobalsMod.PT.BlockName(1)})
                    Assert.Equal(120.0!, GlobalsMod.PT.TotTestTime(1))
+                   Assert.Equal({"mins", "hrs."}, {GlobalsMod.PT.TestTimeUnits(0), GlobalsMod.PT.TestTimeUnits(1)})
                    Assert.Equal(8.0!, GlobalsMod.PT.BlkVoltage(0))
                    Assert.True(GlobalsMod.PT.LogVoltage(1))
                    Assert.Equal("Woofer 17", GlobalsMod.PT.SpkrID(3))

@@ -52,6 +52,11 @@ Public Class WindowsTests
         Return CType(sm.GetType().GetField("_buffer", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(sm), Microsoft.DirectX.DirectSound.SecondaryBuffer)
     End Function
 
+    ''' <summary>A grid's filled rows, each as its cells' numbers joined with ";".</summary>
+    Private Shared Function Rows(ByVal grid As DataGridView) As List(Of String)
+        Return grid.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) String.Join(";", r.Cells.Cast(Of DataGridViewCell)().Select(Function(c) Val(Convert.ToString(c.Value))))).ToList()
+    End Function
+
     <Fact>
     Public Sub SignalMakerGeneratesListensSavesTheWaveAndItsSettings()
         Program.Main()
@@ -68,6 +73,8 @@ Public Class WindowsTests
                        sm.txtMTStopFreq.Text = "1000"
                        sm.btnAddMTRange.PerformClick()
                        Assert.True(sm.grdSpect.RowCount > 5)
+                       ' With a bi-quad of 6 dB at 1 kHz, Q 2.
+                       sm.grdBQ.Rows.Add(1, 6, 1000, 2)
                        sm.btnGenSig.PerformClick()
                        Assert.Empty(Ui.TakeMessages())
                        Assert.True(File.Exists(Store("Temp.wav")))
@@ -85,6 +92,7 @@ Public Class WindowsTests
                        Assert.StartsWith("This will play the last generated signal", said(0))
 
                        ' File > Save Settings keeps the multitone setup.
+                       Dim tones = Rows(sm.grdSpect)
                        Ui.Answer = Function(f) ChooseFile(f, sm.SaveFileDialog1, "multi7")
                        sm.SaveSettingsToolStripMenuItem.PerformClick()
                        Assert.True(File.Exists(sm.SaveFileDialog1.FileName))
@@ -119,6 +127,15 @@ Public Class WindowsTests
                        sm.RecallSettingsToolStripMenuItem.PerformClick()
                        Assert.Equal({"Do you want to generate the signal now?"}, Ui.TakeMessages())
                        Assert.Equal({"Tone(s)", "16", "1/3 Octave", "100", "1000"}, {sm.cmbSpec.Text, sm.cmbMTFFTOrder.Text, sm.cmbMTFreqSpace.Text, sm.txtMTStartFreq.Text, sm.txtMTStopFreq.Text})
+                       ' Every tone row and the numbered bi-quad come back; generated on recall, the signal uses the bi-quad.
+                       Assert.Equal(tones, Rows(sm.grdSpect))
+                       Assert.Equal({"1", "6", "1000", "2"}, Rows(sm.grdBQ)(0).Split(";"c))
+                       sm.BQReady(0) = False
+                       Ui.MessageBoxButton = "Yes"
+                       sm.RecallSettingsToolStripMenuItem.PerformClick()
+                       Assert.Equal({"Do you want to generate the signal now?"}, Ui.TakeMessages())
+                       Assert.True(sm.BQReady(0))
+                       Assert.Equal(6.0F, sm.BQuadG(0))
                    Finally
                        Ui.Answer = Nothing
                        Ui.MessageBoxButton = "OK"
