@@ -258,7 +258,7 @@ Partial Public Class frmSigMaker
                 XAxisMax.Text = Temp
                 FileGet(33, NumEntries)
                 ' Empties the grid before re-adding, so loading twice does not duplicate entries.
-                grdSpect.RowCount = 0
+                grdSpect.Rows.Clear()
                 ' As in btnAddMTRange, CellValueChanged is held off while rows are added.
                 ChangingGrid = True
                 For L1 = 0 To NumEntries - 1

@@ -6,7 +6,7 @@ Partial Public Class frmSigMaker
         grdSpect.Enabled = False
         cmbMTFFTOrder.Text = ""
         cmbMTFFTOrder.Enabled = True
-        grdSpect.RowCount = 0
+        grdSpect.Rows.Clear()
         If cmbSpec.Text = "RS426B Noise" Then
             txtMTCF.Text = "6"
             txtMTCFTol.Text = "3"

@@ -121,19 +121,28 @@ Public Class WindowsTests
                        Assert.False(File.Exists(Store("Temp.wav")))
                        Assert.Contains(Path.GetFileName(saved.Replace("\", "/")), Forms.PTBlock.cmbTestSignal.Items.Cast(Of String)())
 
-                       ' File > Recall Settings brings the multitone back (without generating it).
+                       ' Reopened, File > Recall Settings (twice) brings the multitone back (without generating it).
+                       sm.Close()
+                       sm = Forms.frmSigMaker
+                       sm.Show()
                        Ui.MessageBoxButton = "No"
                        Ui.Answer = Function(f) ChooseFile(f, sm.OpenFileDialog1, "multi7.sms")
-                       sm.RecallSettingsToolStripMenuItem.PerformClick()
-                       Assert.Equal({"Do you want to generate the signal now?"}, Ui.TakeMessages())
+                       For recall = 1 To 2
+                           sm.RecallSettingsToolStripMenuItem.PerformClick()
+                           Assert.Equal({"Do you want to generate the signal now?"}, Ui.TakeMessages())
+                       Next
                        Assert.Equal({"Tone(s)", "16", "1/3 Octave", "100", "1000"}, {sm.cmbSpec.Text, sm.cmbMTFFTOrder.Text, sm.cmbMTFreqSpace.Text, sm.txtMTStartFreq.Text, sm.txtMTStopFreq.Text})
                        ' Every tone row and the numbered bi-quad come back; generated on recall, the signal uses the bi-quad.
                        Assert.Equal(tones, Rows(sm.grdSpect))
                        Assert.Equal({"1", "6", "1000", "2"}, Rows(sm.grdBQ)(0).Split(";"c))
+                       ' Another signal type empties the grid; recalled again, every row comes back.
+                       sm.cmbSpec.SelectedIndex = 3
+                       Assert.Equal(0, sm.grdSpect.RowCount)
                        sm.BQReady(0) = False
                        Ui.MessageBoxButton = "Yes"
                        sm.RecallSettingsToolStripMenuItem.PerformClick()
                        Assert.Equal({"Do you want to generate the signal now?"}, Ui.TakeMessages())
+                       Assert.Equal(tones, Rows(sm.grdSpect))
                        Assert.True(sm.BQReady(0))
                        Assert.Equal(6.0F, sm.BQuadG(0))
                    Finally
