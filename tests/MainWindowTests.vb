@@ -311,6 +311,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub MessageLogViewAndTheMessageButtonShowTheLogAndRunOn()
+        Dim main = Program.Main()
+        OnUi(Sub()
+                 ' Notepad (the stand-in in the working folder) is shown the log, made when absent.
+                 File.Delete(Store & "\Err Log.txt")
+                 main.ViewToolStripMenuItem.PerformClick()
+                 Assert.Equal("", File.ReadAllText(Store & "\Err Log.txt"))
+                 GlobalsMod.LogError("MW viewed error", True)
+                 Assert.True(main.ErrBtn.Visible)
+                 main.ErrBtn.PerformClick()
+                 Assert.False(main.ErrBtn.Visible)
+                 Assert.Contains("MW viewed error", File.ReadAllText(Store & "\Err Log.txt"))
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GeneralSetupAndTroubleshootingApplyFromTheirMenuItems()
         Dim main = Program.Main()
         OnUi(Sub()

@@ -21,6 +21,10 @@ Public NotInheritable Class Ui
         Dim folder As String = Path.Combine(Path.GetTempPath(), "LifeTestTests-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Directory.SetCurrentDirectory(folder)
+        ' The Notepad and Explorer stand-in goes into the working folder, as the README's start puts it into work/.
+        Dim standIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "notepad.exe")
+        File.Copy(standIn, Path.Combine(folder, "notepad.exe"))
+        File.Copy(standIn, Path.Combine(folder, "explorer.exe"))
         Dim ready As New ManualResetEvent(False)
         Dim context As SynchronizationContext = Nothing
         Dim t As New Thread(Sub()

@@ -313,12 +313,13 @@ Public Class WindowsTests
             Next
             Ui.Answer = Function(f) ChooseFile(f, export.SaveFileDialog1, csv)
             export.Button1.PerformClick()
+            ' Explorer (the stand-in in the working folder) is shown the folder and the window closes.
+            Assert.False(export.Visible)
         Finally
             Ui.Answer = Nothing
             export.Close()
         End Try
-        ' Opening the folder in Explorer afterwards is all that fails here (there is no explorer.exe).
-        Assert.All(Ui.TakeMessages(), Sub(m) Assert.EndsWith("Cannot find the specified file", m))
+        Assert.Empty(Ui.TakeMessages())
         Return File.ReadAllLines(csv)
     End Function
 
