@@ -499,7 +499,7 @@ Public Class ExportData
             ElseIf ExportDataItem1.Contains("Every Tenth") = True Then
                 ExportDataPointer = 10
             ElseIf ExportDataItem1.Contains("Every Twenty Fifth") = True Then
-                ExportDataPointer = 20
+                ExportDataPointer = 25
             ElseIf ExportDataItem1.Contains("Every Fiftieth") = True Then
                 ExportDataPointer = 50
             ElseIf ExportDataItem1.Contains("Every One Hundredth") = True Then
@@ -588,7 +588,7 @@ Public Class ExportData
                             If (SSPBoxIsChecked(SSP - 1) = True) Or (SSP = 0) Then
                                 ChnCounter = ChnCounter + 1
                                 ExportRowHeader(ChnCounter) = ExportRowHeader(ChnCounter) + "Ch:" + (Ch + 1).ToString + PT.SSPLabels(SSP) + "[" + PT.SSPLabelUnits(SSP) + "],"
-                                For DrataWRow = 0 To PT.SSPPntNumber(Ch)
+                                For DrataWRow = 0 To Math.Min(PT.SSPPntNumber(Ch), UBound(ExportArray, 2))
                                     ExportArray(ChnCounter, DrataWRow) = PT.SSPs(Ch, SSP, DrataWRow)
                                 Next
 
@@ -609,7 +609,7 @@ Public Class ExportData
                         ExportRowHeader(ChnCounter) = "Ch:" + (Ch + 1).ToString + "ImpMon[Mins],"
                         ExportRowHeader(ChnCounter + 1) = "Ch:" + (Ch + 1).ToString + "ImpMon[Ohms],"
 
-                        For DrataWRow = 0 To PT2.PilotTonePtNum(Ch) - 1
+                        For DrataWRow = 0 To Math.Min(PT2.PilotTonePtNum(Ch) - 1, UBound(ExportArray, 2))
                             ExportArray(ChnCounter, DrataWRow) = PToneImp(Ch, DIpcCounter, DrataWRow)
                             ExportArray(ChnCounter + 1, DrataWRow) = PToneImp(Ch, DIpcCounter + 1, DrataWRow)
                         Next
@@ -633,7 +633,7 @@ Public Class ExportData
 
                 Tdut0 = PT.VCT0(MainScreenSelectedBlockIndex) 'custom delcaes world value
                 kT = PT.VCWireTempCoef(MainScreenSelectedBlockIndex) 'custom delcaes world value
-                r0 = PT.VCR0(PT.Block(Ch)) 'custom delcaes world value
+                r0 = PT.VCR0(MainScreenSelectedBlockIndex) 'custom delcaes world value
 
                 For Ch = 0 To maxchannels - 1
                     If DUTBoxIsChecked(Ch) Then
@@ -645,7 +645,7 @@ Public Class ExportData
                         ChnCounter = ChnCounter + 1
                         ExportRowHeader(ChnCounter) = "Ch:" + (Ch + 1).ToString + "VCT[Mins],"
                         ExportRowHeader(ChnCounter + 1) = "Ch:" + (Ch + 1).ToString + "VCT/RI[DegC],"
-                        For DrataWRow = 0 To PT2.PilotTonePtNum(Ch) - 1
+                        For DrataWRow = 0 To Math.Min(PT2.PilotTonePtNum(Ch) - 1, UBound(ExportArray, 2))
                             RT1 = PToneImp(Ch, 1, DrataWRow) ''custom delcaes world value
                             T0 = ((RT1 / r0 - 1) / kT) + Tdut0
                             ExportArray(ChnCounter, DrataWRow) = PToneImp(Ch, 0, DrataWRow)
@@ -682,7 +682,7 @@ Public Class ExportData
                         ChnCounter = ChnCounter + 1
                         ExportRowHeader(ChnCounter) = "Ch:" + (Ch + 1).ToString + "VCT[Mins],"
                         ExportRowHeader(ChnCounter + 1) = "Ch:" + (Ch + 1).ToString + "VCT/Re[DegC],"
-                        For DrataWRow = 0 To PT.SSPPntNumber(Ch)
+                        For DrataWRow = 0 To Math.Min(PT.SSPPntNumber(Ch), UBound(ExportArray, 2))
                             RT1 = PT.SSPs(Ch, 2, DrataWRow) ''custom delcaes world value
                             T0 = ((RT1 / r0 - 1) / kT) + Tdut0
                             ExportArray(ChnCounter, DrataWRow) = PT.SSPs(Ch, 0, DrataWRow)
@@ -907,7 +907,7 @@ Public Class ExportData
             ElseIf ExportDataItem1.Contains("Every Tenth") = True Then
                 ExportDataPointer = 10
             ElseIf ExportDataItem1.Contains("Every Twenty Fifth") = True Then
-                ExportDataPointer = 20
+                ExportDataPointer = 25
             ElseIf ExportDataItem1.Contains("Every Fiftieth") = True Then
                 ExportDataPointer = 50
             ElseIf ExportDataItem1.Contains("Every One Hundredth") = True Then
