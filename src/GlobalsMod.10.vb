@@ -36,6 +36,7 @@ Partial Module GlobalsMod
         Dim Temp2 As Single
 
         FileOpen(12, fname, OpenMode.Binary)
+        Try
 
         'Read In General Info
         FileGet(12, MaxXYPairs)
@@ -245,10 +246,12 @@ Partial Module GlobalsMod
                 FileGet(12, PT.TestStartTime(Channel))
                 LogNameStr.Value = PT.LogName(PT.Block(Channel))
                 FileGetObject(12, LogNameStr.Value)
+                PT.LogName(PT.Block(Channel)) = LogNameStr.Value.Trim
                 FileGet(12, PT.BlockMaxTimerPoint(PT.Block(Channel)))
                 FileGet(12, PT.TimerPointNum(Channel))
                 SpkrIDD.Value = PT.SpkrID(Channel)
                 FileGet(12, SpkrIDD.Value)
+                PT.SpkrID(Channel) = SpkrIDD.Value.Trim
                 FileGet(12, PT.StartYear(Channel))
                 FileGet(12, PT.Voltage(Channel))
                 FileGet(12, PT.CrestFactorDB(Channel))
@@ -276,6 +279,7 @@ Partial Module GlobalsMod
 
                 cmt.Value = PT.Comment(Channel)
                 FileGetObject(12, cmt.Value)
+                PT.Comment(Channel) = cmt.Value.Trim
 
                 PTMainForm.RedimDataXYArrays(CInt(Channel))
 
@@ -331,6 +335,9 @@ Partial Module GlobalsMod
         FileClose(12)
         PTMainForm.Text = "SYDANIA LifeTest"
         FileClose(13)
+        Finally
+            FileClose(12)
+        End Try
     End Sub
 
 End Module

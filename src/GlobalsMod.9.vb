@@ -33,6 +33,7 @@ Partial Module GlobalsMod
         Dim TempBool As Boolean
 
         FileOpen(12, fname, OpenMode.Binary)
+        Try
 
         Dim BlkNum As Short = 0
 
@@ -286,7 +287,9 @@ Partial Module GlobalsMod
             End If
         Next
 
-        FileClose(12)
+        Finally
+            FileClose(12)
+        End Try
 
         PTMainForm.Text = "SYDANIA LifeTest"
 
