@@ -30,6 +30,7 @@ Partial Module GlobalsMod
         ' Binary mode writes each value in a fixed byte order. A reader must read the same fields
         ' in the same sequence, so any field added or moved here has to be matched in the reader.
         FileOpen(12, fname, OpenMode.Binary)
+        Try
 
 
         'If it comes from the old prog, then there are no test states.
@@ -266,9 +267,10 @@ Partial Module GlobalsMod
                     'can be made.
                     Dim file1(2) As String
 
-                    ' fname must contain a dot, or file1(1) does not exist. Only the text before
-                    ' the first dot and the text between the first and second dots are used.
-                    file1 = fname.Split(".")
+                    ' fname must contain a dot. The text before the last dot and the text after
+                    ' it are used.
+                    file1(0) = fname.Substring(0, fname.LastIndexOf("."))
+                    file1(1) = fname.Substring(fname.LastIndexOf(".") + 1)
                     ' Example: "C:\Data\PTBlockSetup.dat" with i = 2 gives
                     ' "C:\Data\PTBlockSetup_SigList_Block2.dat".
                     TempStr = file1(0) & "_SigList_Block" & i.ToString & "." & file1(1)
@@ -284,11 +286,10 @@ Partial Module GlobalsMod
                     Next lp
                     FileClose(13)
 
-                    ' CopyFile below throws if its target already exists. This delete uses a
-                    ' DataStoreRoot path, while the copy target is built from fname, so the two
-                    ' match only when fname is DataStoreRoot & "\PTBlockSetup.dat".
-                    If My.Computer.FileSystem.FileExists(DataStoreRoot & "\PTBlockSetup_SigList_Block" & i.ToString & ".bak") Then
-                        My.Computer.FileSystem.DeleteFile(DataStoreRoot & "\PTBlockSetup_SigList_Block" & i.ToString & ".bak")
+                    ' CopyFile below throws if its target already exists, so the old backup
+                    ' built from fname is deleted first.
+                    If My.Computer.FileSystem.FileExists(file1(0) & "_SigList_Block" & i.ToString & ".bak") Then
+                        My.Computer.FileSystem.DeleteFile(file1(0) & "_SigList_Block" & i.ToString & ".bak")
                     End If
                     My.Computer.FileSystem.CopyFile(TempStr, file1(0) & "_SigList_Block" & i.ToString & ".bak")
 
@@ -610,9 +611,11 @@ Partial Module GlobalsMod
             FilePut(12, PT.ChStatus(lp))
         Next lp
 
-        ' Each list file is already closed inside the loop. This closes file number 13 again.
-        FileClose(13)   'the signal list file
-        FileClose(12)   'the block setup file
+        Finally
+            ' Each list file is already closed inside the loop. This closes file number 13 again.
+            FileClose(13)   'the signal list file
+            FileClose(12)   'the block setup file
+        End Try
 
         'COPY THE READ ONLY LONGER VERSION OF THE BLOCK SETUP FILE
         ' note that these are read only files to make sure that blocks are not accidentally changed without
@@ -629,7 +632,7 @@ Partial Module GlobalsMod
         If WriteChannelInfo Then
             Dim csvline As String = ","
             ' False means the CSV is overwritten on every save, not appended to.
-            Dim csvfile As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(DataStoreRoot & "\Setup Info.csv", False)
+            Using csvfile As System.IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(DataStoreRoot & "\Setup Info.csv", False)
             ' The leading comma leaves the first cell empty, above the column of row labels.
             csvfile.WriteLine("Current Channel Setup Info")
             For lp = 0 To maxchannels - 1
@@ -674,7 +677,7 @@ Partial Module GlobalsMod
                 'write each line
                 csvfile.WriteLine(csvline.TrimEnd(","c))
             Next i
-            csvfile.Close()
+            End Using
         End If
 
     End Sub

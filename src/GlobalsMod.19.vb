@@ -124,7 +124,7 @@ Partial Module GlobalsMod
                             ' The writer keeps the block's signal list in a text file named after
                             ' the setup file, e.g. "PTBlockSetup_SigList_Block2.dat", one quoted
                             ' name a line.
-                            file1 = fname.Split(".")
+                            file1 = New String() {fname.Substring(0, fname.LastIndexOf(".")), fname.Substring(fname.LastIndexOf(".") + 1)}
                             TempStr = file1(0) & "_SigList_Block" & i.ToString & "." & file1(1)
                             If My.Computer.FileSystem.FileExists(TempStr) Then
                                 FileOpen(13, TempStr, OpenMode.Input)
