@@ -425,6 +425,7 @@ Partial Module GlobalsMod
             Dim DelimChar As String = ","
             ' False overwrites the summary instead of appending to it.
             sw = My.Computer.FileSystem.OpenTextFileWriter(DataStoreRoot & "\Setup Info.csv", False)
+            Try
             sw.WriteLine("Current Channel Setup Info")
 
             'header row
@@ -470,7 +471,9 @@ Partial Module GlobalsMod
                 DelimChar = DelimChar.TrimEnd(","c)
                 sw.WriteLine(DelimChar)
             Next
-            sw.Close()
+            Finally
+                sw.Close()
+            End Try
         End If
 
     End Sub
