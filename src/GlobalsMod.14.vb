@@ -177,9 +177,10 @@ Partial Module GlobalsMod
             FilePut(FileNumber:=12, Value:=PT.ShutDownIfMaxVCExceeded(A))
             FilePut(FileNumber:=12, Value:=PT.MaxVC(A))
 
-            ' Writes 101 slots (0 to 100), each holding the same global address string. The reader
+            ' Writes 101 slots (0 to 100), each holding the block's own reporting address. The reader
             ' loads them into ReportingAddresses(A, 0..100).
             For i = 0 To 100
+                EMailAddressStr255.Value = ReportingAddresses(A, i)
                 FilePut(FileNumber:=12, Value:=EMailAddressStr255.Value, RecordNumber:=-1, StringIsFixedLength:=False)
             Next i
 
