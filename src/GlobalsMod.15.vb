@@ -36,6 +36,7 @@ Partial Module GlobalsMod
             If PlaySSPSignal(ChNumb) Then
                 VLevel = PT.SSPVoltage(PT.Block(ChNumb))
                 CurCF = PT.MTCF(PT.Block(ChNumb))
+                If VLevel = 0 Then VLevel = 0.000001
             Else
                 VLevel = PT.Voltage(ChNumb)
                 CurCF = PT.CrestFactorDB(ChNumb)
@@ -51,7 +52,7 @@ Partial Module GlobalsMod
                     End If
                 End If
                 ' Log10(0) would be -Infinity and make CInt throw, so a zero voltage becomes a
-                ' tiny positive one. The SSP branch gets no such guard.
+                ' tiny positive one. The SSP branch guards its voltage the same way.
                 If VLevel = 0 Then VLevel = 0.000001
                 If CurCF = 0 Then CurCF = 0.000001
             End If
@@ -129,7 +130,7 @@ Partial Module GlobalsMod
     ''' </summary>
     Public Function UpperVoltageLimit(ByVal ChNumb As Short) As Single
         Try
-            UpperVoltageLimit = (PT.FinalPwr(ChNumb) * PT.NomImp(ChNumb)) ^ 0.5
+            UpperVoltageLimit = (PT.FinalPwr(PT.Block(ChNumb)) * PT.NomImp(PT.Block(ChNumb))) ^ 0.5
         Catch
             LogError("Error in UpperVoltageLimit" & ErrorToString, True, ChNumb + 1, PT.Block(ChNumb))
         End Try
