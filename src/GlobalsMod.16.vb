@@ -247,21 +247,28 @@ Partial Module GlobalsMod
             fout.Write(NumberBytesWave * 4) 'size of the data.
 
             ' The rounding only applies when the two lengths differ and either signal name
-            ' contains "MT", and it comes after the data size has been written.
+            ' contains "MT"; the RIFF and data sizes are rewritten below once the count is final.
             If Len1 <> Len2 And (fWriteBin = True Or fWriteBin2 = True) Then
                 If Len1 < Len2 Then
-                    ' CInt rounds log2 to the nearest integer, so the count can move up or down.
-                    ' Example: 3000 samples gives log2 of about 11.55, so 4096.
+                    ' log2 is rounded up, so the longer signal is never cut short. Example: 3000
+                    ' samples gives log2 of about 11.55, so 4096, and 2500 also gives 4096.
                     If CInt(Math.Log(Len2) / Math.Log(2)) <> Math.Log(Len2) / Math.Log(2) Then
-                        NumberBytesWave = 2 ^ CInt(Math.Log(Len2) / Math.Log(2)) 'force it to be a power of 2.
+                        NumberBytesWave = 2 ^ Math.Ceiling(Math.Log(Len2) / Math.Log(2)) 'force it to be a power of 2.
                     End If
                 Else
                     If CInt(Math.Log(Len1) / Math.Log(2)) <> Math.Log(Len1) / Math.Log(2) Then
-                        NumberBytesWave = 2 ^ CInt(Math.Log(Len1) / Math.Log(2)) 'force it to be a power of 2.
+                        NumberBytesWave = 2 ^ Math.Ceiling(Math.Log(Len1) / Math.Log(2)) 'force it to be a power of 2.
                     End If
                 End If
             End If
 
+
+            SignalLength = NumberBytesWave * 4 + 36
+            fout.Seek(4, SeekOrigin.Begin)
+            fout.Write(SignalLength)
+            fout.Seek(40, SeekOrigin.Begin)
+            fout.Write(NumberBytesWave * 4) 'size of the data.
+            fout.Seek(0, SeekOrigin.End)
 
             'Write sample level to file.
             s16PF = 0
@@ -283,6 +290,7 @@ Partial Module GlobalsMod
                 For i = 0 To NumberBytesWave - 1
                     fout.Write(CShort(fin.ReadInt16))
                     fout.Write(s16PF)
+                    If (i + 1) Mod Len1 = 0 Then fin.BaseStream.Position = 44
                 Next
 
 
@@ -291,6 +299,7 @@ Partial Module GlobalsMod
                 For i = 0 To NumberBytesWave - 1
                     fout.Write(s16PF)
                     fout.Write(CShort(fin2.ReadInt16))
+                    If (i + 1) Mod Len2 = 0 Then fin2.BaseStream.Position = 44
                 Next
 
             ElseIf PFExists = True And PF2Exists = True And StereoSameSignal = True Then
@@ -379,12 +388,12 @@ Partial Module GlobalsMod
 
 
                     PToneFile = DataStoreRoot & "\PTest Signals\Ch" & Str(chn + 2) & "_PT.wav" 'make sure its the right sampling freq.
-                    pilttw = PT2.PilotToneFreq(PT.Block(chn))
+                    pilttw = PT2.PilotToneFreq(PT.Block(chn + 1))
                     PT1BWHz = 441000 / pilttw
 
                     ReDim PTone(CInt(PT1BWHz * 2))  'Must be even.
 
-                    pilttamp = PT2.PilotToneVoltage(PT.Block(chn)) * 10 ^ (PTAmp1VLeveldB(chn) / 20) * 32766
+                    pilttamp = 1.414 * PT2.PilotToneVoltage(PT.Block(chn + 1)) * 10 ^ (PTAmp1VLeveldB(chn + 1) / 20) * 32766
 
                     ' The right-channel tone goes into odd indices with even indices left at zero.
                     For i = 0 To 2 * PT1BWHz - 1 Step 2
