@@ -630,7 +630,7 @@ Partial Module GlobalsMod
             'do evens then odds.
             Dim DoLeft As Boolean
             ' The left channel of a pair is always the even one. An odd chn is moved down to it
-            ' here and put back once the pair file is written.
+            ' here and stays there for the rest of this routine.
             If chn Mod 2 = 0 Then
                 DoLeft = True
             Else
@@ -679,16 +679,16 @@ Partial Module GlobalsMod
             ' fill it.
             If SetLeftSamples <= SetRightSamples Then TotPoints = SetRightSamples
             ' When lengths differ and either side is an MT signal, TotPoints becomes 2 to the
-            ' rounded log2 of the longer length. CInt rounds to nearest, so 50000 samples gives
-            ' 65536, but 40000 gives 32768, which cuts the longer signal short.
+            ' log2 of the longer length rounded up, so 50000 samples gives 65536 and 40000 also
+            ' gives 65536, which never cuts the longer signal short.
             If SetLeftSamples <> SetRightSamples And (ML Or SR) Then
                 If SetLeftSamples < SetRightSamples Then
                     If CInt(Math.Log(SetRightSamples) / Math.Log(2)) <> Math.Log(SetRightSamples) / Math.Log(2) Then
-                        TotPoints = 2 ^ CInt(Math.Log(SetRightSamples) / Math.Log(2))
+                        TotPoints = 2 ^ Math.Ceiling(Math.Log(SetRightSamples) / Math.Log(2))
                     End If
                 Else
                     If CInt(Math.Log(SetLeftSamples) / Math.Log(2)) <> Math.Log(SetLeftSamples) / Math.Log(2) Then
-                        TotPoints = 2 ^ CInt(Math.Log(SetLeftSamples) / Math.Log(2))
+                        TotPoints = 2 ^ Math.Ceiling(Math.Log(SetLeftSamples) / Math.Log(2))
                     End If
                 End If
             End If
@@ -723,9 +723,8 @@ Partial Module GlobalsMod
 
             PTBlock.Text = "LifeTest - Block Setup"
 
-            ' chn is back to the caller's value here, so the pilot steps below use that channel
+            ' chn is the left channel of the pair here, so the pilot steps below use that channel
             ' and the next one.
-            If DoLeft = False Then chn = chn + 1
 
             'Add pilot tone here
 
@@ -751,7 +750,7 @@ Partial Module GlobalsMod
                     Dim i As Integer
                     ' Left uses the even slots of each frame and right the odd slots. The other
                     ' slot is held at 0, so the tone plays on one side only.
-                    If DoLeft = True Then
+                    If chn Mod 2 = 0 Then
                         For i = 1 To 2 * SamplesPerPeriod Step 2
                             SetPT(i) = 0
                             SetPT(i - 1) = PTamp * Math.Sin(i / SamplesPerPeriod * Math.PI * (20 / 2))
@@ -777,10 +776,8 @@ Partial Module GlobalsMod
                     SamplesPerPeriod = 441000 / PTFreq
                     Dim SetPT(CInt(SamplesPerPeriod * 2)) As Short
                     Dim PTamp As Single
-                    ' This side scales by the pilot voltage divided by PT.Voltage(chn) rather than
-                    ' by the dB formula above. For example, 1 V against 10 V gives about 3277. A
-                    ' zero voltage gives an infinite value, which overflows into the Catch.
-                    PTamp = (PT2.PilotToneVoltage(PT.Block(chn + 1)) / PT.Voltage(chn)) * 32766
+                    ' This side uses the same dB formula as above, with this channel's own values.
+                    PTamp = 1.414 * PT2.PilotToneVoltage(PT.Block(chn + 1)) * 10 ^ (PTAmp1VLeveldB(chn + 1) / 20) * 32766
                     Dim i As Integer
                     ' This loop starts at 0, so the sine argument uses even indices. The first
                     ' frame starts at sin(0).
