@@ -89,6 +89,7 @@ Partial Module GlobalsMod
             bytes = readBin.ReadBytes(A * 2)
 
             If chn = 0 Then Buffer.BlockCopy(bytes, 0, Ch0SampBuff, 0, A * 2)
+            If chn = 1 Then Buffer.BlockCopy(bytes, 0, Ch1SampBuff, 0, A * 2)
             If chn = 2 Then Buffer.BlockCopy(bytes, 0, Ch2SampBuff, 0, A * 2)
             If chn = 3 Then Buffer.BlockCopy(bytes, 0, Ch3SampBuff, 0, A * 2)
             If chn = 4 Then Buffer.BlockCopy(bytes, 0, Ch4SampBuff, 0, A * 2)
@@ -158,7 +159,7 @@ Partial Module GlobalsMod
             LongFileInfo.SampNumbToStartWithForNextWaveChunk(chn) = (LongFileInfo.SampNumbToStartWithForNextWaveChunk(chn) + LongFileInfo.SamplesPerWriteChunk) Mod C
 
             If PT.TimerPointNum(chn) = 0 Then
-                WriteWaveFile(LongFileInfo.SamplesPerWriteChunk * 3, 2, Ch0SampBuff, DataStoreRoot & "\PTest Signals\InitBuf" & chn.ToString & ".wav")
+                WriteWaveFile(LongFileInfo.SamplesPerWriteChunk * 3, 2, New Object() {Ch0SampBuff, Ch1SampBuff, Ch2SampBuff, Ch3SampBuff, Ch4SampBuff, Ch5SampBuff, Ch6SampBuff, Ch7SampBuff, Ch8SampBuff, Ch9SampBuff, Ch10SampBuff, Ch11SampBuff, Ch12SampBuff, Ch13SampBuff, Ch14SampBuff, Ch15SampBuff, Ch16SampBuff, Ch17SampBuff, Ch18SampBuff, Ch19SampBuff, Ch20SampBuff, Ch21SampBuff, Ch22SampBuff, Ch23SampBuff}(chn), DataStoreRoot & "\PTest Signals\InitBuf" & chn.ToString & ".wav")
             End If
 
         Catch
@@ -166,6 +167,9 @@ Partial Module GlobalsMod
             ' told, and the buffer keeps whatever it already held.
             Debug.Print(ErrorToString())
 
+        Finally
+            If readBin IsNot Nothing Then readBin.Close()
+            If readFile IsNot Nothing Then readFile.Close()
         End Try
 
 
