@@ -64,8 +64,8 @@ Partial Module GlobalsMod
         If NoUSB Then Exit Sub
 
 		' The wait is on the capture buffer of NextCh(chn), not of chn itself.
-		If Not Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))).Disposed Then
-			If Not (Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))) Is Nothing) Then
+		If Not (Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))) Is Nothing) Then
+			If Not Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(SCChan(NextCh(chn)))).Disposed Then
 GetCapNotify:
 				' Timer is truncated to whole seconds here, so the 5 s limit is only approximate.
 				Dim capStart As Long = DateAndTime.Timer
@@ -364,12 +364,13 @@ GetCapNotify:
 		SampRate = AxisInfo.SampRate / (PT.MTRecLength(blk))
 		Try
 			ReDim Preserve MTFreqResp(maxchannels - 1, 21000 / SampRate)
-			Dim br As New IO.BinaryReader(System.IO.File.Open(DataStoreRoot & "\MT\" & "Blk" & blk.ToString & "-MTFR.bin", IO.FileMode.Open))
+			Using br As New IO.BinaryReader(System.IO.File.Open(DataStoreRoot & "\MT\" & "Blk" & blk.ToString & "-MTFR.bin", IO.FileMode.Open))
 			For i = 0 / SampRate To 21000 / SampRate
 				MTFreqResp(blk, i) = br.ReadDouble
 			Next
-			br.Close()
+			End Using
 		Catch
+			MsgBox(ErrorToString)
 			FileClose()
 			Exit Sub
 		End Try
