@@ -372,10 +372,11 @@ Partial Module GlobalsMod
             BtyesPerSec = AxisInfo.SampRate * Channels * 2
             WaveHeader4.Value = "data"
 
+            If System.IO.File.Exists(WaveName) Then System.IO.File.Delete(WaveName)
             FileOpen(8, WaveName, OpenMode.Binary)
-            ' This size value is the data bytes plus 44. For 1000 samples it is 2044, and the data
+            ' This size value is the data bytes plus 36. For 1000 samples it is 2036, and the data
             ' chunk size written later becomes 2000.
-            WaveHeader5 = TotSamples * 2 + 44
+            WaveHeader5 = TotSamples * 2 + 36
             ' The FilePut order below defines the byte layout. Integer fields take 4 bytes and
             ' Short fields 2, matching the header list above, so no call may be reordered or
             ' change type. Position 1 starts writing at the first byte of the file.
@@ -391,7 +392,7 @@ Partial Module GlobalsMod
             FilePut(8, BlockAlign)
             FilePut(8, BitsPerSample)  '+2
             FilePut(8, WaveHeader4.Value)
-            FilePut(8, WaveHeader5 - 44)
+            FilePut(8, WaveHeader5 - 36)
             ' The header sizes come from TotSamples but the whole SampleArray is written, so the
             ' array must hold exactly TotSamples elements or the header disagrees with the data.
             FilePut(8, SampleArray)

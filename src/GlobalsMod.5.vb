@@ -94,10 +94,11 @@ Partial Module GlobalsMod
         datachunkname.Value = "data"
 
         Try
+            If System.IO.File.Exists(WaveName) Then System.IO.File.Delete(WaveName)
             FileOpen(8, WaveName, OpenMode.Binary)
-            ' Includes the 44 header bytes. The data size written below is this value minus 44, so
-            ' 44100 mono samples give 88244 and 88200.
-            ChunkSize = nChannels * SamplesEachChannel * 2 + 44
+            ' The data bytes plus 36. The data size written below is this value minus 36, so
+            ' 44100 mono samples give 88236 and 88200.
+            ChunkSize = nChannels * SamplesEachChannel * 2 + 36
             FilePut(8, chunkname.Value, 1, False)
             FilePut(8, ChunkSize)
             FilePut(8, waveNamed.Value, , False)
@@ -111,7 +112,7 @@ Partial Module GlobalsMod
             FilePut(8, BlockAlign)
             FilePut(8, BitsPerSample)
             FilePut(8, datachunkname.Value, , False)
-            FilePut(8, ChunkSize - 44)
+            FilePut(8, ChunkSize - 36)
             ' The whole array is written, so its length must equal SamplesEachChannel times
             ' nChannels for the header sizes to match.
             FilePut(8, SampleArray)
