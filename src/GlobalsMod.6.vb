@@ -20,9 +20,11 @@ Partial Module GlobalsMod
 
             If My.Computer.FileSystem.FileExists(DataStoreRoot & "\PTSetup\PTSetup.bin") Then
                 Dim FilesAreDifferent As Boolean = False
-                ' The primary file is kept only if it matches the backup byte for byte. Any
+                ' When a backup exists, the primary file is kept only if it matches the backup byte for byte. Any
                 ' difference in length or content replaces it with the backup.
-                If My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetup.bin").Length = My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetupBackUp.bin").Length Then
+                If Not My.Computer.FileSystem.FileExists(DataStoreRoot & "\PTSetup\PTSetupBackUp.bin") Then
+                    ' No backup to compare with, so the primary file is used as it is.
+                ElseIf My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetup.bin").Length = My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetupBackUp.bin").Length Then
                     Dim OrigArray(My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetup.bin").Length) As Byte
                     OrigArray = My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetup.bin")
                     Dim BackupArray(My.Computer.FileSystem.ReadAllBytes(DataStoreRoot & "\PTSetup\PTSetupBackUp.bin").Length) As Byte
