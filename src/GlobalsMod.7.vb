@@ -22,7 +22,9 @@ Partial Module GlobalsMod
         Try
             ' Read Logged Data for Counts
             For Ch = 0 To maxchannels - 1
+                Try
                 g = 0
+                f = 0
                 If PT.Block(Ch) = BlockNum And Not IsNothing(PT.BlockName(BlockNum)) Then
                     FileStr = PT.BlockName(BlockNum).Trim & "_" & Ch.ToString
                     If (My.Computer.FileSystem.FileExists(DataStoreRoot & "\PT Logfiles\" & FileStr & ".log") = False) Then
@@ -59,7 +61,7 @@ Partial Module GlobalsMod
                         ' A file shorter than its header count ends up here. Points read before
                         ' the failure stay in XData and YData.
                         Debug.Print("ReadPTError" & ErrorToString)
-                        PT.TimerPointNum(Ch) -= 1
+                        PT.TimerPointNum(Ch) = Math.Max(f - 1, 0)
                     Finally
                         s.Close()
                     End Try
@@ -70,6 +72,9 @@ Partial Module GlobalsMod
                     ' channel.
                     If f > 1 Then YData(AX, Ch, f - 1) = 0.0! : If f > 2 Then YData(AX, Ch, f - 2) = 0.0!
                 End If
+                Catch
+                    LogError("ReadPTLogFile " & ErrorToString, False, Ch, BlockNum)
+                End Try
 ExitCh:
             Next Ch
             If WriteDCFailInfo Then WriteDutyCycleFailDebug("Successful I Read in ReadPTLogFile", False, 99)
@@ -98,12 +103,13 @@ ExitCh:
                             End If
                             If PT.TimerPointNum(Ch) > UBound(XData, 3) - 1 Then
                                 ReDim Preserve XData(2, maxchannels - 1, PT.TimerPointNum(Ch) + 100)
+                                ReDim Preserve YData(2, maxchannels - 1, PT.TimerPointNum(Ch) + 100)
                             End If
                             For f = 0 To PT.TimerPointNum(Ch)
                                 VData(Ch, f) = s.ReadSingle
                             Next
                         Catch
-                            PT.TimerPointNum(Ch) -= 1
+                            PT.TimerPointNum(Ch) = Math.Max(f - 1, 0)
                         Finally
                             s.Close()
                         End Try
@@ -125,6 +131,7 @@ ExitV:
             If WriteDCFailInfo Then WriteDutyCycleFailDebug("Successful V Read in ReadPTLogFile", False, 99)
             If PT.TroubleShooting Then FileClose(38)
         Catch
+            If PT.TroubleShooting Then FileClose(38)
             PT.TimerPointNum(Ch) -= 1
         End Try
         If WriteDCFailInfo Then FileClose(38)
