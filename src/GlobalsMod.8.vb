@@ -195,7 +195,7 @@ Partial Module GlobalsMod
         Dim I As Integer
         Dim k As Integer
         Dim PtFileName As String
-        Dim vp As Short
+        Dim vp As Short = chn
         Dim vpl As Short
         Dim plf As System.IO.BinaryWriter
         Dim vplf As System.IO.BinaryWriter
@@ -206,7 +206,7 @@ Partial Module GlobalsMod
         If ViewingArchiveData Then Exit Sub
         Do
             Try
-                If XData(0, chn, PT.TimerPointNum(chn)) = -9999 Or YData(0, chn, PT.TimerPointNum(chn)) = -999 Then Exit Sub
+                If XData(0, chn, PT.TimerPointNum(chn)) = -9999 Or YData(0, chn, PT.TimerPointNum(chn)) = -9999 Then Exit Sub
 
 
                 If Not My.Computer.FileSystem.DirectoryExists(DataStoreRoot & "\PT Logfiles") Then
@@ -303,6 +303,8 @@ Partial Module GlobalsMod
             Catch
 
                 WriteDutyCycleFailDebug("Error Catch in WritePTLogFile Tries = " & vpl.ToString, False, chn)
+                If plf IsNot Nothing Then plf.Close()
+                If vplf IsNot Nothing Then vplf.Close()
                 ' FileClose with no arguments closes every file opened with FileOpen, including
                 ' file number 1 used by the settings routines, before the retry.
                 If ErrorToString.Contains("process cannot access the file") Or ErrorToString.Contains("is being used by another process") Then
