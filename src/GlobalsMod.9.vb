@@ -206,11 +206,13 @@ Partial Module GlobalsMod
                 FileGet(12, PT.TestStartTime(i))
                 LogNameStr.Value = PT.LogName(PT.Block(i))
                 FileGetObject(12, LogNameStr.Value)
+                PT.LogName(PT.Block(i)) = LogNameStr.Value.Trim
 
                 FileGet(12, PT.BlockMaxTimerPoint(PT.Block(i)))
                 FileGet(12, PT.TimerPointNum(i))
                 SpkrIDD.Value = PT.SpkrID(i)
                 FileGet(12, SpkrIDD.Value)
+                PT.SpkrID(i) = SpkrIDD.Value.Trim
                 FileGet(12, PT.StartYear(i))
                 FileGet(12, PT.Voltage(i))
                 FileGet(12, PT.CrestFactorDB(i))
@@ -225,8 +227,15 @@ Partial Module GlobalsMod
                 FileGet(12, PT.NextPowerLevelChangeInMinutes(i))
                 cmt.Value = PT.Comment(i)
                 FileGetObject(12, cmt.Value)
+                PT.Comment(i) = cmt.Value.Trim
                 PTMainForm.RedimDataXYArrays(i)
-                If PT.LogVoltage(PT.Block(0)) Then ReDim VData(maxchannels - 1, PT.TimerPointNum(i))
+                If PT.LogVoltage(PT.Block(0)) Then
+                    If VData Is Nothing OrElse VData.GetUpperBound(0) <> maxchannels - 1 Then
+                        ReDim VData(maxchannels - 1, PT.TimerPointNum(i))
+                    ElseIf VData.GetUpperBound(1) < PT.TimerPointNum(i) Then
+                        ReDim Preserve VData(maxchannels - 1, PT.TimerPointNum(i))
+                    End If
+                End If
                 If PT.TimerPointNum(i) > 0 Then
                     For TT = 0 To PT.TimerPointNum(i)
                         FileGet(12, XData(0, i, TT))
