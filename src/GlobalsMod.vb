@@ -20,7 +20,7 @@ Partial Module GlobalsMod
     ''' learns the length from NumSamples alone. Every buffer handed in this way must hold at least
     ''' NumSamples values, or the native code reads or writes past its end.
     ''' </summary>
-    Public Declare Sub FFTDouble Lib "\FFT.dll" Alias "fft_double" (ByVal NumSamples As Integer, ByVal InverseTransform As Boolean, ByRef RealIn As Double, ByRef ImagIn As Double, ByRef RealOut As Double, ByRef ImagOut As Double)
+    Public Declare Sub FFTDouble Lib "FFT.dll" Alias "fft_double" (ByVal NumSamples As Integer, ByVal InverseTransform As Boolean, ByRef RealIn As Double, ByRef ImagIn As Double, ByRef RealOut As Double, ByRef ImagOut As Double)
     ''' <summary>
     ''' Same call shape as FFTDouble but on 4-byte Single values. A Double buffer passed here would
     ''' be read with the wrong element size.
