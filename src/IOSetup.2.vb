@@ -184,22 +184,25 @@ Partial Friend Class IOSetup
 				MinImp(Index).Text = Format(MinImpedance(Index * 2), "0.00")
 				MaxCurrent(Index).Text = Format(MaxCurr(Index * 2), "0.00")
 				MaxVolts(Index).Text = Format(MaxVoltage(Index * 2), "0.00")
-				' A limit of zero or less is replaced by a default and stored for the even channel
+				' A limit of zero or less is replaced by a default and stored for both channels
 				' of the pair. The single message after the loop reports this.
 				If CDbl(MinImp(Index).Text) <= 0 Then
 					ImpError = True
 					MinImp(Index).Text = "4"
 					MinImpedance(Index * 2) = 4
+					MinImpedance(Index * 2 + 1) = 4
 				End If
 				If CDbl(MaxCurrent(Index).Text) <= 0 Then
 					ImpError = True
 					MaxCurrent(Index).Text = "10"
 					MaxCurr(Index * 2) = 10
+					MaxCurr(Index * 2 + 1) = 10
 				End If
 				If CDbl(MaxVolts(Index).Text) <= 0 Then
 					ImpError = True
 					MaxVolts(Index).Text = "50"
 					MaxVoltage(Index * 2) = 50
+					MaxVoltage(Index * 2 + 1) = 50
 				End If
 				Combo1(Index).Visible = True
 				MinImp(Index).Visible = True
@@ -260,6 +263,7 @@ Partial Friend Class IOSetup
 
 PhoenixLoadvalserr:
 
+		LoadingIOSetup = False
 		FileClose()
 	End Sub
 
