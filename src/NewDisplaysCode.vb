@@ -103,7 +103,7 @@ Public Class frmUsersManual
                     ' path hides it.
                     frmMyOKBox.Label1.Text = ("User Manual Not Found.")
                     frmMyOKBox.Show()
-                    frmMyMsgBox.BringToFront()
+                    frmMyOKBox.BringToFront()
                 End If
             Else
                 If My.Computer.FileSystem.FileExists(DataStoreRoot & "\Users Manual\LifeTest Operating Manual.pdf") Then
@@ -112,7 +112,7 @@ Public Class frmUsersManual
                 Else
                     frmMyOKBox.Label1.Text = ("User Manual Not Found.")
                     frmMyOKBox.Show()
-                    frmMyMsgBox.BringToFront()
+                    frmMyOKBox.BringToFront()
                 End If
             End If
         Catch
@@ -120,7 +120,7 @@ Public Class frmUsersManual
             ' Err when this Catch block is entered.
             frmMyOKBox.Label1.Text = ("Unable to open User Manual.  Error = " + ErrorToString.ToString)
             frmMyOKBox.Show()
-            frmMyMsgBox.BringToFront()
+            frmMyOKBox.BringToFront()
             Me.Text = "Unable to open User Manual"
             ' The window is hidden, not closed, so it stays loaded and the message box is the only
             ' thing the operator sees.
