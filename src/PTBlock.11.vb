@@ -350,6 +350,7 @@ Partial Friend Class PTBlock
 
         Catch
             FileClose(8)
+            Call LogError("Error PrepareMTForSSPMeasOld Error = " & ErrorToString(), True, 0, 0)
             Exit Sub
 
         End Try
@@ -445,6 +446,7 @@ Partial Friend Class PTBlock
 
         Catch
             FileClose(8)
+            Call LogError("Error PrepareMTForSSPMeas Error = " & ErrorToString(), True, 0, 0)
             Exit Sub
 
         End Try
