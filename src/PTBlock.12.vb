@@ -176,7 +176,7 @@ Partial Class PTBlock
 			My.Computer.FileSystem.CreateDirectory(DataStoreRoot & "\" & "MT\")
 		End If
 
-		bw1 = New BinaryWriter(File.Open(DataStoreRoot & "\" & "MT\" & "Blk" & blk.ToString & "-" & "MTFR" & ".bin", FileMode.OpenOrCreate))
+		bw1 = New BinaryWriter(File.Open(DataStoreRoot & "\" & "MT\" & "Blk" & blk.ToString & "-" & "MTFR" & ".bin", FileMode.Create))
 
 		' Bins 0 to 21 kHz are written. CompHigh must stay below Maxbin, so SampRate must exceed
 		' 21 kHz.
