@@ -313,7 +313,7 @@ Partial Friend Class PTBlock
 
         For Index = 0 To 23
 
-            If Index > maxchannels Then
+            If Index >= maxchannels Then
                 ' Str puts a leading space before positive numbers, so Index 0 with BaseChannel 8
                 ' gives "Ch 9".
                 SetCheckText(Index, "Ch" & Str(Index + 1 + BaseChannel))
