@@ -114,7 +114,7 @@ Partial Class PTBlock
         End If
 
         ' Email and remote addresses share one grid, so this row limit covers both kinds.
-        If DataGridView1.RowCount > 11 Then
+        If DataGridView1.RowCount > 10 Then
             MsgBox("Only a total of 10 email or remote addresses can be used.")
             Exit Sub
         End If
@@ -143,7 +143,7 @@ Partial Class PTBlock
 
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddRemoteAddress.Click
 
-        If DataGridView1.RowCount > 11 Then
+        If DataGridView1.RowCount > 10 Then
             MsgBox("Only a total of 10 email or remote addresses can be used.")
             Exit Sub
         End If
@@ -173,6 +173,7 @@ Partial Class PTBlock
 
     Private Sub _Units_0_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _Units_0.Click
         PTMainForm.SSTab2.SelectedIndex = 0
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
         Dim s As String
         ' The button cycles minutes to hours and hours to minutes. A block shown in seconds goes
         ' to minutes and never comes back to seconds.
@@ -300,6 +301,7 @@ Partial Class PTBlock
     End Sub
     Private Sub _Units_1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _Units_1.Click
         Dim Y As Object
+        If cmbBlockName.SelectedIndex = -1 Then Exit Sub
         If _Units_1.Text = "Vrms" Then
             _Units_1.Text = "Watts"
             If Val(NomImp.Text) <> 0 Then
