@@ -207,13 +207,13 @@ Partial Friend Class PTBlock
             frmMyOKBox.Label1.Text = "High Freq Must Be < 21000"
             frmMyOKBox.Show()
             frmMyOKBox.BringToFront()
-        ElseIf Val(txtMTFreqHigh.Text) < 0 Then
+        Else
+            If Val(txtMTFreqHigh.Text) < 0 Then
 
             frmMyOKBox.Label1.Text = "High Freq is zero. Only a single point Impedance near Low Freq will be measured."
             frmMyOKBox.Show()
             frmMyOKBox.BringToFront()
-        Else
-            If Val(txtMTHiResFreqHigh.Text) > Val(txtMTFreqHigh.Text) Then
+            ElseIf Val(txtMTHiResFreqHigh.Text) > Val(txtMTFreqHigh.Text) Then
                 frmMyOKBox.Label1.Text = "High resolution range above overall frequency range upper limit will be ignored."
                 frmMyOKBox.Show()
                 frmMyOKBox.BringToFront()
@@ -272,6 +272,7 @@ Partial Friend Class PTBlock
         SBUChnl = InputBox("Enter the channel to halt testing for ")
         ' Val returns 0 for text that does not start with a number, including the empty string
         ' that InputBox returns on Cancel. The Double result is narrowed into a Short here.
+        If Math.Abs(Val(SBUChnl)) >= Short.MaxValue Then MsgBox("Invalid Channel # " & SBUChnl & ". No Action Taken.") : Exit Sub
         SBUchnlnum = Val(SBUChnl)
         ' Valid input runs from BaseChannel + 1 to BaseChannel + 24 and maps to PT index 0 to 23.
         ' For example, with BaseChannel = 0, entering 5 changes PT.ChStatus(4). A channel that is
@@ -336,7 +337,7 @@ EndSttmnt:
     Private Sub Button5_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button5.Click
         frmMyOKBox.Label1.Text = "To calculate and plot the Voice Coil Temperature, check the box and fill in the text boxes on this screen.  The data can be plotted plotted by selecting it in the plot setup window drop down box for either the Right Vertical Axis 1 or the Right Vertical Axis 2." & vbCrLf & vbCrLf & " The VC Temp can be calculated from Re taken from the SSP model that is setup on the SSPMon tab, or from the Reference Impedance (RefImp) measured using a pilot tone as setup on the ImpMon tab.  At least one of these functions must be setup in order to plot the VC Temp.  If 'Use The First Reading for R0' is checked, the R0 text box is ignored and Re or RefImp measured u"
 
-        frmMyMsgBox.Label1.Height = frmMyOKBox.Label1.Height * 1.5
+        frmMyOKBox.Label1.Height = frmMyOKBox.Label1.Height * 1.5
         frmMyOKBox.Show()
     End Sub
 
@@ -488,8 +489,13 @@ EndSttmnt:
             For i = 0 To SignalList.Items.Count - 1
                 ReadingOrChangingBlock = True
                 WriteLine(14, SignalList.Items(i))
+                ReadingOrChangingBlock = False
             Next
         Catch
+            ReadingOrChangingBlock = False
+            FileClose(14)
+            MsgBox("Error writing signal list. The list was not saved.")
+            Exit Sub
         End Try
 
         FileClose(14)
@@ -535,6 +541,8 @@ EndSttmnt:
             Loop
         Catch
             Debug.Print("Error reading signal list")
+            ReadingOrChangingBlock = False
+            MsgBox("Error reading signal list. The list may be incomplete.")
         End Try
 
         FileClose(14)
