@@ -27,9 +27,9 @@ Partial Friend Class PTBlock
             SkipBlockName = True
             FindStr = cmbBlockName.Text
             cmbBlockName.Items.Add((FindStr))
-            ' Selection moves to item 0, and item 0's string is replaced by the typed text. The
-            ' name check below therefore compares against, and may write to, PT.BlockName(0).
-            cmbBlockName.SelectedIndex = 0
+            ' Selection moves to the new item, and its string is set to the typed text. The name
+            ' check below therefore compares against, and may write to, that item's PT.BlockName.
+            cmbBlockName.SelectedIndex = cmbBlockName.Items.Count - 1
             VB6.SetItemString(cmbBlockName, cmbBlockName.SelectedIndex, FindStr)
             SkipBlockName = False
         End If
@@ -340,9 +340,9 @@ SetChosenCheck1:
         ' cmdDelBlock is only ever enabled here, never disabled. btnManualKill is enabled or
         ' disabled on each matching entry, so the last match in the loop decides it. With no
         ' match, neither button changes.
-        For i = 0 To PT.TotBlocks - 1 Step 1
+        For i = 0 To maxchannels - 1 Step 1
             If cmbBlockName.SelectedIndex = PT.Block(i) Then
-                If NoChannelsActive(i) = True Then 'All AREs not used?
+                If NoChannelsActive(cmbBlockName.SelectedIndex) = True Then 'All AREs not used?
                     cmdDelBlock.Enabled = True
                     btnManualKill.Enabled = False
                 Else
