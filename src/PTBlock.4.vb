@@ -42,6 +42,7 @@ Partial Class PTBlock
             ' the cycle count, so the name needs at least four dash-separated fields. Split
             ' replaces the whole array, so the declared size of X does not limit this.
             X = cmbTestSignal.Text.Split("-"c)
+            If UBound(X) >= 3 Then
             PT.TBCycles(Me.cmbBlockName.SelectedIndex) = Val(X(3))
             PT.TBFreq(Me.cmbBlockName.SelectedIndex) = Val(X(2))
             ' Burst length in samples is cycles divided by frequency times sample rate. Val gives
@@ -52,6 +53,7 @@ Partial Class PTBlock
             ' floor 8, plus 1, so 512. A length that is already a power of two is doubled: 512
             ' becomes 1024.
             PT.TBBurstSamples(Me.cmbBlockName.SelectedIndex) = (2.0 ^ (Math.Floor(Math.Log(PT.TBBurstSamples(Me.cmbBlockName.SelectedIndex)) / Math.Log(2)) + 1))
+            End If
 
             ' A crest factor of 0 marks a failed signal check. In that case the block and channel
             ' values keep their previous contents.
@@ -266,8 +268,10 @@ Partial Class PTBlock
             chkUseFirstImpReadingForVCCalc.Enabled = True
 
             ComboBox2.Enabled = True
-            ' A block must be selected here, because index -1 is outside the per-block array.
-            PT.MeasureVCTemp(Me.cmbBlockName.SelectedIndex) = chkCalcVCTemp.Checked
+            ' Stored only when a block is selected, because index -1 is outside the per-block array.
+            If Me.cmbBlockName.SelectedIndex >= 0 Then
+                PT.MeasureVCTemp(Me.cmbBlockName.SelectedIndex) = chkCalcVCTemp.Checked
+            End If
 
         End If
     End Sub
