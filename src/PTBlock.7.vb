@@ -39,6 +39,9 @@ Partial Friend Class PTBlock
 			My.Computer.FileSystem.CreateDirectory(DataStoreRoot & "\" & "Archived Data")
 		End If
 		Try
+			If My.Computer.FileSystem.FileExists(DataStoreRoot & "\" & "Archived Data" & "\" & PT.BlockName(cmbBlockName.SelectedIndex).Trim & ".arc") Then
+				My.Computer.FileSystem.DeleteFile(DataStoreRoot & "\" & "Archived Data" & "\" & PT.BlockName(cmbBlockName.SelectedIndex).Trim & ".arc")
+			End If
 			FileOpen(12, DataStoreRoot & "\" & "Archived Data" & "\" & PT.BlockName(cmbBlockName.SelectedIndex).Trim & ".arc", OpenMode.Binary)
 			intBlockNum = cmbBlockName.SelectedIndex
 			FilePut(12, dwFileVersionDate)
