@@ -138,7 +138,7 @@ Partial Friend Class PTBlock
 							End If
 
 						SetIDText(i, "")
-						PT.Block(i) = 0
+						PT.Block(i) = maxchannels
 						PT.Comment(i) = ""
 						PT.SSPLastDataRedTime(i) = 0
 						PT.SSPPntNumber(i) = 0
@@ -162,6 +162,8 @@ Partial Friend Class PTBlock
 					frmPTMeter.Show()
 					BringToFront()
 				End If
+				SkipCheck = False
+				Me.Text = "LifeTest Block Setup"
 			Else
 
 				For i = 0 To maxchannels - 1
@@ -233,7 +235,6 @@ Partial Friend Class PTBlock
 					PT.CurrentAdjustMins(j) = PT.CurrentAdjustMins(j + 1)
 					PT.AutoAdjCurrMon(j) = PT.AutoAdjCurrMon(j + 1)
 					PT.CurrentPowerLevel(j) = PT.CurrentPowerLevel(j + 1)
-					PT.Comment(j) = PT.Comment(j + 1)
 					PT.CustName(j) = PT.CustName(j + 1)
 					PT.DutyOff(j) = PT.DutyOff(j + 1)
 					PT.DutyOn(j) = PT.DutyOn(j + 1)
@@ -243,9 +244,6 @@ Partial Friend Class PTBlock
 					PT.FollowDutyCycle(j) = PT.FollowDutyCycle(j + 1)
 					PT.BlkHighCurrentLimit(j) = PT.BlkHighCurrentLimit(j + 1)
 					PT.InitPower(j) = PT.InitPower(j + 1)
-					PT.LastDataRedTime(j) = PT.LastDataRedTime(j + 1)
-					PT.SSPLastDataRedTime(j) = PT.SSPLastDataRedTime(j + 1)
-					PT.THSensorPntNum(j) = PT.THSensorPntNum(j + 1)
 
 					PT.LogName(j) = PT.LogName(j + 1)
 					PT.BlkLowCurrentLimit(j) = PT.BlkLowCurrentLimit(j + 1)
@@ -255,9 +253,6 @@ Partial Friend Class PTBlock
 					PT.MinFFTBin(j) = PT.MinFFTBin(j + 1)
 					PT.MinFsaSearchBin(j) = PT.MinFsaSearchBin(j + 1)
 					PT.MinImpSearchBin(j) = PT.MinImpSearchBin(j + 1)
-					PT.NextDutyOffChangeInMinutes(j) = PT.NextDutyOffChangeInMinutes(j + 1)
-					PT.NextDutyOnChangeInMinutes(j) = PT.NextDutyOnChangeInMinutes(j + 1)
-					PT.NextPowerLevelChangeInMinutes(j) = PT.NextPowerLevelChangeInMinutes(j + 1)
 					PT.SyncPwrRampAndDutyOn(j) = PT.SyncPwrRampAndDutyOn(j + 1)
 					PT.NextWriteAddress(j) = PT.NextWriteAddress(j + 1)
 					PT.NomImp(j) = PT.NomImp(j + 1)
@@ -315,13 +310,11 @@ Partial Friend Class PTBlock
 					PT2.PilotToneFreq(j) = PT2.PilotToneFreq(j + 1)
 					PT2.PilotTonePeriod(j) = PT2.PilotTonePeriod(j + 1)
 					PT2.PilotToneVoltage(j) = PT2.PilotToneVoltage(j + 1)
-					PT2.PilotToneNextMeasTimeInMinutes(j) = PT2.PilotToneNextMeasTimeInMinutes(j + 1)
-					PT2.PilotTonePtNum(j) = PT2.PilotTonePtNum(j + 1)
 					PT2.UseSignalList(j) = PT2.UseSignalList(j + 1)
 					' The signal list is copied only when the moved block uses one. Indices run
 					' from 0 up to and including NumSignalsInList.
 					If PT2.UseSignalList(j) = True Then
-						PT2.NumSignalsInList(j + 1) = PT2.NumSignalsInList(j + 1)
+						PT2.NumSignalsInList(j) = PT2.NumSignalsInList(j + 1)
 						For i = 0 To PT2.NumSignalsInList(j + 1)
 							SignalListArray(j, i) = SignalListArray(j + 1, i)
 						Next i
@@ -349,6 +342,7 @@ Partial Friend Class PTBlock
 				SkipCheck = False
 				PTMainForm.UpdateStatusPage()
 				UpDatecmbPTPlotControl()
+				Me.Text = "LifeTest Block Setup"
 			End If
 		End If
 	End Sub
