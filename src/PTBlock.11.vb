@@ -24,8 +24,9 @@ Partial Friend Class PTBlock
                 'ask to save
                 Response = MsgBox("You did not save your changes.  Do you want to before leaving? (new blocks must be saved before they will run.)", MsgBoxStyle.YesNo)
                 If Response = MsgBoxResult.No Then
-                    ' Declining the save drops one from the block total.
-                    PT.TotBlocks = PT.TotBlocks - 1
+                    ' Declining the save drops the last block from the total only when it is a new
+                    ' block that was never saved.
+                    If BlockNotSaveYet(PT.TotBlocks - 1) Then PT.TotBlocks = PT.TotBlocks - 1
                     'don't save
                     BlockNotSaved = False
                     ' Execution continues after Close, so setup info is still written with the

@@ -103,7 +103,12 @@ Partial Friend Class PTBlock
             If result = MsgBoxResult.Yes Then
                 SaveBlockNow()
             Else
-                PT.TotBlocks = PT.TotBlocks - 1
+                ' Only a new block that was never saved is discarded; an edited existing block
+                ' keeps its place so block indexes still match list positions.
+                If cmbBlockName.SelectedIndex = PT.TotBlocks - 1 AndAlso BlockNotSaveYet(cmbBlockName.SelectedIndex) Then
+                    cmbBlockName.Items.RemoveAt(cmbBlockName.SelectedIndex)
+                    PT.TotBlocks = PT.TotBlocks - 1
+                End If
                 BlockNotSaved = False
             End If
         End If
