@@ -16,13 +16,13 @@ Partial Friend Class PTExportReduce
 			Combo1.Text = "1"
 			HasRun = False
 		End If
-		' A step above a quarter of BlockMaxTimerPoint(0) becomes maxPt / 4; maxPt 1000 gives 250,
+		' A step above a whole quarter of maxPt (at least 1) becomes that quarter; maxPt 1000 gives 250,
 		' leaving 4 rows.
-		If Val(Combo1.Text) > PT.BlockMaxTimerPoint(0) / 4 Then
-			Combo1.Text = CStr(maxPt / 4)
+		If Val(Combo1.Text) > Math.Max(1, maxPt \ 4) Then
+			Combo1.Text = CStr(Math.Max(1, maxPt \ 4))
 		End If
 		' maxPt 1000 with step 3 shows 333 Rows.
-		Label4.Text = Str(Int(maxPt / CDbl(Combo1.Text))) & " Rows "
+		Label4.Text = Str(Int(maxPt / Val(Combo1.Text))) & " Rows "
 		PT.ReduceExportData = Val(Combo1.Text)
 	End Sub
 
