@@ -49,10 +49,9 @@ Partial Friend Class PTMainForm
       i = Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).BufferBytes
 
       If Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))) IsNot Nothing Then Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).Dispose()
-      ' Sized from MTRecLength(0), not the channel's block. The offset on the next lines stays
-      ' non-negative only while MTRecLength(Block(chn)) <= MTRecLength(0) + 2000. Otherwise
-      ' BlockCopy throws and the Catch below takes over.
-      Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).BufferBytes = 4 * GlobalsMod.PT.MTRecLength(0) + 8000
+      ' Sized from the channel's own block record length plus 8000 bytes, so the offset used for
+      ' the copy below stays non-negative.
+      Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).BufferBytes = 4 * GlobalsMod.PT.MTRecLength(GlobalsMod.PT.Block(chn)) + 8000
       Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))) = New Microsoft.DirectX.DirectSound.CaptureBuffer(Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))), Play_Rec.ADev.CapDevice(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))))
       ' Start(False) does not loop, so Capturing turns False once the buffer is full. DoEvents
       ' keeps the form responsive while waiting.
@@ -94,8 +93,18 @@ Partial Friend Class PTMainForm
       SetNextSSPMeasTime(chn)
       GetParamsFromMultiTone(chn, False, False)  'sets PT.Voltage(chn) and PT.IEffective(chn) used in SetNextSSPMeasTime
     Catch
+      Play_Rec.StopSSPSignal(chn)
       Debug.Print("Error GetSSP  Error = " & ErrorToString() & " chn = " & chn.ToString & " Pos = " & EndofCaptureBufPos.ToString)
       LogError("Error GetSSP Error = " & ErrorToString() & " chn = " & chn.ToString & " Pos = " & EndofCaptureBufPos.ToString, True)
+      If i > 0 Then
+        Try
+          If Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))) IsNot Nothing Then Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).Dispose()
+          Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))).BufferBytes = i
+          Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))) = New Microsoft.DirectX.DirectSound.CaptureBuffer(Play_Rec.ADev.CapBufdesc(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))), Play_Rec.ADev.CapDevice(Play_Rec.ADev.CapDeviceForChannel(GlobalsMod.SCChan(chn))))
+        Catch
+          LogError("Error GetSSP restoring capture buffer Error = " & ErrorToString() & " chn = " & chn.ToString, True)
+        End Try
+      End If
     End Try
     Text = "LifeTest"
   End Sub
@@ -320,6 +329,7 @@ Partial Friend Class PTMainForm
         ' The window is the burst-frequency bin plus or minus 5 bins. For example, 1000 Hz at 50
         ' Hz per bin gives bins 15 to 25.
         FirstIndex = CSng(GlobalsMod.PT.TBFreq(GlobalsMod.PT.Block(chn)) / SamplesPerFrequencyStep - 5)
+        If FirstIndex < 0 Then FirstIndex = 0
         LastIndex = GlobalsMod.PT.TBFreq(GlobalsMod.PT.Block(chn)) / SamplesPerFrequencyStep + 5
 
       Else
@@ -377,11 +387,14 @@ Partial Friend Class PTMainForm
         'NOTE THAT THIS IS BEING OVERWRITTEN
         Text = "Saving Current Data to .csv file" & GlobalsMod.KTString
         FileOpen(25, GlobalsMod.DataStoreRoot & "\troubleshooting\IData vs Freq.csv", OpenMode.Output)
+        Try
         WriteLine(25, "Bin", "Freq", "IFreqResp (lin)", "IEQ")
         For i = 0 To GlobalsMod.PT.RecSamples(GlobalsMod.PT.Block(chn)) / 2 - 1
           WriteLine(25, i.ToString, (i * SamplesPerFrequencyStep).ToString, FFTData(i).GetModulus.ToString("0.0"), (IEQLookUp(chn, i)).ToString)
         Next i
-        FileClose(25)
+        Finally
+          FileClose(25)
+        End Try
         Text = "LifeTest" & GlobalsMod.KTString
       End If
       'Above we  VB 6  used "IF TRIG IN PROGESS" In VB .Net Now using IF PTDbug is true and this value is for diagnostics for (dead voice coil simulation)
