@@ -35,6 +35,7 @@ Partial Friend Class PTMainForm
         Dim savedbuffervolume As Single
         Dim FFTData() As Exocortex.DSP.Complex
         Dim StartTime As Long
+        Dim TimedOut As Boolean
 
         'rch is the reference channel number.
         ' If it is an odd number then this is an odd channel and the reference channel is one number less than chn.
@@ -82,7 +83,7 @@ Partial Friend Class PTMainForm
             ' only when its relay was not yet closed.
             If PT.ChStatus(rch) = PTStatus.InProgress Then
                 'Check to see if relay is already set to Recording Voltage and Current.  If not, then do so.
-                If Not RelayIsClosed(chn) Then
+                If Not RelayIsClosed(rch) Then
                     Call SetRelayToRecVandI(rch)
                 End If
                 delsecs = 0.4
@@ -130,14 +131,14 @@ Partial Friend Class PTMainForm
             If PT.ChStatus(rch + 1) = PTStatus.InProgress Then
                 SSPStartRec(rch + 1, True, PT.MTRecLength(PT.Block(rch + 1)), False)
                 'Now start recording on other channel again for oscilloscope (thought this was needed to sync starts on oscilloscope but unclear it was).
-                SSPStartRec(rch + 1, True, PT.MTRecLength(PT.Block(rch + 1)), False)
+                If PT.ChStatus(rch) = PTStatus.InProgress Then SSPStartRec(rch, True, PT.MTRecLength(PT.Block(rch)), False)
             End If
 
             If Not (chn >= ActualCh And SimCh9to25) Then
 beep300:        StartTime = CLng(VB.Timer)
                 ' Waits up to about 5 s for capture to finish. The first timeout sets Error1 and
-                ' restarts the wait once, so the total is about 10 s. A second timeout leaves the
-                ' sub with the SSP wave file and flags still set.
+                ' restarts the wait once, so the total is about 10 s. A second timeout restores the
+                ' saved wave file and test signal, clears the SSP and mute flags and leaves.
                 Do While ADev.MTCapBuf(ADev.CapDeviceForChannel(SCChan(chn))).Capturing
                     My.Application.DoEvents()
                     If VB.Timer - StartTime > 5 Then
@@ -145,13 +146,16 @@ beep300:        StartTime = CLng(VB.Timer)
                             Error1 = True
                             GoTo beep300
                         End If
-                        Exit Sub
+                        TimedOut = True
+                        GoTo RestoreSignal
                     End If
                 Loop
                 If BothChannels Then
-                    ' This second wait has no timeout.
+                    ' This second wait gives up after about 5 s.
+                    StartTime = CLng(VB.Timer)
                     Do While ADev.MTCapBuf(ADev.CapDeviceForChannel(SCChan(rch + 1))).Capturing
                         My.Application.DoEvents()
+                        If VB.Timer - StartTime > 5 Then Exit Do
                     Loop
                 End If
 
@@ -166,6 +170,7 @@ beep300:        StartTime = CLng(VB.Timer)
 
             'Now set volume back to original value and reset wave file to sinusoidal test tone
             'Only restart test for blocks that were in progress.
+RestoreSignal:
             ADev.WaveFiles(ADev.PlayDeviceForChannel(chn)) = SavedResponseFileName
             If Not StartUpOnly And (PT.ChStatus(chn) = PTStatus.InProgress Or PT.ChStatus(chn + 1) = PTStatus.InProgress Or PT.ChStatus(NextCh(chn)) = PTStatus.InProgress) Then
                 'Stop Signal from playing
@@ -201,6 +206,7 @@ beep300:        StartTime = CLng(VB.Timer)
                 MuteChannel(k) = False
                 PlaySSPSignal(k) = False
             Next
+            If TimedOut Then Exit Sub
 
             'Set up array for holding digital die power signal
             ReDim FFTData(PT.MTRecLength(PT.Block(chn)) - 1)
@@ -212,7 +218,7 @@ beep300:        StartTime = CLng(VB.Timer)
             Next
             'Then take fft
             Call Exocortex.DSP.Fourier.FFT(IFFTData, PT.MTRecLength(PT.Block(chn)), Exocortex.DSP.FourierDirection.Forward)
-            Call Exocortex.DSP.Fourier.FFT(VFFTData, PT.MTRecLength(PT.Block(chn)), Exocortex.DSP.FourierDirection.Backward)
+            Call Exocortex.DSP.Fourier.FFT(VFFTData, PT.MTRecLength(PT.Block(chn)), Exocortex.DSP.FourierDirection.Forward)
             'Now set up array for holding Invert signal if running with Sim Channels
             If BothChannels Then
                 ' This loop uses the length of chn + 1's block, while received2 and received4 are
@@ -242,6 +248,7 @@ beep300:        StartTime = CLng(VB.Timer)
         Dim ss1 As Single
         Dim y As Short
         Dim Error1 As Boolean
+        Dim binaryReaderIFile As System.IO.BinaryReader = Nothing
 
         Try
             'If the file does not exist then set the variables to indicate that no data has yet been acquired for this block.
@@ -256,7 +263,7 @@ beep300:        StartTime = CLng(VB.Timer)
             End If
             'Open binary file to read SSPs from file into memory.  Format for saving is:
             '       SSPPntNumber(First up to 8 increasing order integers), followed by first parameter measurement 8 floating point values, second parameter 8 floating point values, etc. up to last sspnumber
-            Dim binaryReaderIFile As New System.IO.BinaryReader( _
+            binaryReaderIFile = New System.IO.BinaryReader( _
                  File.Open(GlobalsMod.DataStoreRoot & "\SSP Data\" & Trim(PT.BlockName(blk)) & "-SSP.bin", FileMode.Open))
             'First read in the number of sspmeasurements for each channel of this block
             For i = 0 To (maxchannels - 1)
@@ -311,6 +318,7 @@ beep300:        StartTime = CLng(VB.Timer)
         Catch
             LogError("Read SSPs 2 Error = " & ErrorToString(), True, i + 1, PT.Block(i))
             WriteDutyCycleFailDebug("SSP Read Error", False, 99)
+            If binaryReaderIFile IsNot Nothing Then binaryReaderIFile.Close()
             FileSystem.FileClose(29)
         End Try
     End Sub
@@ -373,7 +381,7 @@ beep300:        StartTime = CLng(VB.Timer)
                 ' Skips the error handler so a good read does not close the reader twice.
                 Continue For
 RTempError:
-                binaryReaderIFile.Close()
+                If binaryReaderIFile IsNot Nothing Then binaryReaderIFile.Close()
             Else
                 ' A channel with no file is reset to zero points.
                 PT.THSensorPntNum(j) = 0
