@@ -24,6 +24,7 @@ Partial Friend Class PTMainForm
             End If
 
             For chn = 0 To maxchannels - 1
+            Try
                 THFileName = DataStoreRoot & "\Sensor Data\" + Trim(PT.BlockName(PT.Block(chn))) & "-" & (chn + 1).ToString & "-Temps.bin"
                 ' With a zero point count, any stale file from an earlier run under this name is
                 ' deleted, and the channel writes nothing.
@@ -46,22 +47,24 @@ Partial Friend Class PTMainForm
                             THSensorID.Value = PT.THSensorID(chnl)
                             BinWrite.Write(THSensorID.Value) 'save ID until later it's needed
                         Next chnl
-                        BinWrite.Close()
                     Else
                         If (My.Computer.FileSystem.FileExists(THFileName)) Then
                             ' FileMode.Open without Append puts the writer at offset 0, so this
                             ' overwrites the point count at the start of the header in place.
                             BinWrite = New BinaryWriter(File.Open(THFileName, FileMode.Open, FileAccess.Write))
                             BinWrite.Write(PT.THSensorPntNum(chn))
-                            BinWrite.Close()
                         Else
                             BinWrite = New BinaryWriter(File.Open(THFileName, FileMode.Create, FileAccess.Write))
                             BinWrite.Write(PT.THSensorPntNum(chn))
-                            BinWrite.Close()
+                            For chnl = 0 To maxchannels - 1
+                                BinWrite.Write(PT.TrackThisSensorWithThisChannel(chnl, chn))
+                                THSensorID.Value = PT.THSensorID(chnl)
+                                BinWrite.Write(THSensorID.Value)
+                            Next chnl
                         End If
                     End If
 
-                    BinWrite = New BinaryWriter(File.Open(DataStoreRoot & "\Sensor Data\" + Trim(PT.BlockName(PT.Block(chn))) & "-" & (chn + 1).ToString & "-Temps.bin", FileMode.Append, FileAccess.Write))
+                    BinWrite.Seek(0, SeekOrigin.End)
                     ' The first value comes from slot index maxchannels. A -9999 there means no
                     ' reading, so the previous point's value is written instead, one point back
                     ' only.
@@ -73,10 +76,14 @@ Partial Friend Class PTMainForm
                     Next sensorNum
                     BinWrite.Close()
                 End If
+            Catch
+                If BinWrite IsNot Nothing Then BinWrite.Close()
+                If Not ErrorToString().Contains("The process cannot access the file") Then LogError("SaveTHSensorDataToFile Error = " & ErrorToString(), True, chn + 1, PT.Block(chn))
+            End Try
             Next chn
         Catch
-            ' File-sharing errors are skipped without logging by matching the message text. Any
-            ' error ends the loop, so the remaining channels are not saved on this call.
+            ' File-sharing errors are skipped without logging by matching the message text. An
+            ' error outside a channel's save ends the call.
             If Not ErrorToString().Contains("The process cannot access the file") Then LogError("SaveTHSensorDataToFile Error = " & ErrorToString(), True, chn + 1, PT.Block(chn))
         End Try
     End Sub
