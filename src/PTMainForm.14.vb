@@ -204,7 +204,7 @@ Partial Friend Class PTMainForm
 
 
                 If PTDBug = True Or (SimCh9to25 And chn >= ActualCh) Then
-                    RecordedCurrent = (PT.Voltage(chn) + -1 ^ (chn) * (chn Mod 3) * 0.5) / PT.NomImp(PT.Block(chn))
+                    RecordedCurrent = (PT.Voltage(chn) + (-1) ^ (chn) * (chn Mod 3) * 0.5) / PT.NomImp(PT.Block(chn))
                 Else
                     Loc = "D"
                     RecordedCurrent = GetCurrentMagFromFFT(chn, PT.RecSamples(PT.Block(chn)), FFTData)
