@@ -93,7 +93,7 @@ Partial Friend Class PTMainForm
         ' OrgChn is the even channel of the pair.
         If chn Mod 2 = 0 Then OrgChn = chn Else OrgChn = chn - 1
 
-        Dim ADCh1Ch2 As Boolean = (PT.ChStatus(OrgChn) And (PT.ChStatus(OrgChn + 1) = PTStatus.InProgress)) <> 0 'see if we are using both ch's of the Philips card to measure low power
+        Dim ADCh1Ch2 As Boolean = (PT.ChStatus(OrgChn) = PTStatus.InProgress) And (PT.ChStatus(OrgChn + 1) = PTStatus.InProgress) 'see if we are using both ch's of the Philips card to measure low power
         If ADCh1Ch2 Then Check_Low_Power = True
 
         GetParamsFromMultiTone(chn, Install_Corr, Check_Low_Power)
