@@ -223,11 +223,12 @@ Partial Friend Class PTMainForm
                     If CntSameTime > 0 Then Vm = (vsum1 / CntSameTime) ^ 0.5
                 End If
             End If
-            If CntSameTime > 0 Then XData(0, chn, FirstPoint) = AvgMagn / CntSameTime
+            If LastPoint >= FirstPoint Then XData(0, chn, FirstPoint) = AvgMagn / (LastPoint - FirstPoint + 1)
             ' The whole window collapses into FirstPoint, which holds the reduced values.
             YData(0, chn, FirstPoint) = m
             If PT.LogVoltage(PT.Block(chn)) Then VData(chn, FirstPoint) = Vm
             tstr = XData(0, chn, FirstPoint).ToString & " G"
+            NextDataReduceTime(chn) = XData(0, chn, LastPoint) + PT.SmoothEveryMins(PT.Block(chn))
             'remove points
             CntSameTime = 0
             ' Shifts the points after the window down behind FirstPoint. With FirstPoint 10,
@@ -250,7 +251,6 @@ Partial Friend Class PTMainForm
             PT.LastDataRedTime(chn) = XData(0, chn, FirstPoint)
             'to add there is the case that many points are added at once, so cycler does not get add frequently, but
             'eventually cycler gets cought.  This could be a problem
-            NextDataReduceTime(chn) = XData(0, chn, LastPoint) + PT.SmoothEveryMins(PT.Block(chn))
 
             If PT.UseSSPMon(PT.Block(chn)) = 1 And 0 Then
                 ' want to pick up on the next smooth at end of Simulated Steady State
