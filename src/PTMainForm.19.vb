@@ -93,12 +93,13 @@ Partial Friend Class PTMainForm
                         sSumofSqrs += XData(0, chn, k)
                     Next k
                     sYMax = YMax
+                    sLogAvg = sLogMax
                 Else 'Average over last Log Cycle
                     For k = i To j
                         ' Only positive levels are counted and squared, so zero and -9999 marker
                         ' levels do not pull the RMS down.
                         If YData(0, chn, k) > 0 Then SCount += 1
-                        sSumofSqrs += XData(0, chn, k)
+                        If YData(0, chn, k) > 0 Then sSumofSqrs += XData(0, chn, k)
                         If YData(0, chn, k) > 0 Then SumofSqrsY += YData(0, chn, k) ^ 2
                         If PT.LogVoltage(PT.Block(chn)) Then If VData(chn, k) > 0 Then sLogSumofSqrs += VData(chn, k) ^ 2
                     Next k
@@ -112,7 +113,6 @@ Partial Friend Class PTMainForm
                 ' Point i+1 first takes the end time of the window, then the mean window time if
                 ' any point was counted.
                 XData(0, chn, i + 1) = XData(0, chn, j)  'Store point number for first data point
-                PT.TimerPointNum(chn) = i + 1
 
                 If SCount > 0 Then XData(0, chn, i + 1) = sSumofSqrs / SCount 'Avg Time Value for next PT.DataXPoint(chn)
 
