@@ -64,8 +64,8 @@ Partial Friend Class PTMainForm
                     ' later channels in the loop usually no longer meet the test.
                     ReDim Preserve XData(2, maxchannels - 1, PT.TimerPointNum(ch) + 101)
                     ReDim Preserve YData(2, maxchannels - 1, PT.TimerPointNum(ch) + 101)
-                    If PT.LogVoltage(PT.Block(ch)) = True Then
-                        ' VData is grown only when this channel's block logs voltage.
+                    If PT.LogVoltage(PT.Block(ch)) = True OrElse VData IsNot Nothing Then
+                        ' VData grows with XData so that later voltage-logging channels fit.
                         ReDim Preserve VData(maxchannels - 1, PT.TimerPointNum(ch) + 101)
                     End If
                 End If
@@ -86,7 +86,7 @@ Partial Friend Class PTMainForm
             If UBound(XData, 3) < PT.TimerPointNum(chn) + 10 Then
                 ReDim Preserve XData(2, maxchannels - 1, PT.TimerPointNum(chn) + 101)
                 ReDim Preserve YData(2, maxchannels - 1, PT.TimerPointNum(chn) + 101)
-                If PT.LogVoltage(PT.Block(chn)) = True Then
+                If PT.LogVoltage(PT.Block(chn)) = True OrElse VData IsNot Nothing Then
                     ReDim Preserve VData(maxchannels - 1, PT.TimerPointNum(chn) + 101)
                 End If
 
@@ -164,7 +164,10 @@ Partial Friend Class PTMainForm
                 "If you continue, ALL blocks will stop testing and will not continue until you restart the Global test using the Run " & _
                 "LifeTest button. To stop and start individual blocks, use the Block Selector drop down to select the block and click the " & _
                 "Pause/Resume button." & vbLf & vbLf & "Do you want to stop ALL blocks now?  Click Yes to Stop ALL blocks.  Click No to cancel and continue testing.", "Warning.", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                If msgResult = MsgBoxResult.No Then Exit Sub
+                If msgResult = MsgBoxResult.No Then
+                    AbortPT = False
+                    Exit Sub
+                End If
             End If
 
             If AllChannelsAreIdle() = False Then
