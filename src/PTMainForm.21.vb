@@ -46,7 +46,7 @@ Partial Friend Class PTMainForm
 					TestPoint = Format(OldPower, "0.00")
 				Else
 					NewPower = Format(PT.Voltage(chnn), "0.00")
-					TestPoint = Format(OldPower * PT.NomImp(PT.Block(chnn)), "0.00")
+					TestPoint = Format((OldPower * PT.NomImp(PT.Block(chnn))) ^ 0.5, "0.00")
 				End If
 				
                 ' No rows are written until the channel's timer point count passes 1, so earlier
