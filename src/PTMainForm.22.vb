@@ -109,6 +109,8 @@ Partial Friend Class PTMainForm
                         Else
                             SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/In Prog.", BackColor)
                         End If
+                    Else
+                        SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  OK/Duty Off.", BackColor)
                     End If
 
                 ElseIf PT.ChStatus(ch) = PTStatus.InProgress Then
@@ -137,6 +139,7 @@ Partial Friend Class PTMainForm
                     If cmbMainStatusPageBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) Then SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  Stopped By User", Color.Orange) Else SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  Stopped By User", BackColor)
                 ElseIf (PT.ChStatus(ch) = PTStatus.NotUsed Or PT.Block(ch) = GlobalsMod.maxchannels) Then
                     SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & "  Available", BackColor)
+                    SetTimeLabel(ch, "-")
                 ElseIf PT.ChStatus(ch) = PTStatus.Fail_VLow Then
                     If cmbMainStatusPageBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) Then SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & " Low V", Color.Red) Else SetPTStatusLabel(ch, "Ch" & Str(ch + 1 + GlobalsMod.BaseChannel) & " Low V", BackColor)
                 ElseIf PT.ChStatus(ch) = PTStatus.Fail_VHigh Then
@@ -208,7 +211,7 @@ Partial Friend Class PTMainForm
             End If
             For ch = 0 To GlobalsMod.maxchannels - 1
                 ' NotUsed channels are never listed or viewed, even under "All".
-                If Not PT.ChStatus(ch) = PTStatus.NotUsed And (cmbMainBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) Or (cmbMainBlockSelector.Text) = "All") Then
+                If Not PT.ChStatus(ch) = PTStatus.NotUsed And ((cmbMainBlockSelector.Text.Contains(Trim(PT.BlockName(PT.Block(ch)))) And Trim(PT.BlockName(PT.Block(ch))) <> "") Or (cmbMainBlockSelector.Text) = "All") Then
                     PT.View(ch) = True
                     ' Entries are numbered like the status labels, so channel 2 with BaseChannel 8
                     ' gives "11 DUT ". Index 0 stays "Show All".
