@@ -492,7 +492,11 @@ Partial Friend Class PTMainForm
 
 
     Private Sub PTMainForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-
+        If Run_PowerTest.Text = "Stop LifeTest" And e.CloseReason = CloseReason.UserClosing Then
+            frmMyOKBox.Label1.Text = "Stop the test before you exit"
+            frmMyOKBox.Show()
+            e.Cancel = True
+        End If
 
     End Sub
 End Class
