@@ -28,7 +28,7 @@ Partial Friend Class PTMainForm
             ' per pause, at most 100 times, until this is the only process with this name.
             While (Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1) And Count < 100
                 Count = Count + 1
-                MsgBox("I")
+                Debug.Print("I")
                 PauseTimer(1)
                 Me.Text = "Attempting to restart " & Count.ToString & " of 10"
             End While
@@ -99,7 +99,7 @@ Partial Friend Class PTMainForm
 
         If Command().Contains("VThresh") Then
 
-            VThreshold = Val(Command.Substring(Command.IndexOf("VThresh") + 7)) 'the number after = (i.e. VThresh=500 would set the threshold to 500 uV (0.5mv)
+            VThreshold = Val(Command.Substring(Command.IndexOf("VThresh") + 8)) 'the number after = (i.e. VThresh=500 would set the threshold to 500 uV (0.5mv)
 
             If Not autoresetting Then MsgBox("VThreshold =" & VThreshold.ToString)
         Else
@@ -313,7 +313,7 @@ Partial Friend Class PTMainForm
                 For Count = 0 To MaxChannels - 1
                     If PT.ChStatus(Count) = PTStatus.InProgress And PT.TimerPointNum(Count) > 0 Then
 
-                        If Count > 0 Then
+                        If PT.TimerPointNum(Count) > 0 Then
                             PT.TimerPointNum(Count) = PT.TimerPointNum(Count) - 1
                         End If
 
