@@ -171,9 +171,9 @@ Partial Friend Class PTMainForm
             Else
 
                 SettingsFile = "Settings.tti"
-                ' The scan starts at channel 1, so channel 0 alone never triggers a redraw. One
+                ' The scan starts at channel 0, so any channel can trigger a redraw. One
                 ' channel with more than one timer point is enough.
-                For FN = 1 To maxchannels - 1
+                For FN = 0 To maxchannels - 1
                     If PT.TimerPointNum(FN) > 1 Then
                         RefreshPTGraph = True
                         PlotData(0, 0, 99, False)
@@ -247,6 +247,7 @@ Partial Friend Class PTMainForm
 
             ' Lets pending window messages be processed before the redraw.
             Application.DoEvents()
+            NewHighlight = CType(eventSender, ComboBox).SelectedIndex
 
             PlotData(0, 0, NewHighlight, True)
 
