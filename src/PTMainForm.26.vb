@@ -493,7 +493,8 @@ Partial Class PTMainForm
             End If
 
             ' 100 to 199 selects temperature, 200 and up selects humidity, and 1 to 99 picks
-            ' SSPLabels(value - 1). For example, 3 gives "Re". Zero or less leaves the label as it
+            ' SSPLabels(value - 1) where that label exists. For example, 3 gives "Re". Zero or
+            ' less leaves the label as it
             ' is.
             If PT.ViewParameter1 > 99 And PT.ViewParameter1 < 200 Then
                 If TempUnitsInFarenheight Then
@@ -508,8 +509,13 @@ Partial Class PTMainForm
 
             ElseIf PT.ViewParameter1 >= 1 Then
 
-                GSU.YLabel(GN, 1) = PT.SSPLabels(PT.ViewParameter1 - 1)
-
+                ' An index past the SSP label table resets the first view parameter to 0 and
+                ' leaves its label as it is.
+                If UBound(PT.SSPLabels) >= PT.ViewParameter1 - 1 And PT.ViewParameter1 - 1 >= 0 Then
+                    GSU.YLabel(GN, 1) = PT.SSPLabels(PT.ViewParameter1 - 1)
+                Else
+                    PT.ViewParameter1 = 0
+                End If
             End If
 
             If PT.ViewParameter2 > 99 And PT.ViewParameter2 < 200 Then
