@@ -120,7 +120,7 @@ Partial Friend Class PTMainForm
                             lblAxisX1.Text = GSU.XLabel(GN, 1)
                             lblAxisX1.Visible = True
                             lblAxisX1.Left = Me.graph.Width * 2 / 3
-                            lblAxisX0.Top = X1.Top + X1.Height
+                            lblAxisX1.Top = X1.Top + X1.Height
                     End Select
 
                     ' Auto-scaling needs more than three X points. The maximum starts at -1E7 and
@@ -187,6 +187,7 @@ Partial Friend Class PTMainForm
                         If Not (FT Is Nothing) Then FT.Dispose()
                     End Try
                     XGraph.DrawImage(X_BM(GN, ANum), GrphX1Left, GrphY1Top)
+                    XGraph.Dispose()
 
 
                     Select Case ANum
@@ -247,19 +248,18 @@ Partial Friend Class PTMainForm
 
                     End Select
 
-                    If GSU.YAutoScale(GN, ANum) Then
+                    If GSU.YAutoScale(GN, ANum) And UBound(YData, 3) >= 2 Then
                         MaxCurCH1 = -10000000.0
                         MinCurCH1 = 10000000.0
                         MaxIndex = UBound(YData, 3)
-                        ' Exit For here leaves the whole axis loop, not just this block. With
-                        ' fewer than three Y points, the remaining axes are skipped and the grid
-                        ' is still drawn.
+                        ' With fewer than three Y points auto-scaling is skipped for this axis,
+                        ' so this Exit For is not reached and every axis is still drawn.
                         If MaxIndex < 2 Then Exit For
                         For Ch = 0 To maxchannels - 1
-                            For J = 0 To MaxIndex - 1
+                            For J = 0 To MaxIndex
                                 ' Each channel stops at its first -9999; -9998 is not treated as a
-                                ' marker here. J ends at MaxIndex - 1, so the last element is
-                                ' never scanned.
+                                ' marker here. J ends at MaxIndex, so the last element is
+                                ' scanned too.
                                 If YData(ANum, Ch, J) = -9999 Then Exit For
                                 If YData(ANum, Ch, J) > MaxCurCH1 Then MaxCurCH1 = YData(ANum, Ch, J)
                                 If YData(ANum, Ch, J) < MinCurCH1 Then MinCurCH1 = YData(ANum, Ch, J)
@@ -287,12 +287,12 @@ Partial Friend Class PTMainForm
                             Select Case ANum
                                 Case 0
                                     ' Axes 0 and 2 right-align their text by subtracting its
-                                    ' measured width from Y0.Width. Axes 1 and 3 start at x = 0.
+                                    ' measured width from their box width. Axes 1 and 3 start at x = 0.
                                     XGraph.DrawString(TempstringVal, FT1, Brushes.Blue, Y0.Width - XGraph.MeasureString(TempstringVal, FT1).Width, GrphY1Top * (1 - i))
                                 Case 1
                                     XGraph.DrawString(TempstringVal, FT1, Brushes.Red, 0, GrphY1Top * (1 - i))
                                 Case 2
-                                    XGraph.DrawString(TempstringVal, FT1, Brushes.Green, Y0.Width - XGraph.MeasureString(TempstringVal, FT1).Width, GrphY1Top * (1 - i))
+                                    XGraph.DrawString(TempstringVal, FT1, Brushes.Green, Y2.Width - XGraph.MeasureString(TempstringVal, FT1).Width, GrphY1Top * (1 - i))
                                 Case 3
                                     XGraph.DrawString(TempstringVal, FT1, Brushes.Green, 0, GrphY1Top * (1 - i))
                                 Case Else
@@ -306,6 +306,7 @@ Partial Friend Class PTMainForm
                     End Try
 
                     XGraph.DrawImage(Y_BM(GN, ANum), GrphX1Left, GrphY1Top)
+                    XGraph.Dispose()
 
                     Select Case ANum
                         Case 0
@@ -334,6 +335,7 @@ Partial Friend Class PTMainForm
                     End Select
                 End If
             Next
+            If Not (myGraphic(GN) Is Nothing) Then myGraphic(GN).Dispose()
             myGraphic(GN) = Graphics.FromImage(Grph_BM(GN))
             myGraphic(GN).Clear(Color.WhiteSmoke)
             ' Lines start at 0.1, so the border at 0 gets no line. In log mode the vertical lines
