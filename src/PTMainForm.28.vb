@@ -54,10 +54,10 @@ Partial Friend Class PTMainForm
                 SaveFilePath = DataStoreRoot & "\PT Data"
                 CommonDialog1Open.InitialDirectory = DataStoreRoot & "\PT Data"
                 CommonDialog1Save.InitialDirectory = DataStoreRoot & "\PT Data"
-                CommonDialog1Save.ShowDialog()
+                If CommonDialog1Save.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 CommonDialog1Open.FileName = CommonDialog1Save.FileName
 
-                If My.Computer.FileSystem.FileExists(CommonDialog1Open.SafeFileName) Then
+                If My.Computer.FileSystem.FileExists(CommonDialog1Open.FileName) Then
                     Response = MsgBox(CommonDialog1Open.FileName & " already exists. Overwrite?", vbOKCancel)
                     ' MsgBox returns 2 for Cancel with vbOKCancel.
                     If Response = 2 Then Continue Do
@@ -192,7 +192,7 @@ Partial Friend Class PTMainForm
                     If GSU.YVisible(0, 2) Then Print(1, "," & PT.SSPLabels(PT.ViewParameter2 - 1) & "[" & PT.SSPLabelUnits(PT.ViewParameter2 - 1) & "]")
                     If i = WBBlocks Then
                         PrintLine(1)
-                    Else
+                    ElseIf GSU.YVisible(0, 1) Or GSU.YVisible(0, 2) Then
                         Print(1, ",")
                     End If
                 Next
@@ -220,7 +220,7 @@ Partial Friend Class PTMainForm
                     If GSU.YVisible(0, 2) Then Print(1, ",", Format(PT.SSPs(WBBlockList(PntNumber) - 1, PT.ViewParameter2, 1), "0.00"))
                     If PntNumber = WBBlocks Then
                         PrintLine(1)
-                    Else
+                    ElseIf GSU.YVisible(0, 1) Or GSU.YVisible(0, 2) Then
                         Print(1, ",")
                     End If
                 Next
@@ -230,7 +230,7 @@ Partial Friend Class PTMainForm
                 SSPPntNum = 2
                 For TimePoint = 1 To MaxTP
                     For i3 = 1 To WBBlocks
-                        ' Rows past a channel's last timer point get no time or current cells for
+                        ' Rows past a channel's last timer point get empty time and current cells for
                         ' that channel.
                         If PT.TimerPointNum(WBBlockList(i3) - 1) >= TimePoint Then
                             x = XData(0, WBBlockList(i3) - 1, TimePoint) * PT.TimeUnitsMult(PT.Block(WBBlockList(i3) - 1))
@@ -255,9 +255,11 @@ Partial Friend Class PTMainForm
                             ' If no reading in the window was positive, the cell is left empty.
                             If PntCount > 0 And x > 0 Then
                                 If GSU.YVisible(0, 0) Then Print(1, Format(x / PntCount, "0.00") & ",")
-                            Else
+                            ElseIf GSU.YVisible(0, 0) Then
                                 Print(1, ",")
                             End If
+                        ElseIf GSU.YVisible(0, 0) Then
+                            Print(1, ",,")
                         End If
 
                         If GSU.YVisible(0, 1) Or GSU.YVisible(0, 2) Then
