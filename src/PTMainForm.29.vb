@@ -113,6 +113,7 @@ Partial Friend Class PTMainForm
 		Dim Response As MsgBoxResult
 		Dim z As Short
 		Dim cc As Long
+		Dim PlotCleared, VDataCleared As Boolean
 		Try
 			For k = 0 To maxchannels - 1
 				If PT.Block(k) = maxchannels Then
@@ -249,10 +250,16 @@ Partial Friend Class PTMainForm
 						' For All, the plot arrays are reallocated with 3 points per channel,
 						' dropping every stored point.
 						If cmbMainBlockSelector.Text = "All" Then
-							ReDim XData(2, maxchannels - 1, 2)
-							ReDim YData(2, maxchannels - 1, 2)
+							If Not PlotCleared Then
+								ReDim XData(2, maxchannels - 1, 2)
+								ReDim YData(2, maxchannels - 1, 2)
+								PlotCleared = True
+							End If
 							If PT.LogVoltage(PT.Block(k)) Then
-								ReDim VData(maxchannels - 1, 2)
+								If Not VDataCleared Then
+									ReDim VData(maxchannels - 1, 2)
+									VDataCleared = True
+								End If
 								VData(k, 1) = -9999
 							End If
 							PT.MaxPTDataPoint = 0
@@ -286,6 +293,7 @@ Partial Friend Class PTMainForm
 			' An error sets ResetBlock to -99 before the check below, so a failed reset of all
 			' blocks never calls PTSetStatus("Run LifeTest"); ResetBlock is always back at -99 on
 			' exit.
+			LogError("Error ResetBlockNow  Error = " & ErrorToString(), True, 0, 0)
 			ResetBlock = -99
 		End Try
 		If ResetBlock = 100 Then Call PTSetStatus("Run LifeTest")
