@@ -145,6 +145,7 @@ Partial Friend Class PTMainForm
                 ' Adds the idle gap to the accumulated pause. Example: now 500, last time 420,
                 ' previous pause 30 gives 110.
                 PT.TotPauseTime(rc) = MinutesSinceStart() - PT.TestLastTime(rc) + PT.TotPauseTime(rc)
+                PT.TestLastTime(rc) = MinutesSinceStart()
             End If
 
             ' Runs the same handler as clicking this channel's status label.

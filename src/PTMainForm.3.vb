@@ -16,7 +16,10 @@ Partial Friend Class PTMainForm
         Dim PTStarted As Boolean = False, i, j As Short
         Dim IsDevicesSet As Boolean
         Dim LastImpRec As Boolean
-        If PTDBug = False And SoundCardFailure = True Then MsgBox("There was an audio inteface problem.  You must restart the audio interface and software before continuing the test.")
+        If PTDBug = False And SoundCardFailure = True Then
+            MsgBox("There was an audio inteface problem.  You must restart the audio interface and software before continuing the test.")
+            If Run_PowerTest.Text = "Run LifeTest" Then Exit Sub
+        End If
 
         WriteDutyCycleFailDebug("Start Button Clicked", False, 99)
         Try
@@ -106,6 +109,7 @@ Partial Friend Class PTMainForm
                         ' DutyOff channels with a TestLastTime of 0 add no pause time.
                         If PT.ChStatus(i) = PTStatus.InProgress Or (PT.ChStatus(i) = PTStatus.DutyOff And PT.TestLastTime(i) <> 0) Then
                             PT.TotPauseTime(i) = PT.TotPauseTime(i) + MinutesSinceStart() - PT.TestLastTime(i)
+                            PT.TestLastTime(i) = MinutesSinceStart()
                         End If
                     Else 'Fixes bug where recording hangs when user prematurely reads meas.
                         ResetMeas(i) = False
@@ -195,8 +199,9 @@ Partial Friend Class PTMainForm
                                 Call Play_Rec.SetDeviceOutputLevels(CShort(Math.Floor(i / 2)))
                                 ' The reference impedance is the mean of RefImpAvgs pilot-tone
                                 ' readings, so RefImpAvgs must be at least 1. The sum starts from
-                                ' whatever the slot already holds. Readings of 8.1, 8.0 and 7.9
+                                ' 0. Readings of 8.1, 8.0 and 7.9
                                 ' give 8.0.
+                                PToneImp(i, 1, PT2.PilotTonePtNum(i)) = 0
                                 For j = 1 To PT.RefImpAvgs(PT.Block(i))
                                     PToneImp(i, 1, PT2.PilotTonePtNum(i)) += GetImpFromPilotTone(i)
                                 Next j

@@ -91,6 +91,7 @@ I20:            Next ch
                         ' example, last run at minute 120 and now minute 150 adds 30. This runs
                         ' for every channel of the selected block, whatever its status.
                         PT.TotPauseTime(ch) = PT.TotPauseTime(ch) + MinutesSinceStart() - PT.TestLastTime(ch)
+                        PT.TestLastTime(ch) = MinutesSinceStart()
                         ' A pilot tone reference reading is taken only when the channel has no
                         ' pilot tone points yet.
                         If PT2.PilotTonePtNum(ch) = 0 And PT2.CheckImpWithPilotTone(PT.Block(ch)) Then GetInitalRefImpReading(ch)

@@ -52,6 +52,7 @@ Friend Class ResetForm
                     ' The time since the last measurement is added to the pause total. For
                     ' example, now 130, last 100 and pause 5 give a new pause of 35.
                     PT.TotPauseTime(ResetChannel) = CSng(MinutesSinceStart() - PT.TestLastTime(ResetChannel) + PT.TotPauseTime(ResetChannel))
+                    PT.TestLastTime(ResetChannel) = MinutesSinceStart()
                     WriteDutyCycleFailDebug("Reset From Last Time Ch=" & (ResetChannel + 1).ToString, False, ResetChannel)
                     ' When min/max checking is on for the block, the channel rewinds to the last
                     ' point that exceeded the limits.
