@@ -58,6 +58,7 @@ Partial Friend Class PTMainForm
                         If PT2.CheckImpWithPilotTone(PT.Block(ch)) Then StopPilotTone(ch)
                         If PT2.UseSignalList(PT.Block(ch)) Then
                             PlayThisSignalFromList(ch) = 0
+                            p = LC(ch)
                             ADevPlayString = DataStoreRoot + "\PTest Signals\Ch" + Str(p + 1) + "_" + Str(p + 2) + ".wav"
                         Else
                             ADevPlayString = PT.SignalName(PT.Block(ch))
@@ -138,6 +139,10 @@ K20:            Next ch
             RestartLoop = True
         Catch
             Me.Text = HeaderLabel + " - Main" + KTString
+            LogError("Error BlockControl Error = " + ErrorToString(), True)
+            cmbMainBlockSelector.Enabled = True
+            _cmdPTBlockControl_0.Enabled = True
+            _cmdPTBlockControl_1.Enabled = True
         End Try
         ' Run_PT is called whether the Try finished or failed.
         Run_PT()
@@ -208,10 +213,10 @@ K20:            Next ch
             Next ch
             PlotData(GN, 0, 99, True)
         Else  'only show one channel
-            For j = 1 To maxchannels - 1
+            For j = 1 To maxchannels
                 ' Item text starts with the channel number, as in "12 DUT x". Val reads the first
                 ' two characters, so "3 DUT" gives 3.
-                If Val(cmbMainMeasFilter.Text.Substring(0, 2)) = j Then
+                If Val(cmbMainMeasFilter.Text.Substring(0, 2)) = j + BaseChannel Then
                     PT.View(j - 1) = True
                 Else
                     PT.View(j - 1) = False
@@ -393,6 +398,9 @@ K20:            Next ch
             Catch
                 Me.Text = "cmbPTBlockError " + ErrorToString() + KTString
                 LogError("Error ViewArchivedData Error = " + ErrorToString(), True)
+                ' A half-read archive is left for Restore, which enables the block control again.
+                ViewArchivedDataToolStripMenuItem.Text = "Restore Current Test Setup"
+                Run_PowerTest.Text = "Restore Current Test Setup"
                 ' Closes every file opened with FileOpen, so a failed read does not leave one
                 ' open.
                 FileClose()
