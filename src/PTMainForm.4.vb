@@ -65,6 +65,7 @@ Partial Friend Class PTMainForm
 
 				For curdev = 0 To (maxchannels / 2) - 1
 					If DeviceIsActive(CShort(curdev)) Then
+						CurItem = curdev * 2
 						DevPlayed = PT2.UseSignalList(PT.Block(CurItem))
 
 						status = ADev.PlayBuf(ADev.PlayDeviceForChannel(CurItem)).Status
