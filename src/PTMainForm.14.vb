@@ -90,7 +90,7 @@ Partial Friend Class PTMainForm
                         Call SetSensorValue(chn, maxchannels, PT.THSensorPntNum(chn), CurrentTestTimeInMins(chn))
                     ElseIf PT.THSensorPntNum(chn) = 1 Then 'make sure we have a zero time at the start of test
                         Call SetSensorValue(chn, maxchannels, PT.THSensorPntNum(chn), 0.0)
-                    ElseIf XData(0, chn, PT.TimerPointNum(chn)) = -9999 Then 'last point on array is all -9999 so used the last saved time
+                    ElseIf XData(0, chn, PT.TimerPointNum(chn)) = -9999 And PT.TimerPointNum(chn) > 0 Then 'last point on array is all -9999 so used the last saved time
                         ' CalcI marks the slot after its last point with -9999, so when that slot
                         ' is current the previous point's time is used.
                         Call SetSensorValue(chn, maxchannels, PT.THSensorPntNum(chn), XData(0, chn, PT.TimerPointNum(chn) - 1))

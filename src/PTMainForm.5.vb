@@ -253,7 +253,7 @@ NextChannel:
                 End If
                 ' The paused title is only written when it differs, so it is not rewritten on
                 ' every channel.
-                If (Me.Text <> "LifeTest - Main.  (All Channels Paused.)" And AllChannelsAreIdle()) Then
+                If (Me.Text <> "LifeTest - Main.  (All Channels Paused.)" & KTString And AllChannelsAreIdle()) Then
                     '5-2011 to prevent rewriting
                     Me.Text = "LifeTest - Main.  (All Channels Paused.)" & KTString
                 Else
@@ -288,7 +288,7 @@ NextChannel:
             If Not AllChannelsAreIdle() Then
                 Call PlotData(0, 0, 99, False)
             Else
-                If Me.Text <> "LifeTest - Main.  (All Channels Paused.)" Then Me.Text = "LifeTest - Main.  (All Channels Paused.)" & KTString
+                If Me.Text <> "LifeTest - Main.  (All Channels Paused.)" & KTString Then Me.Text = "LifeTest - Main.  (All Channels Paused.)" & KTString
             End If
 
             ' Loop recording is restarted after the sensor read and relay change.
@@ -485,7 +485,7 @@ ProcessError:
 
 							' -9999 is the gap marker written in Run_PT, so the previous point is
 							' reported instead.
-							If (XData(0, CH, PT.TimerPointNum(CH)) = -9999) Then
+							If (XData(0, CH, PT.TimerPointNum(CH)) = -9999) And PT.TimerPointNum(CH) > 0 Then
                                 tempStr.Value = Format$(YData(0, CH, PT.TimerPointNum(CH) - 1), "0.00")
                                 If PT.LogVoltage(blk) Then
                                     tempBlock.Value = Format$(VData(CH, PT.TimerPointNum(CH) - 1), "0.00")
