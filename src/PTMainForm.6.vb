@@ -99,7 +99,7 @@ Partial Friend Class PTMainForm
                     If TimeLeftMins <= 0 And PT.ChStatus(ch) <> PTStatus.Finished And Not blk = maxchannels Then
                         TimeLeft = "0.0"
                     Else
-                        TimeLeft = Format((PT.TotTestTime(blk) - (PT.TestLastTime(ch) - PT.TestStartTime(ch) - PT.TotPauseTime(ch))) * PT.TimeUnitsMult(PT.Block(ch)), TimeLeftChar)
+                        TimeLeft = Format(TimeLeftMins * 60 * PT.TimeUnitsMult(PT.Block(ch)), TimeLeftChar)
                     End If
 
                     If PT.ChStatus(ch) = PTStatus.InProgress Or PT.ChStatus(ch) = PTStatus.DutyOff Then
@@ -261,6 +261,7 @@ Partial Friend Class PTMainForm
                     End If
                 End If
                 Play_Rec.ADev.CapBuf(Play_Rec.ADev.CapDeviceForChannel(2 * CurDev)).GetCurrentPosition(firstpos, buffer1stop)
+                buffer1stop = buffer1stop / 2
                 ' If the position is the same on two reads, capture is taken as stalled. This
                 ' shares the ssp counter with the zero-position check, so 5 stalls in total fail
                 ' the device.
@@ -275,6 +276,7 @@ Partial Friend Class PTMainForm
                         Exit Try
                     End If
                 Else
+                    LocalCurPos = buffer1stop
                     Exit Do
                 End If
 
