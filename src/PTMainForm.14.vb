@@ -133,7 +133,7 @@ Partial Friend Class PTMainForm
     ''' FFTData() is the data for the full SignalLength for the test.   </param>
     ''' <remarks> revision date:10/9/2008 1:18 PM</remarks>
     Function CalcI(ByRef FFTData() As Exocortex.DSP.Complex, ByVal chn As Short, _
-                   ByVal DLevel As Single, ByVal PeakSamp As Short) As CalcStatus
+                   ByVal DLevel As Single, ByVal PeakSamp As Integer) As CalcStatus
 
         Static Buff(maxchannels) As Single
         Dim MinCurrent, MaxCurrent, RecordedCurrent As Single

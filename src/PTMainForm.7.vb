@@ -91,6 +91,7 @@ Partial Friend Class PTMainForm
 						For i = 0 To (PT.RecSamples(PT.Block(CurDev * 2)) - 1)
 							MaxAmpDiffArray(i).Re = TimeArrayRealLeft(i)
 							CMTB2(i) = MaxAmpDiffArray(i).Re
+							CurSample = MaxAmpDiffArray(i).Re
 							ACrms = ACrms + MaxAmpDiffArray(i).Re ^ 2
 							CurSampC = Math.Abs(CurSample)
 							If CurSampC > MaxAmp Then
@@ -153,6 +154,7 @@ Partial Friend Class PTMainForm
 						MaxAmpDiffArray(i).Re = TimeArrayRealRight(i)
 						MaxAmpDiffArray(i).Im = 0
 						CMTB4(i) = MaxAmpDiffArray(i).Re
+						CurSample = MaxAmpDiffArray(i).Re
 						ACrms = ACrms + MaxAmpDiffArray(i).Re ^ 2
 						CurSampC = Math.Abs(CurSample)
 						If CurSampC > MaxAmp Then
@@ -245,6 +247,7 @@ Partial Friend Class PTMainForm
 					End If
 					
 					CMTB(i) = MaxAmpDiffArray(i).Re
+					CurSample = MaxAmpDiffArray(i).Re
 					ACrms = ACrms + MaxAmpDiffArray(i).Re ^ 2
 					CurSampC = Math.Abs(CurSample)
 					If CurSampC > MaxAmp Then
@@ -378,6 +381,7 @@ Partial Friend Class PTMainForm
 				For i = 0 To (PT.RecSamples(PT.Block(chn)) - 1)
 					MaxAmpDiffArray(i).Re = TimeArrayRealLeft(i)
 					CMTB7(i) = MaxAmpDiffArray(i).Re
+					CurSample = MaxAmpDiffArray(i).Re
 					ACrms = ACrms + MaxAmpDiffArray(i).Re ^ 2
 					CurSampC = Math.Abs(CurSample)
 					If CurSampC > MaxAmp Then
