@@ -49,9 +49,8 @@ Partial Public Class Play_Rec
                 Next
             Next
 
-            ' The device arrays are indexed by device number, but StopWaves, PlayPilotTone and
-            ' PlaySSP_MT also index the play and pilot tone buffers by channel, so they hold
-            ' both.
+            ' The device arrays are indexed by device number, but StopWaves also indexes the
+            ' pilot tone buffers by channel, so they hold both.
             LastDev = Math.Max(maxchannels, Math.Max(ADev.NumPlayDevices, ADev.NumCapDevices))
             ReDim Preserve ADev.PlayDevice(LastDev)
             ReDim Preserve ADev.PlayBuf(LastDev)

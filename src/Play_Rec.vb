@@ -118,13 +118,14 @@ Partial Public Class Play_Rec
         End If
         'Dispose of the play and capture buffers for this channel
         If Not ADev.PlayBuf(ADev.PlayDeviceForChannel(ChannelNumb)) Is Nothing Then ADev.PlayBuf(ADev.PlayDeviceForChannel(ChannelNumb)).Dispose()
-        If Not ADev.CapBuf(ADev.CapDeviceForChannel(SCChan(ChannelNumb))) Is Nothing Then ADev.PlayBuf(ADev.CapDeviceForChannel(SCChan(ChannelNumb))).Dispose()
+        If Not ADev.CapBuf(ADev.CapDeviceForChannel(SCChan(ChannelNumb))) Is Nothing Then ADev.CapBuf(ADev.CapDeviceForChannel(SCChan(ChannelNumb))).Dispose()
         'Reinitialize device(s) 
         ADev.PlayDevice(ADev.PlayDeviceForChannel(ChannelNumb)) = New Device(DevInfo.Item(ADev.PlayDeviceForChannel(ChannelNumb)).DriverGuid)
         ' DirectSound needs a cooperative level on a new device before its buffers can play.
         ADev.PlayDevice(ADev.PlayDeviceForChannel(ChannelNumb)).SetCooperativeLevel(PTMainForm.Handle, CooperativeLevel.Priority)
         ADev.PlayDevice(ADev.PlayDeviceForChannel(ChannelNumb)).SpeakerConfig = ADev.SpkrConfig
         ADev.CapDevice(ADev.CapDeviceForChannel(SCChan(ChannelNumb))) = New Capture(CaptureDevInfo.Item(ADev.CapDeviceForChannel(SCChan(ChannelNumb))).DriverGuid)
+        ADev.CapBuf(ADev.CapDeviceForChannel(SCChan(ChannelNumb))) = New CaptureBuffer(ADev.CapBufdesc(ADev.CapDeviceForChannel(SCChan(ChannelNumb))), ADev.CapDevice(ADev.CapDeviceForChannel(SCChan(ChannelNumb))))
         'Restart Audio signals playing
         WavFile = DataStoreRoot & "\PTest Signals\Ch" & Str(ChanLR + 1) & "_" & Str(ChanLR + 2) & ".wav"
         ' Str puts a leading space before positive numbers, so ChanLR 4 gives "Ch 5_ 6.wav", named
@@ -164,7 +165,8 @@ Partial Public Class Play_Rec
                     If LongFileInfo.TestSignalIsLong(Channel) Then
                         RedimSampBuffers(Channel)
                         GetSBuff(Channel, SBuff)
-                        ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(DataStoreRoot & "\PTestSignals\InitBuf" & Channel.ToString & ".wav", ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
+                        If Not ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) Is Nothing Then ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Dispose()
+                        ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(DataStoreRoot & "\PTest Signals\InitBuf" & Channel.ToString & ".wav", ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
                         ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Write(0, SBuff, LockFlag.EntireBuffer)
                     Else
                         If Channel = 4 Then
@@ -204,8 +206,10 @@ Partial Public Class Play_Rec
                     End If
                     ' The old buffer for the device is released before the new one takes its
                     ' place.
-                    If Not ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) Is Nothing Then ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Dispose()
-                    ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(WavFile, ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
+                    If Not LongFileInfo.TestSignalIsLong(Channel) Then
+                        If Not ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) Is Nothing Then ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Dispose()
+                        ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(WavFile, ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
+                    End If
                 Catch ex As Exception
                     LogError("Error in SetWaveToPlay " & ErrorToString(), True, Channel + 1, PT.Block(Channel))
                 End Try
@@ -594,8 +598,8 @@ Partial Public Class Play_Rec
                                     End If
                                     If ADev.vol(Ch) > -10000 Or ADev.vol(Ch + 1) > -10000 Then
                                         If Not PTDBug And Not PTDBug2 Then
+                                            ADev.PlayBuf(ADev.PlayDeviceForChannel(Ch + 1)).SetCurrentPosition(CurrentWaveFilePlayPosition(Ch + 1))
                                             If PT2.UseSignalList(PT.Block(Ch + 1)) Then
-                                                ADev.PlayBuf(ADev.PlayDeviceForChannel(Ch + 1)).SetCurrentPosition(CurrentWaveFilePlayPosition(Ch + 1))
                                                 ADev.PlayBuf(ADev.PlayDeviceForChannel(Ch + 1)).Play(0, 0)
                                             Else
                                                 ADev.PlayBuf(ADev.PlayDeviceForChannel(Ch + 1)).Play(0, ADev.SetToLoop)
@@ -623,7 +627,7 @@ Partial Public Class Play_Rec
                     ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume = -10000
                     If ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Status.Playing Then CurrentWaveFilePlayPosition(Channel) = ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).PlayPosition
                     ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Stop()
-                    If ADev.vol(Channel) > -10000 Or ADev.vol(Channel + 1) > -10000 Then 'start restarts wave play
+                    If ADev.vol(Channel) > -10000 Or ADev.vol(Channel Xor 1) > -10000 Then 'start restarts wave play
                         Try
                             ' An SSP signal always starts from the beginning; the test wave
                             ' resumes from the stored position.
@@ -714,7 +718,7 @@ Partial Public Class Play_Rec
                     ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).Stop()
                     ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).Dispose()
                     ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(PilotWaveFile(Channel), ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
-                    ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume = ADev.PlayBuf(Channel).Volume
+                    ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume = ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume
                     ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).Play(0, ADev.SetToLoop)
                     'added 12/30/08.  If play pos = 0, try again to start playing signal, end function if can't start playing pilot tone
                     If ADev.PilotTonePlayBuf(ADev.PlayDeviceForChannel(Channel)).PlayPosition = 0 Then
@@ -754,7 +758,7 @@ Partial Public Class Play_Rec
                 ' stopping the first replaces the value the first channel will get back.
                 SaveVoltage = PT.Voltage(Channel)
                 ' PlaySSPSignal must be True while SetDeviceOutputLevels runs so it silences this
-                ' channel on the main test buffer; it is cleared only after both level calls.
+                ' channel on the main test buffer; it is cleared by StopSSPSignal.
                 PlaySSPSignal(Channel) = True
                 ' PT.Voltage is 0 for the main level pass and the block's SSP voltage for the SSP
                 ' buffer pass; SaveVoltage keeps the test value for StopSSPSignal to put back.
@@ -762,7 +766,6 @@ Partial Public Class Play_Rec
                 SetDeviceOutputLevels(Math.Floor(Channel / 2))
                 PT.Voltage(Channel) = PT.SSPVoltage(PT.Block(Channel))
                 SetSSPDeviceOutputLevels(Channel)
-                PlaySSPSignal(Channel) = False
                 'Restart Audio if wave is stopped
 
                 ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Play(0, ADev.SetToLoop)
@@ -772,13 +775,13 @@ Partial Public Class Play_Rec
                     ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Stop()
                     ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Dispose()
                     ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)) = New SecondaryBuffer(SSPWaveFile(Channel), ADev.PlayBufdesc, ADev.PlayDevice(ADev.PlayDeviceForChannel(Channel)))
-                    ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume = ADev.PlayBuf(Channel).Volume
+                    ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume = ADev.PlayBuf(ADev.PlayDeviceForChannel(Channel)).Volume
                     ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).Play(0, ADev.SetToLoop)
                     'added 12/30/08.  If play pos = 0, try again to start playing signal, end function if can't start playing pilot tone
                     If ADev.SSP_MTPlayBuf(ADev.PlayDeviceForChannel(Channel)).PlayPosition = 0 Then
                         SignalError = True
                         LogError("Could not play pilot tone after second try.", True, Channel + 1, PT.Block(Channel))
-                        PilotTonePlayingThisChannel(Ch) = False
+                        PilotTonePlayingThisChannel(Channel) = False
                         Exit Sub
                     End If
                 End If
@@ -802,6 +805,7 @@ Partial Public Class Play_Rec
             ' Put back the test voltage saved by PlaySSP_MT before recomputing the main buffer
             ' levels, so the channel is no longer treated as silent.
             PT.Voltage(Channel) = SaveVoltage
+            PlaySSPSignal(Channel) = False
             SetDeviceOutputLevels(Math.Floor(Channel / 2))
             Debug.Print("SSP Sig Chn " & (Channel + 1).ToString & " Stopped")
         Catch ex As Exception
