@@ -69,7 +69,7 @@ Friend Class ResetForm
                         Else
                             Dim TimeSinceLastDutyOff As Double = XData(0, ResetChannel, PT.TimerPointNum(ResetChannel))
                             Dim TimeLeftInDutyOff As Double = PT.NextDutyOnChangeInMinutes(ResetChannel) - TimeSinceLastDutyOff
-                            PT.NextDutyOffChangeInMinutes(ResetChannel) = CSng(CurrentTestTimeInMins(ResetChannel) + TimeLeftInDutyOff)
+                            PT.NextDutyOnChangeInMinutes(ResetChannel) = CSng(CurrentTestTimeInMins(ResetChannel) + TimeLeftInDutyOff)
                             WriteDutyCycleFailDebug("Reset DCOffState", False, ResetChannel)
                         End If
                     End If
@@ -77,11 +77,11 @@ Friend Class ResetForm
                     ' -9999 marks a point with no data, so the previous point is used instead.
                     ' This needs TimerPointNum to be at least 1.
                     If XData(0, ResetChannel, PT.TimerPointNum(ResetChannel)) = -9999 Then
-                        While GetSensorValue(ResetChannel, maxchannels, PT.THSensorPntNum(ResetChannel)) > XData(0, ResetChannel, PT.TimerPointNum(ResetChannel) - 1) > 0
+                        While PT.THSensorPntNum(ResetChannel) > 0 AndAlso GetSensorValue(ResetChannel, maxchannels, PT.THSensorPntNum(ResetChannel)) > XData(0, ResetChannel, PT.TimerPointNum(ResetChannel) - 1)
                             PT.THSensorPntNum(ResetChannel) -= 1
                         End While
                     Else
-                        While GetSensorValue(ResetChannel, maxchannels, PT.THSensorPntNum(ResetChannel)) > XData(0, ResetChannel, PT.TimerPointNum(ResetChannel)) > 0
+                        While PT.THSensorPntNum(ResetChannel) > 0 AndAlso GetSensorValue(ResetChannel, maxchannels, PT.THSensorPntNum(ResetChannel)) > XData(0, ResetChannel, PT.TimerPointNum(ResetChannel))
                             PT.THSensorPntNum(ResetChannel) -= 1
                         End While
                     End If
