@@ -213,6 +213,8 @@ Partial Friend Class frmPTCal
             Catch ex As Exception
                 MessageBox.Show(ex.Message, " Error Occurred while capturing cal data ", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 RecError = True
+                CalFailed = False
+                StopWaves(ChNum)
                 GoTo ErrorCalRec
 
             End Try
@@ -250,6 +252,7 @@ Partial Friend Class frmPTCal
                 'table since the table value at each single frequency is invariably less than the true response.
                 If VRMS < 2 Then
                     CalFailed = False
+                    StopWaves(ChNum)
                     MsgBox("Current Recording is Too Low.  Check Setup and try again. Recording saved in \Cal\Cal I Data.wav")
                     WriteWaveFile(FFTArrayLengthForCal, 1, TimeArrayShort, DataStoreRoot & "\Cal\Cal I Data.wav")
                     GoTo AbortIt
@@ -316,6 +319,7 @@ Partial Friend Class frmPTCal
                 ' The low voltage check is skipped when CMonOnly is set.
                 If IRMS < 500 And Not CMonOnly Then
                     CalFailed = False
+                    StopWaves(ChNum)
                     MsgBox("Voltage Recording is Too Low.  Check Setup and try again. Recording saved in \Cal\Cal V Data.wav")
                     WriteWaveFile(FFTArrayLengthForCal, 1, TimeArrayShort, DataStoreRoot & "\Cal\Cal V Data.wav")
                     CalFailed = False
@@ -498,11 +502,12 @@ Partial Friend Class frmPTCal
             ' Playback is stopped here as well, because the normal StopWaves call is skipped when
             ' an exception occurs.
             StopWaves(ChNum)
+            CalFailed = False
         End Try
 
 ErrorCalRec:
 AbortIt:
-        ' This returns True unless a level check cleared CalFailed.
+        ' This returns True unless a level check or an error cleared CalFailed.
         Return CalFailed
 
     End Function
