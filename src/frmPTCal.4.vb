@@ -183,7 +183,7 @@ Partial Friend Class frmPTCal
 
                 'Tests to see if enough data has been collected to load into FFT Array for both L and R CH
                 StartCalRec(ChNum, True, Number_Of_Pts, False)
-                If NoUSB Then GoTo GETOUT
+                If NoUSB Then StopTone(ChNum, CalFreqReal) : NewEQTable = False : GoTo GETOUT
                 lblRecNotice.Text = "Measuring Freq: " & CalFreqReal.ToString("0.0") & "Hz"
                 ' This blocks until the capture of Number_Of_Pts samples ends. DoEvents keeps the
                 ' form responsive, so other form events can run during the wait.
@@ -461,7 +461,7 @@ GETOUT:
                 'Tests to see if enough data has been collected to load into FFT Array for both L and R CH
                 StartCalRec(ChNum, True, Number_Of_Pts, False)
 
-                If NoUSB Then GoTo GETOUT
+                If NoUSB Then StopTone(ChNum, CalFreqReal) : GenerateEQTable = False : GoTo GETOUT
 
                 lblRecNotice.Text = "Measuring Freq: " & CalFreqReal.ToString("0.0") & "Hz"
 

@@ -4,7 +4,7 @@ Partial Friend Class frmPTCal
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Returns False only when an exception is caught. Row 0 of IEQTable gets the frequency and
+    ''' Returns False when an exception is caught or no USB device is available. Row 0 of IEQTable gets the frequency and
     ''' row 1 the EQ value for each of the 34 steps.
     ''' </summary>
     Public Function GenerateEQTableForCMonOnly(ByVal ChNum As Short, ByVal ActualV As Single, ByVal CalLoadImp As Single) As Boolean
@@ -106,7 +106,11 @@ Partial Friend Class frmPTCal
                 '             Current reading is done here
                 '-----------------------------------------------------------------------------------------
                 Call Play_Rec.StartCalRec(ChNum, True, CalFFTLen, False)
-                If NoUSB Then Exit Function
+                If NoUSB Then
+                    StopTone(ChNum, CalFreq)
+                    GenerateEQTableForCMonOnly = False
+                    Exit Function
+                End If
 
                 lblRecNotice.Text = "Measuring Freq: " & CalFreq.ToString("0.0") & "Hz"
 
