@@ -146,13 +146,13 @@ Partial Friend Class frmPTCal
                 Next i
             Else
                 For i = 0 To FmaxOrder - 1 'Right Channel Even
+                    FFTFreqArray(i).Re = TimeArrayRealRight(i) * Window(i)
+                    FFTFreqArray(i).Im = 0
+
                     If PT.TroubleShooting And i < FmaxOrder / 3 Then
                         WriteLine(15, Format(i, "0"), FFTFreqArray(i).Re.ToString) 'check
 
                     End If
-
-                    FFTFreqArray(i).Re = TimeArrayRealRight(i) * Window(i)
-                    FFTFreqArray(i).Im = 0
                 Next i
             End If
 
@@ -323,14 +323,12 @@ Partial Friend Class frmPTCal
         'this code calculates the sum of the stable voltages
         j = 1
         Do
-            ' Strict comparisons drop the highest and lowest of the five readings, so the division
-            ' by 3 gives the mean of the middle three. Tied extremes are all dropped while the
-            ' divisor stays 3.
-            If (RMSVoltArray(j) < SumI) And RMSVoltArray(j) > BaseZeroCSX Then
-                SumISquaredFilt += RMSVoltArray(j)
-            End If
+            ' All five readings are summed, then one highest and one lowest are taken off, so the
+            ' division by 3 gives the mean of the middle three even when readings tie.
+            SumISquaredFilt += RMSVoltArray(j)
             j += 1
         Loop Until j > 5
+        SumISquaredFilt -= SumI + BaseZeroCSX
 
 
         StopIndex = 50.0#
