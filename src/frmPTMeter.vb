@@ -175,13 +175,13 @@ EndU:
                 If PT.ChStatus(chn - 1) = PTStatus.Finished Or PT.ChStatus(chn - 1) = PTStatus.NotUsed Then
                     timLeft = 0
                 ElseIf PT.ChStatus(chn - 1) = PTStatus.DutyOff Then
-                    timLeft = (PT.TotTestTime(PT.Block(chn - 1)) * 60 - (CurrentTestTimeInMins(chn - 1) - PT.TotPauseTime(chn - 1))) / 60
+                    timLeft = (PT.TotTestTime(PT.Block(chn - 1)) - (CurrentTestTimeInMins(chn - 1) - PT.TotPauseTime(chn - 1)))
                 Else
 
                     ' A channel that has not started yet (start and last time both zero) has its
                     ' pause total cleared, so the remaining time equals the whole test time.
                     If PT.TestLastTime(chn - 1) = 0 And PT.TestStartTime(chn - 1) = 0 Then PT.TotPauseTime(chn - 1) = 0
-                    timLeft = ((PT.TotTestTime(PT.Block(chn - 1)) * 60 - (PT.TestLastTime(chn - 1) - PT.TestStartTime(chn - 1) - PT.TotPauseTime(chn - 1))) / 60)
+                    timLeft = (PT.TotTestTime(PT.Block(chn - 1)) - (PT.TestLastTime(chn - 1) - PT.TestStartTime(chn - 1) - PT.TotPauseTime(chn - 1)))
                 End If
 
                 tcrn.Text = Format((timLeft / 60), "0.000")
@@ -622,7 +622,7 @@ EndTimer:
                     If PT.MeasVoltage(stepJ - 1) <> 0 Then
                         ' A -9999 sample falls back to the previous timer point.
                         If VData(stepJ - 1, PT.TimerPointNum(stepJ - 1)) = -9999 Then
-                            temp = VData(stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1)
+                            If PT.TimerPointNum(stepJ - 1) > 0 Then temp = VData(stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1) Else temp = 0
                         Else
                             temp = VData(stepJ - 1, PT.TimerPointNum(stepJ - 1))
                         End If
@@ -668,7 +668,7 @@ EndTV:
                         ' -9999 in VData marks a missing sample, so the previous timer point's
                         ' current and voltage are used instead.
                         If VData(stepJ - 1, PT.TimerPointNum(stepJ - 1)) = -9999 Then
-                            temp = YData(0, stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1) * VData(stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1)
+                            If PT.TimerPointNum(stepJ - 1) > 0 Then temp = YData(0, stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1) * VData(stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1) Else temp = 0
                         Else
                             temp = YData(0, stepJ - 1, PT.TimerPointNum(stepJ - 1)) * VData(stepJ - 1, PT.TimerPointNum(stepJ - 1))
                         End If
@@ -693,11 +693,11 @@ EndVP:
             For stepJ = 1 To maxchannels
                 If PT.BlockName(PT.Block(stepJ - 1)) Is Nothing Or BlockNotSaveYet(PT.Block(stepJ - 1)) = True Then GoTo EndI
 
-                If (PT.ChStatus(stepJ - 1) = PTStatus.PauseAll Or PT.ChStatus(stepJ - 1) = PTStatus.Finished Or PT.ChStatus(stepJ - 1) = PTStatus.NotUsed Or PT.ChStatus(stepJ - 1) = PTStatus.DutyOff) Then
-                    StatTable.Controls.Item(cl).Text = "0.00"
-                End If
                 If PT.ChStatus(stepJ - 1) <> PTStatus.NotUsed Then
                     cl = cl + 1
+                    If (PT.ChStatus(stepJ - 1) = PTStatus.PauseAll Or PT.ChStatus(stepJ - 1) = PTStatus.Finished Or PT.ChStatus(stepJ - 1) = PTStatus.NotUsed Or PT.ChStatus(stepJ - 1) = PTStatus.DutyOff) Then
+                        StatTable.Controls.Item(cl).Text = "0.00"
+                    End If
                     Dim y As Single
                     ' chn is a zero-based channel index. Only that one channel's current cell is
                     ' rewritten on this call, while the other rows are refreshed for every shown
@@ -716,6 +716,7 @@ EndVP:
                                     StatTable.Controls.Item(cl).Text = Format(y, "0.000")
                                 End If
                             ElseIf YData(0, stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1) <> -9999 Then
+                                If PT.ChStatus(stepJ - 1) = PTStatus.InProgress Then y = YData(0, stepJ - 1, PT.TimerPointNum(stepJ - 1) - 1)
                                 If SignalIsToneBurst(PT.Block(stepJ - 1)) = True Then
                                     StatTable.Controls.Item(cl).Text = Format(y, "0.00p")
                                 Else
@@ -757,7 +758,7 @@ EndLP:
             Next stepJ
             cl = cl + 1
             For stepJ = 1 To maxchannels
-                If PT.BlockName(PT.Block(stepJ - 1)) Is Nothing Then GoTo EndS
+                If PT.BlockName(PT.Block(stepJ - 1)) Is Nothing Or BlockNotSaveYet(PT.Block(stepJ - 1)) = True Then GoTo EndS
                 If PT.ChStatus(stepJ - 1) = PTStatus.NotUsed Then GoTo EndS
 
                 If PT.ChStatus(stepJ - 1) <> PTStatus.NotUsed Then
