@@ -67,6 +67,7 @@ Partial Public Class frmSigMaker
         Else
             GXMin = 10000
         End If
+        GSU.XMin(GN) = GXMin
 
     End Sub
 
@@ -90,10 +91,12 @@ Partial Public Class frmSigMaker
             GXMax = 20000
         ElseIf GXMax >= 5001 Then
             GXMax = 10000
-        ElseIf GXMax >= 10001 Then
+        ElseIf GXMax >= 1001 Then
             GXMax = 5000
         ElseIf GXMax >= 501 Then
             GXMax = 1000
+        ElseIf GXMax >= 201 Then
+            GXMax = 500
         ElseIf GXMax >= 101 Then
             GXMax = 200
         ElseIf GXMax >= 50.1 Then
@@ -103,6 +106,7 @@ Partial Public Class frmSigMaker
         ElseIf GXMax >= 10.1 Then
             GXMax = 20
         End If
+        GSU.XMax(GN) = GXMax
 
     End Sub
 
@@ -536,6 +540,7 @@ Partial Public Class frmSigMaker
 
 err_:
         MsgBox("Error ReadSetting Error = " & ErrorToString)
+        FileClose(1)
 
 
     End Sub
