@@ -50,6 +50,9 @@ Partial Public Class frmSigMaker
         ' FONT / TEXT_SECTION
         Try
             GSU.XLabel(1) = "Frequency [Hz]"
+            Dim oldGrphBM As Image = Grph_BM
+            Dim oldYBM As Image = Y_BM(iAx)
+            Dim oldXBM As Image = X_BM(iAx)
             Grph_BM = New Bitmap(graph.Width, graph.Height)
             ' The axis bitmaps are rebuilt on each call, so Y_BM and X_BM must already be
             ' allocated with at least one element.
@@ -97,6 +100,7 @@ Partial Public Class frmSigMaker
                         End If
                     End Using
                     g.DrawImage(X_BM(iAx), s2, s3)
+                    g.Dispose()
                     Select Case i
                         Case 0
                             X0.Image = X_BM(iAx)
@@ -139,6 +143,7 @@ Partial Public Class frmSigMaker
                         Next
                     End Using
                     G.DrawImage(Y_BM(iAx), s2, s3)    'may not be necessary
+                    G.Dispose()
                     Select Case i
                         Case 0
                             Y0.Image = Y_BM(iAx)
@@ -147,6 +152,7 @@ Partial Public Class frmSigMaker
             Next i
             'Grid at x0 
             'DRAW GRID
+            If myGraphic IsNot Nothing Then myGraphic.Dispose()
             myGraphic = Graphics.FromImage(Grph_BM)
             myGraphic.Clear(Color.WhiteSmoke)
             'X-grid********
@@ -169,6 +175,9 @@ Partial Public Class frmSigMaker
                 myGraphic.DrawLine(System.Drawing.Pens.LightGray, 0, logPlotValue * graph.Height, graph.Width, (logPlotValue * graph.Height))
             Next
             graph.Image = Grph_BM
+            If oldGrphBM IsNot Nothing Then oldGrphBM.Dispose()
+            If oldYBM IsNot Nothing Then oldYBM.Dispose()
+            If oldXBM IsNot Nothing Then oldXBM.Dispose()
         Catch
             MsgBox("Error SigMaker DrawGrid  Error = " & ErrorToString(), MsgBoxStyle.OkOnly)
         End Try
@@ -278,8 +287,9 @@ Partial Public Class frmSigMaker
         End Try
     End Function
     ''' <summary>
-    ''' Search cursor shared by every call to GetAmp. The scan below only moves it forward, so an
-    ''' ascending frequency sweep does not rescan the table from its first row on each call.
+    ''' Search cursor shared by every call to GetAmp. The scan below moves it forward, and a
+    ''' frequency at or below row af - 1 sends it back to row 0, so an ascending frequency sweep
+    ''' does not rescan the table from its first row on each call.
     ''' </summary>
     Private af As Single
 
@@ -302,6 +312,7 @@ Partial Public Class frmSigMaker
         If RadioButton4.Checked = True Then
             Dim fBand As Object
             fBand = Freq * 1.122462048309373 - Freq / 1.122462048309373
+            If af > 0 AndAlso RS426BResp(af - 1, 1) >= Freq Then af = 0
             ' Column 1 is compared with Freq and column 2 is read as dB. The scan stops at the
             ' first row whose frequency is not below Freq, or at the last row.
             While RS426BResp(af, 1) < Freq And af < UBound(RS426BResp)
@@ -309,7 +320,7 @@ Partial Public Class frmSigMaker
             End While
             If af = 1 Then
                 GetAmp = 10 ^ (RS426BResp(1, 2) / 20)
-            ElseIf af > UBound(RS426BResp) Then
+            ElseIf Freq > RS426BResp(UBound(RS426BResp), 1) Then
                 GetAmp = 10 ^ (RS426BResp(UBound(RS426BResp), 2) / 20)
             Else
                 ' Interpolation is linear in dB against linear frequency between rows af-1 and af,
@@ -327,12 +338,13 @@ Partial Public Class frmSigMaker
             GetAmp /= (Freq) ^ 0.5
         ElseIf RadioButton5.Checked = True Then
             ' Same lookup as above, on the IEC268_1 table, using the same shared cursor.
+            If af > 0 AndAlso IEC268_1(af - 1, 1) >= Freq Then af = 0
             While IEC268_1(af, 1) < Freq And af < UBound(IEC268_1)
                 af += 1
             End While
             If af = 1 Then
                 GetAmp = 10 ^ (IEC268_1(1, 2) / 20)
-            ElseIf af > UBound(IEC268_1) Then
+            ElseIf Freq > IEC268_1(UBound(IEC268_1), 1) Then
                 GetAmp = 10 ^ (IEC268_1(UBound(IEC268_1), 2) / 20)
             Else
                 slope = (IEC268_1(af, 2) - IEC268_1(af - 1, 2)) / (IEC268_1(af, 1) - IEC268_1(af - 1, 1))
