@@ -43,6 +43,7 @@ Partial Public Class frmSigMaker
             Exit Sub
         End If
         FileOpen(33, Filename, OpenMode.Random)
+        Try
         FilePut(33, RadioButton1.Checked)
         FilePut(33, RadioButton2.Checked)
         FilePut(33, RadioButton3.Checked)
@@ -154,7 +155,9 @@ Partial Public Class frmSigMaker
             FilePut(33, TT, , False)
             FilePut(33, PZF(CntPZType))
         Next CntPZType
-        FileClose(33)
+        Finally
+            FileClose(33)
+        End Try
         UpdateEQFile = True
     End Sub
     Private Sub OpenSettingsFile()
