@@ -73,10 +73,10 @@ Partial Public Class frmSigMaker
             For n = 1 To CInt(RepeatPeriod * Axisinfo.SampRate)
                 If n <= BurstSamples Then
                     WinFactor = 0.5 * (1 + Math.Cos(WindowPhase + n / BurstSamples * TwoPi))
-                    WaveData(n - 1) = WinFactor * BurstAmp * Math.Sin(n * TwoPi * Cycles / BurstSamples) + ToneAmp * Math.Cos(n * TwoPi * ToneFreq / (RepeatPeriod * Axisinfo.SampRate) + TwoPi / 7)
+                    WaveData(n - 1) = WinFactor * BurstAmp * Math.Sin(n * TwoPi * Cycles / BurstSamples) + ToneAmp * Math.Cos(n * TwoPi * ToneFreq / Axisinfo.SampRate + TwoPi / 7)
                     WaveData(n - 1) = WaveData(n - 1) + 1
                 Else
-                    WaveData(n - 1) = ToneAmp * Math.Cos(n * TwoPi * ToneFreq / (RepeatPeriod * Axisinfo.SampRate) + TwoPi / 7)
+                    WaveData(n - 1) = ToneAmp * Math.Cos(n * TwoPi * ToneFreq / Axisinfo.SampRate + TwoPi / 7)
                 End If
             Next
             WriteWaveFile(n, 1, WaveData, DataStoreRoot & "\Temp.wav")
@@ -248,10 +248,10 @@ Partial Public Class frmSigMaker
             LossFactor = (FilteredPower / UnfilteredPower) ^ 0.5
             lblFilterLoss.Text = "HP/LP Insertion Loss Factor:" & LossFactor.ToString("0.00") & " (" & (20 * Math.Log10(LossFactor)).ToString("0.00") & ")dB"
             SpectrumMag(i) = 0
-            ' The upper half mirrors the lower half in reverse order; with MaxBin 8, bin 4 copies
-            ' bin 3 and bin 7 copies bin 0.
+            ' The upper half mirrors the lower half in reverse order; with MaxBin 8, bin 5 copies
+            ' bin 3 and bin 7 copies bin 1.
             For i = MaxGridBin To MaxBin - 1
-                SpectrumMag(i) = SpectrumMag(MaxBin - i - 1)
+                SpectrumMag(i) = SpectrumMag(MaxBin - i)
             Next
             For i = 0 To MaxBin - 1
                 SFData(0, 1, i) = SpectrumFreq(i)
@@ -272,7 +272,7 @@ Partial Public Class frmSigMaker
                 If HighBin >= MaxBin - 1 Then HighBin = MaxBin - 1
                 BandPower = 0
                 For i = LowBin To HighBin
-                    BandPower = BandPower + (10 ^ (SpectrumMag(i) / 20)) ^ 2
+                    BandPower = BandPower + SpectrumMag(i) ^ 2
                 Next
                 Spectrum3rdOctMag(BandIdx + 17) = 20 * Math.Log10(BandPower ^ 0.5)
                 If HighBin = MaxBin Then
