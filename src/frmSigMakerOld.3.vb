@@ -86,15 +86,17 @@ Partial Public Class frmSigMakerOld
 
                     nTot = UBound(XData, 4)
                     For k = 0 To nTot     'Step through all data
-                        If XData(i, 0, k) = -9999 Or XData(i, 0, k) = -9998 Then GoTo EndOfThisLoop 'This puts in place to ignore datapoints that are not yet taken.
+                        If XData(i, 0, k) = -9999 Or XData(i, 0, k) = -9998 Then Continue For 'This puts in place to ignore datapoints that are not yet taken.
                         If XData(i, 0, k) > DataMax Then DataMax = XData(i, 0, k)
                         If XData(i, 0, k) < DataMin Then DataMin = XData(i, 0, k)
                     Next k
-' The first not-yet-taken point also jumps here, so no values after it are scanned. If the very
-' first point is a marker, XMin is left at 10000000 and XMax at -10000000.
+' Not-yet-taken points are skipped and the rest are still scanned. If no point has been taken
+' yet, XMin and XMax keep their previous values.
 EndOfThisLoop:
-                    GSU.XMin(j, i) = DataMin
-                    GSU.XMax(j, i) = DataMax
+                    If DataMin <= DataMax Then
+                        GSU.XMin(j, i) = DataMin
+                        GSU.XMax(j, i) = DataMax
+                    End If
 
                 End If
 
@@ -162,6 +164,7 @@ EndOfThisLoop:
 
 
                 gr.DrawImage(X_BM(j, i), YBoxWidth, boxleft)
+                gr.Dispose()
                 Select Case i
                     Case 0
                         X0.Image = X_BM(j, i)
@@ -194,7 +197,7 @@ EndOfThisLoop:
 
                         nTot = UBound(YData, 4)
                         For c As Integer = 0 To maxchannels - 1
-                            For k = 0 To nTot - 1     'Step through all data
+                            For k = 0 To nTot     'Step through all data
                                 If YData(i, c, k) = -9999 Then GoTo EndOfThisYLoop 'This puts in place to ignore datapoints that are not yet taken.
                                 If YData(i, c, k) > DataMax Then DataMax = YData(i, c, k)
                                 If YData(i, c, k) < DataMin Then DataMin = YData(i, c, k)
@@ -252,6 +255,7 @@ EndOfThisYLoop:
                     End Try
 
                     gr.DrawImage(Y_BM(j, i), YBoxWidth, boxleft)
+                    gr.Dispose()
 
                     Select Case i
                         Case 0
@@ -262,6 +266,7 @@ EndOfThisYLoop:
 
             Next i
             'plotting backgrounds
+            If Not myGraphic(j) Is Nothing Then myGraphic(j).Dispose()
             myGraphic(j) = Graphics.FromImage(Grph_BM(j))
             ' The background is cleared before any gridline, so lines from an earlier draw do not
             ' remain.
