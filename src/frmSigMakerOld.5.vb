@@ -126,9 +126,9 @@ Partial Public Class frmSigMakerOld
         For cnt = 0 To g
             f = DeltaF * cnt
             If RadioButton2.Checked = True Then
-                A = (1 / f ^ 0.5)
+                If cnt = 0 Then A = 0 Else A = (1 / f ^ 0.5)
             ElseIf RadioButton3.Checked = True Then
-                A = 1 / (f)
+                If cnt = 0 Then A = 0 Else A = 1 / (f)
             Else
                 A = 1
             End If
@@ -321,7 +321,7 @@ Partial Public Class frmSigMakerOld
 
                 ' Evaluates the sample at halfvBin - 1, the last sample of the first half, where
                 ' both halves meet.
-                HeatLevel = Abs(vBin * System.Math.Cos(6.283185308 * (halfvBin - 1) / 44100 * lFreq ^ (1 + slope * (halfvBin - 1) / halfvBin / 2)) + ToneLevel * System.Math.Cos(6.283185308 * (halfvBin - 1) * HeatFreq / 44100))
+                HeatLevel = Abs(vBin * System.Math.Cos(6.283185308 * (halfvBin - 1) / AxisInfo.SampRate * lFreq ^ (1 + slope * (halfvBin - 1) / halfvBin / 2)) + ToneLevel * System.Math.Cos(6.283185308 * (halfvBin - 1) * HeatFreq / AxisInfo.SampRate))
                 If (HeatLevel > maxa) Then
                     maxa = HeatLevel
                     TruevFreq = vFreq
@@ -333,14 +333,14 @@ Partial Public Class frmSigMakerOld
             'calculate the first part of the sine sweep so the heating tone is at the
             'beginning
             For i = 0 To halfvBin - 1
-                sinus(i) = vBin * Cos(6.283185308 * i / 44100 * lFreq ^ (1 + slope * i / halfvBin / 2)) + ToneLevel * Cos(6.283185308 * i * HeatFreq / 44100)
+                sinus(i) = vBin * Cos(6.283185308 * i / AxisInfo.SampRate * lFreq ^ (1 + slope * i / halfvBin / 2)) + ToneLevel * Cos(6.283185308 * i * HeatFreq / AxisInfo.SampRate)
             Next i
 
             ' Second half replays the sweep phase of index i backwards, so the sweep rises then
             ' falls symmetrically, while the heating tone uses the true index MaxBin - i and stays
             ' continuous.
             For i = halfvBin To 1 Step -1
-                sinus(MaxBin - i) = vBin * Cos(6.283185308 * i / 44100 * lFreq ^ (1 + slope * i / halfvBin / 2)) + ToneLevel * Cos(6.283185308 * (MaxBin - i) * HeatFreq / 44100)
+                sinus(MaxBin - i) = vBin * Cos(6.283185308 * i / AxisInfo.SampRate * lFreq ^ (1 + slope * i / halfvBin / 2)) + ToneLevel * Cos(6.283185308 * (MaxBin - i) * HeatFreq / AxisInfo.SampRate)
             Next i
 
             'write the data out (16 bit pcm)
@@ -458,10 +458,10 @@ Partial Public Class frmSigMakerOld
                     ' Raised-cosine envelope: 0 at i2 = 0 and at BandWidth, 1 at the midpoint; the
                     ' sine runs nCyc cycles over the burst.
                     SinToneF = 0.5 * (1 + Math.Cos(TwoPi + (i2 / BandWidth) * (6.283185308)))
-                    SinTone(i2 - 1) = SinToneF * TrueAmp * Math.Sin(i2 * 6.283185308 * nCyc / BandWidth) + SinAmp * System.Math.Cos(i2 * 6.283185308 * f2 / (nRepeat * AxisInfo.SampRate) + 6.283185308 / 7)
+                    SinTone(i2 - 1) = SinToneF * TrueAmp * Math.Sin(i2 * 6.283185308 * nCyc / BandWidth) + SinAmp * System.Math.Cos(i2 * 6.283185308 * f2 / AxisInfo.SampRate + 6.283185308 / 7)
                     SinTone(i2 - 1) = SinTone(i2 - 1) + 1
                 Else
-                    SinTone(i2 - 1) = SinAmp * System.Math.Cos(i2 * 6.283185308 * f2 / (nRepeat * AxisInfo.SampRate) + 6.283185308 / 7)
+                    SinTone(i2 - 1) = SinAmp * System.Math.Cos(i2 * 6.283185308 * f2 / AxisInfo.SampRate + 6.283185308 / 7)
                 End If
 
             Next i2
