@@ -117,6 +117,7 @@ Partial Public Class frmSigMakerOld
                 ElseIf RadioButton4.Checked Then
                     SYDataMag(0, 0, i) = SYDataMag(0, 0, i) * Pink(SFData(0, 0, i))
                     SYDataMag(0, 0, i) = SYDataMag(0, 0, i) * RS426BClipCompensation(SFData(0, 0, i))
+                    SYDataMag(0, 1, i) = SYDataMag(0, 0, i)
                 Else
                     SYDataMag(0, 1, i) = SYDataMag(0, 0, i)
                 End If
@@ -134,7 +135,7 @@ Partial Public Class frmSigMakerOld
                     DoubleFiltA2Check = DoubleFiltA2Check + SYDataMag(0, 1, i) ^ 2
                     Result = 1 / ((1 + (CurrentF / SFData(0, 1, i)) ^ FilterOrder) ^ 0.5)
                     SYDataMag(0, 0, i) = SYDataMag(0, 0, i) * Result
-                    SYDataMag(0, 1, i) = SYDataMag(0, 0, i) * Result
+                    SYDataMag(0, 1, i) = SYDataMag(0, 0, i)
                     DoubleFiltE2Check = DoubleFiltE2Check + SYDataMag(0, 1, i) ^ 2
                 Next
             End If
@@ -143,11 +144,13 @@ Partial Public Class frmSigMakerOld
                 ' The reciprocal lets the low-pass use the same formula as the high-pass, with
                 ' (f/fc) in place of (fc/f).
                 CurrentF = 1 / Val(txtLP3dBFreq.Text)
+                Dim HPApplied As Boolean = Val(txtHP3dBFreq.Text) > 0 And Val(cmbHPSlope.Text) > 0
+                If HPApplied Then DoubleFiltE2Check = 0.01
                 For i = 1 To MaxGridBin - 1
-                    DoubleFiltA2Check = DoubleFiltA2Check + SYDataMag(0, 1, i) ^ 2
+                    If Not HPApplied Then DoubleFiltA2Check = DoubleFiltA2Check + SYDataMag(0, 1, i) ^ 2
                     Result = 1 / ((1 + (CurrentF * SFData(0, 1, i)) ^ FilterOrder) ^ 0.5)
                     SYDataMag(0, 0, i) = SYDataMag(0, 0, i) * Result
-                    SYDataMag(0, 1, i) = SYDataMag(0, 0, i) * Result
+                    SYDataMag(0, 1, i) = SYDataMag(0, 0, i)
                     DoubleFiltE2Check = DoubleFiltE2Check + SYDataMag(0, 1, i) ^ 2
                 Next
             End If
@@ -223,7 +226,7 @@ Partial Public Class frmSigMakerOld
             ' The crest factor is 20*log10(peak/RMS). A sine gives about 3.01 dB.
             CrestFactor = 20 * (Math.Log10(TempMax / ((MaxTime / MaxBin) ^ 0.5)))
 
-            If Math.Abs(1 - (CrestFactor / Val(txtCF.Text))) * 100 > Val(txtCFTol.Text) Then
+            If Val(txtCF.Text) > 0 AndAlso Math.Abs(1 - (CrestFactor / Val(txtCF.Text))) * 100 > Val(txtCFTol.Text) Then
                 lblActCF.ForeColor = Color.Red
             Else
                 lblActCF.ForeColor = Color.Black
