@@ -18,6 +18,7 @@ Partial Public Class frmSigMakerOld
         Dim j As Integer
         Dim TrueBin2 As Single
         Dim TrueBin3 As Single
+        Dim FirstNew As Integer
 
         If Val(cmbFFTOrder.Text) = 0 Then
             MsgBox("First select the FFT Order")
@@ -49,7 +50,7 @@ Partial Public Class frmSigMakerOld
                 MultForMT = 1.414
                 OctaveSpecificer = 1
             Case "1/2 Octave + 1 Bin"
-                MultForMT = 2
+                MultForMT = 1.414
                 OctaveSpecificer = 1
                 AddForMT = 1
             Case "1/3 Octave"
@@ -126,7 +127,9 @@ Partial Public Class frmSigMakerOld
             NextFreqSpacing = TrueBin3
         End If
 
-        j = -1
+        FirstNew = grdSpect.Rows.Count
+        If grdSpect.NewRowIndex >= 0 Then FirstNew = grdSpect.NewRowIndex
+        j = FirstNew - 1
         ' Ends once the tone passes the stop value by more than one bin, or reaches 21000 Hz. A
         ' stop of 1000 Hz with a 2 Hz bin still admits a tone at 1002 Hz.
         While Val(NextFreqSpacing) <= StartFreqSpacing + DeltaF And NextFreqSpacing < 21000
@@ -143,17 +146,17 @@ Partial Public Class frmSigMakerOld
             MTBins(j) = CInt(NextFreqSpacing / DeltaF)
 
             ' "All" and the "Every ... Bin" choices step linearly by that many bins. Every octave
-            ' choice multiplies by its ratio instead.
+            ' choice multiplies by its ratio instead, then adds its extra bins.
             If OctaveSpecificer <> 1 Or cmbFreqSpace.Text = "All" Then
                 NextFreqSpacing = NextFreqSpacing + (DeltaF * OctaveSpecificer)
             Else
-                NextFreqSpacing = NextFreqSpacing * MultForMT
+                NextFreqSpacing = NextFreqSpacing * MultForMT + (DeltaF * AddForMT)
             End If
 
         End While
 
         'Put the MT arrays in the datagrid
-        For i = 0 To j
+        For i = FirstNew To j
             ' New tones start at unit level, which shows as 0.000 dB in the grid.
             MTLevel(i) = 1.0#
             grdSpect.Rows.Add(Format(MTBins(i) * DeltaF, "0.0"), Format(20 * Log10(MTLevel(i)), "0.000"), Format(MTPhase(i), "0.0000"))
@@ -186,16 +189,21 @@ Partial Public Class frmSigMakerOld
         TrueBin = 1.0#
         ' Grid row k writes array slot k, so the arrays need at least as many entries as the grid
         ' has rows.
+        If MTBins Is Nothing OrElse MTBins.Length < grdSpect.Rows.Count Then
+            ReDim Preserve MTBins(grdSpect.Rows.Count - 1)
+            ReDim Preserve MTLevel(grdSpect.Rows.Count - 1)
+            ReDim Preserve MTPhase(grdSpect.Rows.Count - 1)
+        End If
         For k = 0 To grdSpect.Rows.Count - 1
             MTBins(k) = CInt(CSng(grdSpect(0, k).Value) / DeltaF)
             ' Text cells go through Val, which gives 0 when no leading number is found. Typed
             ' cells are converted directly.
-            If grdSpect(1, k).Value.GetType Is GetType(String) Then
+            If TypeOf grdSpect(1, k).Value Is String Then
                 MTLevel(k) = CSng(Val(grdSpect(1, k).Value))
             Else
                 MTLevel(k) = CSng(grdSpect(1, k).Value)
             End If
-            If grdSpect(2, k).Value.GetType Is GetType(String) Then
+            If TypeOf grdSpect(2, k).Value Is String Then
                 MTPhase(k) = CSng(Val(grdSpect(2, k).Value))
             Else
                 MTPhase(k) = CSng(grdSpect(2, k).Value)
@@ -263,18 +271,17 @@ Partial Public Class frmSigMakerOld
 
             ' CopyFile fails if the target exists, so the old file is deleted only after the user
             ' agrees.
+            ' The generated waveform lives in Temp.wav, and there is nothing to copy without
+            ' it.
+            If Not My.Computer.FileSystem.FileExists(DataStoreRoot + "\Temp.wav") Then
+                MsgBox("No generated signal to save.")
+                Exit Sub
+            End If
             If My.Computer.FileSystem.FileExists(FilePath) Then
                 Resp = MsgBox("A signal with name " & FilePath & " in the Test Signals directory already exists.  Do you want to overwrite?", MsgBoxStyle.YesNo)
                 If Resp = MsgBoxResult.Yes Then
                     Kill(FilePath)
                 Else
-                    Exit Sub
-                End If
-            Else
-                ' The generated waveform lives in Temp.wav, and there is nothing to copy without
-                ' it.
-                If Not My.Computer.FileSystem.FileExists(DataStoreRoot + "\Temp.wav") Then
-                    MsgBox("No generated signal to save.")
                     Exit Sub
                 End If
             End If
