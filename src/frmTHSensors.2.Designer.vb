@@ -442,7 +442,7 @@ Partial Class frmTHSensors
         Me.txtTHSensor_12.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtTHSensor_12.Size = New System.Drawing.Size(109, 20)
         Me.txtTHSensor_12.TabIndex = 106
-        Me.txtTHSensor_12.Tag = "13"
+        Me.txtTHSensor_12.Tag = "12"
         '
         'txtTHSensor_13
         '
