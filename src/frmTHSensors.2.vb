@@ -58,6 +58,7 @@ Get_RelHum:
                     End If
 
                     PT.SensorCalVal(c) = Val(SensorOfset)
+                    Dim PrevCalVal2 As Object = PT.SensorCalVal2(c)
                     PT.SensorCalVal2(c) = Val(SensorSlope)
                     Dim currentVal As Single = 0.0
                     Dim j1 As Short = 0
@@ -73,8 +74,8 @@ Get_RelHum:
 
                     ' The factor is slope / RH times the average reading. For example, slope 30,
                     ' RH 50 and an average of 10 give 0.6 * 10 = 6, which is above 5.0 and is
-                    ' stored. Offset and slope were already stored in the two factor values
-                    ' whether or not this passes.
+                    ' stored. Offset and slope were already stored in the two factor values;
+                    ' the offset stays whether or not this passes, and the slope is put back if it fails.
                     If ((PT.SensorCalVal2(c) / CType(ReadingRH, Double)) * (currentVal / j1)) > 5.0 Then
                         PT.SensorCalVal2(c) = (PT.SensorCalVal2(c) / CType(ReadingRH, Double)) * (currentVal / j1)
                         MsgBox("Calibration of sensor #" & (c + 1).ToString & " was successful.  Check the box and enter a name for the sensor to use it during testing.")
@@ -82,6 +83,7 @@ Get_RelHum:
                             frmTHSensorMon.UpdateToolStripMenuItem.PerformClick()
                         End If
                     Else
+                        PT.SensorCalVal2(c) = PrevCalVal2
                         MsgBox("Calibration not successful.  Check the setup and try again.")
                     End If
                 Else
@@ -96,6 +98,7 @@ Get_TempCal:
                         If Response = MsgBoxResult.Cancel Then Exit Sub
                         GoTo Get_TempCal
                     End If
+                    Dim PrevCalVal As Object = PT.SensorCalVal(c)
                     PT.SensorCalVal(c) = 0.0 'Need to set cal val to zero so conversion is correct.
                     ' Indices 0 to 30 give 31 slots, one for each pass of the loops below.
                     Dim ReadV(30) As Single
@@ -126,8 +129,10 @@ Get_TempCal:
                     ' The spread must stay within 1% of the mean. A mean of 0.3 with a spread of
                     ' 0.004 is 1.3%, so it is rejected.
                     If variance / SensorValue > 0.01 Then
+                        PT.SensorCalVal(c) = PrevCalVal
                         MsgBox("One or more bad readings. Check setup and try again.")
                     ElseIf (SensorValue < 0.2) Or (SensorValue > 0.5) Then
+                        PT.SensorCalVal(c) = PrevCalVal
                         MsgBox("Calibration Problem.  Calibration unsuccessful. Check Setup and try again.  You may have to exit and restart the program.  It is possible that communication to the USB has been lost. Do not plug/unplug temperature/humidity sensors with the USB cables plugged in.")
                     Else
                         PT.SensorCalVal(c) = SensorValue
@@ -143,7 +148,7 @@ Get_TempCal:
         Next
         Me.Text = "Sensor Calibration."
         ' This also runs after a failed check, so the new SensorType is saved. For temperature,
-        ' the zeroed factor is saved too. A Cancel exits earlier and saves nothing.
+        ' the earlier factor is restored before saving. A Cancel exits earlier and saves nothing.
         SaveSensorSetup()
         Call EnableCalibratedChannels()
     End Sub
@@ -182,8 +187,9 @@ Get_TempCal:
 
             FileClose(11)
 
-        Catch
+        Catch ex As Exception
             FileClose(11)
+            MsgBox("Sensor setup could not be saved. " & ex.Message)
         End Try
 
     End Sub
