@@ -43,6 +43,7 @@ Public Class frmZMinSetup
             Else
                 ' Disabled so the DoEvents loop during the sweep cannot start a second one.
                 Button1.Enabled = False
+                Button3.Text = "Abort"
 
                 ' The list shows 1-based channel numbers; the sweep takes a 0-based channel.
                 GetZMin(Val(cmbAvailableChannels.Text) - 1, MinZ)
@@ -67,7 +68,7 @@ Public Class frmZMinSetup
 
         '   Generate the test signal (a sine wave)
         For i = 0 To SigLength - 1
-            TestSignal(2 * i) = Math.Cos((6.283185308 * TestFreq) * i / 44100) * 32766
+            TestSignal(2 * i) = Math.Cos((6.283185308 * TestFreq) * i / CInt(AxisInfo.SampRate)) * 32766
             TestSignal(2 * i + 1) = TestSignal(2 * i)
             CVar(i).Re = TestSignal(2 * i)
         Next
@@ -230,11 +231,11 @@ StartOver:
             BinNumMin = BinNumZmin - WindowSize
             MaxFreq = BinNumZmin + WindowSize
         End If
-        If BinNumZmin < MinSearchBin Then
-            BinNumZmin = MinSearchBin
+        If BinNumMin < MinSearchBin Then
+            BinNumMin = MinSearchBin
         End If
-        If BinNumZmin > MaxSearchBin Then
-            BinNumZmin = MaxSearchBin
+        If MaxFreq > MaxSearchBin Then
+            MaxFreq = MaxSearchBin
         End If
         ' CInt rounds half to even, so a window of 7 bins narrows 7, 4, 2, 1, then 0.5 rounds to 0
         ' and the search ends.
@@ -245,7 +246,7 @@ Exit_Sub:
         StopTestSignal(ChNum)
 
         Label2.Text = "Zmin [Ohms]"
-        GetZMin = SweepResult
+        GetZMin = ResultHolder
         lblZMinFreq.Text = Format(ZMinFreq, "0.0")
         lblZMin.Text = Format(ResultHolder, "0.00")
 Out:
