@@ -156,8 +156,8 @@ Module top16VB2005
             WriteDutyCycleFailDebug("USB Error in setOutputs DevCount = " & DevCount.ToString & " Attempting port re-cycle", False, 99)
 
             For I As Integer = 0 To Loops - 1
-                FT_Status = FT_Close(Top16Handle(I))
                 FT_Status = FT_CyclePort(Top16Handle(I))
+                FT_Status = FT_Close(Top16Handle(I))
                 Top16Handle(I) = 0
             Next
             Name = vbNullChar
