@@ -102,7 +102,7 @@ Partial Public Class frmSigMaker
 
 
 
-        If Abs((1 - CalRMS / Val(txtNoiseCF.Text)) * 100) > Val(txtNoiseCFTol.Text) Then
+        If Val(txtNoiseCF.Text) > 0 AndAlso Abs((1 - CalRMS / Val(txtNoiseCF.Text)) * 100) > Val(txtNoiseCFTol.Text) Then
             txtNoiseActCF.ForeColor = System.Drawing.Color.Red
         Else
             txtNoiseActCF.ForeColor = System.Drawing.Color.Black
