@@ -201,9 +201,20 @@ Public Class BlockSetupTests
                        Assert.Equal(maxchannels, CInt(PT.Block(3)))
                        Assert.Equal("Ch 4", Box(f, 3).Text.Trim())
                        Assert.Equal(PTStatus.NewBlockWaitingToStart, PT.ChStatus(2))
-                       ' As after a run that collected data, so that Remove offers to archive it.
-                       PT.BlockMaxTimerPoint(f.cmbBlockName.SelectedIndex) = 2
                    End Sub)
+            ' An edit left unsaved, then New with No to saving it: the saved block keeps its place.
+            Ui.MessageBoxButton = "No"
+            Ui.Run(Sub()
+                       Dim blocks = PT.TotBlocks
+                       f.cmdEditBlock.PerformClick()
+                       f._Command1_2.PerformClick()
+                       Assert.Equal(blocks, PT.TotBlocks)
+                       Assert.Equal(blocks - 1, f.cmbBlockName.Items.IndexOf("BST Edit"))
+                       ' As after a run that collected data, so that Remove offers to archive it.
+                       PT.BlockMaxTimerPoint(blocks - 1) = 2
+                   End Sub)
+            Ui.MessageBoxButton = "OK"
+            Assert.Contains("You did not save the last block.  Do you want to?", Ui.TakeMessages())
             File.Delete(DataStoreRoot & "\Archived Data\BST Edit.arc")
             RemoveBlock(f, "BST Edit")
             Ui.Run(Sub()

@@ -73,6 +73,11 @@ Public Class MainWindowTests
                  Assert.Equal(6.0F, GlobalsMod.MinImpedance(2))
                  Assert.Equal(12.0F, GlobalsMod.MaxCurr(3))
                  Assert.Equal(40.0F, GlobalsMod.MaxVoltage(7))
+                 ' A setup file whose backup copy is missing is read as it is.
+                 File.Delete(Store & "\PTSetup\PTSetupBackUp.bin")
+                 GlobalsMod.MaxCurr(3) = 0
+                 Assert.Equal("ok", GlobalsMod.ReadPTCalValsAndDevices())
+                 Assert.Equal(12.0F, GlobalsMod.MaxCurr(3))
                  main.IOSetupToolStripMenuItem.PerformClick()
                  io = Global.LifeTest.My.MyProject.Forms.IOSetup
                  Assert.Equal("Primary Sound Driver", io.Combo1(1).Text)

@@ -300,14 +300,16 @@ Public Class WindowsTests
 
     ''' <summary>
     ''' Exports block blk as the main window's File > Export Selected Block does, into csv, with the
-    ''' given channel boxes (by channel index) unticked first. Returns the lines of the file.
+    ''' given point reduction (none if empty) and channel boxes (by channel index) unticked first.
+    ''' Returns the lines of the file.
     ''' </summary>
-    Private Shared Function ExportBlock(ByVal main As PTMainForm, ByVal blk As Short, ByVal csv As String, ParamArray untick As Short()) As String()
+    Private Shared Function ExportBlock(ByVal main As PTMainForm, ByVal blk As Short, ByVal csv As String, ByVal reduce As String, ParamArray untick As Short()) As String()
         main.cmbMainBlockSelector.SelectedIndex = blk + 1
         main.ExportSelectedBlockToolStripMenuItem.PerformClick()
         Dim export = Forms.ExportData
         Try
             Assert.Equal("Block To Export: " & PT.BlockName(blk), export.Label1.Text)
+            If reduce <> "" Then export.ComboBox1.Text = reduce
             For Each ch In untick
                 export.SetDUTCheckState(ch, False)
             Next
@@ -338,7 +340,7 @@ Public Class WindowsTests
                        main.ExportSelectedBlockToolStripMenuItem.PerformClick()
                        Assert.Equal({False, True, True}, {Forms.ExportData.CBox5.Checked, Forms.ExportData.CBox6.Checked, Forms.ExportData.CBox7.Checked})
                        Forms.ExportData.Close()
-                       Dim lines = ExportBlock(main, blk, csv)
+                       Dim lines = ExportBlock(main, blk, csv, "")
 
                        ' The block's header lines, the status and column rows, then one row a point.
                        Assert.Equal("Block:ExportWin", lines(0))
@@ -354,9 +356,19 @@ Public Class WindowsTests
 
                        ' A harmless mistake: with no channel ticked the form has no check of its
                        ' own, and the file holds the header lines with no data rows.
-                       lines = ExportBlock(main, blk, csv.Replace("Win.csv", "None.csv"), 6, 7)
+                       lines = ExportBlock(main, blk, csv.Replace("Win.csv", "None.csv"), "", 6, 7)
                        Assert.Equal("Block:ExportWin", lines(0))
                        Assert.DoesNotContain(lines, Function(l) l.Contains("1.620"))
+
+                       ' Every twenty-fifth point of 61 gives points 0, 25 and 50.
+                       PT.TimerPointNum(6) = 60
+                       main.RedimDataXYArrays(6)
+                       For p = 0 To 60
+                           XData(0, 6, p) = p
+                       Next
+                       lines = ExportBlock(main, blk, csv.Replace("Win.csv", "25th.csv"), "Every Twenty Fifth Data Point", 7)
+                       header = Array.FindIndex(lines, Function(l) l.Contains("Ch:7[Mins],"))
+                       Assert.Equal({"0.000", "25.000", "50.000"}, lines.Skip(header + 1).Select(Function(l) l.Split(","c)(0).Trim()))
                    Finally
                        RemoveBlock(other, {5, 6, 7})
                    End Try
@@ -385,6 +397,7 @@ Public Class WindowsTests
                    Finally
                        setup.Dispose()
                        RemoveBlock(blk, {6, 7})
+                       PT.SpkrID(7) = ""
                    End Try
                    Assert.True(File.Exists(arc))
 
@@ -404,6 +417,7 @@ Public Class WindowsTests
                        Assert.Equal(4, PT.TimerPointNum(7))
                        Assert.Equal(30.0!, XData(0, 7, 3))
                        Assert.Equal(1.73!, YData(0, 7, 3))
+                       Assert.Equal("DUT8", PT.SpkrID(7))
                        Assert.Equal("2.5", main.lblTestLength.Text)
                        Assert.Equal({0.0133!, 12.5!}, {PT2.Sd(0), PT2.Mms(0)})
                    Finally
