@@ -313,9 +313,7 @@ Partial Friend Class PTMainForm
                 For Count = 0 To MaxChannels - 1
                     If PT.ChStatus(Count) = PTStatus.InProgress And PT.TimerPointNum(Count) > 0 Then
 
-                        If PT.TimerPointNum(Count) > 0 Then
-                            PT.TimerPointNum(Count) = PT.TimerPointNum(Count) - 1
-                        End If
+                        PT.TimerPointNum(Count) = PT.TimerPointNum(Count) - 1
 
                     End If
                 Next

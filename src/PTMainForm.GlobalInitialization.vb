@@ -494,8 +494,7 @@ Partial Class PTMainForm
 
             ' 100 to 199 selects temperature, 200 and up selects humidity, and 1 to 99 picks
             ' SSPLabels(value - 1) where that label exists. For example, 3 gives "Re". Zero or
-            ' less leaves the label as it
-            ' is.
+            ' less leaves the label as it is.
             If PT.ViewParameter1 > 99 And PT.ViewParameter1 < 200 Then
                 If TempUnitsInFarenheight Then
                     GSU.YLabel(GN, 1) = "Deg F"

@@ -253,8 +253,7 @@ Partial Friend Class PTMainForm
                         MinCurCH1 = 10000000.0
                         MaxIndex = UBound(YData, 3)
                         ' With fewer than three Y points auto-scaling is skipped for this axis,
-                        ' so this Exit For is not reached and every axis is still drawn.
-                        If MaxIndex < 2 Then Exit For
+                        ' and every axis is still drawn.
                         For Ch = 0 To maxchannels - 1
                             For J = 0 To MaxIndex
                                 ' Each channel stops at its first -9999; -9998 is not treated as a

@@ -269,14 +269,14 @@ Partial Public Class frmSigMakerOld
 
             End If
 
-            ' CopyFile fails if the target exists, so the old file is deleted only after the user
-            ' agrees.
             ' The generated waveform lives in Temp.wav, and there is nothing to copy without
             ' it.
             If Not My.Computer.FileSystem.FileExists(DataStoreRoot + "\Temp.wav") Then
                 MsgBox("No generated signal to save.")
                 Exit Sub
             End If
+            ' CopyFile fails if the target exists, so the old file is deleted only after the user
+            ' agrees.
             If My.Computer.FileSystem.FileExists(FilePath) Then
                 Resp = MsgBox("A signal with name " & FilePath & " in the Test Signals directory already exists.  Do you want to overwrite?", MsgBoxStyle.YesNo)
                 If Resp = MsgBoxResult.Yes Then

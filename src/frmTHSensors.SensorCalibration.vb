@@ -58,7 +58,7 @@ Get_RelHum:
                     End If
 
                     PT.SensorCalVal(c) = Val(SensorOfset)
-                    Dim PrevCalVal2 As Object = PT.SensorCalVal2(c)
+                    Dim PrevCalVal2 As Single = PT.SensorCalVal2(c)
                     PT.SensorCalVal2(c) = Val(SensorSlope)
                     Dim currentVal As Single = 0.0
                     Dim j1 As Short = 0
@@ -98,7 +98,7 @@ Get_TempCal:
                         If Response = MsgBoxResult.Cancel Then Exit Sub
                         GoTo Get_TempCal
                     End If
-                    Dim PrevCalVal As Object = PT.SensorCalVal(c)
+                    Dim PrevCalVal As Single = PT.SensorCalVal(c)
                     PT.SensorCalVal(c) = 0.0 'Need to set cal val to zero so conversion is correct.
                     ' Indices 0 to 30 give 31 slots, one for each pass of the loops below.
                     Dim ReadV(30) As Single
