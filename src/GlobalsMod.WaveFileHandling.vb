@@ -211,8 +211,7 @@ Partial Module GlobalsMod
                         My.Computer.FileSystem.DeleteFile(DataStoreRoot & "\PTest Signals\" & DestFileOld)
                     End If
                     My.Computer.FileSystem.MoveFile(WaveNameWithPath, DataStoreRoot & "\PTest Signals\" & DestFileOld)
-                    PTBlock.cmbTestSignal.Items.Remove(PTBlock.cmbTestSignal.SelectedIndex)
-                    PTBlock.cmbTestSignal.Items.Add(DestFileOld)
+                    PTBlock.cmbTestSignal.Items(PTBlock.cmbTestSignal.SelectedIndex) = DestFileOld
                     PTBlock.cmbTestSignal.Text = DestFileOld
                     Return Cf
                 End If
@@ -253,9 +252,8 @@ Partial Module GlobalsMod
                 ' remains.
                 If My.Computer.FileSystem.FileExists(WaveNameWithPath) Then My.Computer.FileSystem.DeleteFile(WaveNameWithPath)
 
-                PTBlock.cmbTestSignal.Items.Remove(PTBlock.cmbTestSignal.SelectedIndex)
                 s2 = DestFile.Substring(DestFile.LastIndexOf("\") + 1)
-                PTBlock.cmbTestSignal.Items.Add(s2)
+                PTBlock.cmbTestSignal.Items(PTBlock.cmbTestSignal.SelectedIndex) = s2
                 PTBlock.cmbTestSignal.Text = s2
             Catch
                 LogError("Error reading CheckSignalAndSetPeakToFS Error = " & ErrorToString, True, 0, 0)

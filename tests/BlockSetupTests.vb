@@ -126,6 +126,7 @@ Public Class BlockSetupTests
                        f.cmbTestSignal.Items.Add("SR-BST New.wav")
                        f.cmbTestSignal.SelectedItem = "SR-BST New.wav"
                        Assert.Equal(ramp, f.cmbTestSignal.Text)
+                       Assert.False(f.cmbTestSignal.Items.Contains("SR-BST New.wav"))
                        f._Command1_3.PerformClick()
                        Assert.Equal(ramp, PT.SignalName(blk))
                        For ch = 0 To 2
