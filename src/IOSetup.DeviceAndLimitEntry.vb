@@ -39,8 +39,10 @@ Partial Friend Class IOSetup
 		ReturnValue = numDevs - 1
 
 		For i = 0 To ReturnValue
-			Call WritePTCalValsAndDevices()
-			Exit Sub
+			If Combo2(CmbBoxNum).Text = ADev.AllCapDeviceNames(i) Then
+				Call WritePTCalValsAndDevices()
+				Exit Sub
+			End If
 		Next i
 
 		'First check to see if sound card was found
