@@ -257,6 +257,8 @@ Partial Friend Class PTBlock
                 GlobalsMod.PT.FinalPwr(Me.cmbBlockName.SelectedIndex) = Val(Me.fpwr.Text) ^ 2 / GlobalsMod.PT.NomImp(Me.cmbBlockName.SelectedIndex)
                 GlobalsMod.PT.PowerUnits(Me.cmbBlockName.SelectedIndex) = "Vrms"
             End If
+            S = GlobalsMod.PT.InitPower(Me.cmbBlockName.SelectedIndex)
+            C = GlobalsMod.PT.FinalPwr(Me.cmbBlockName.SelectedIndex)
 
             ' Under TestIO every channel gets a level of -60 dB, so the uncalibrated-channel check
             ' in the next loop does not stop the save.
@@ -295,7 +297,7 @@ Partial Friend Class PTBlock
                         MsgBox("Impedance is below Channel " & (Str(K + 1 + GlobalsMod.BaseChannel)) & " minimum of " & Str(GlobalsMod.MinImpedance(K)) & " Ohms.  Check I/O Setup.  Block will not be saved.")
                         SaveError = True
                     End If
-                    PotentialVoltage = (S / Val(Me.NomImp.Text)) ^ 0.5
+                    PotentialVoltage = (S * Val(Me.NomImp.Text)) ^ 0.5
                     If PotentialVoltage > GlobalsMod.MaxVoltage(K) And Not (K >= GlobalsMod.ActualCh And GlobalsMod.SimCh9to25 = True) Then
                         MsgBox("Voltage requirement too high on channel " & (Str(K + 1 + GlobalsMod.BaseChannel)) & ".  Maximum of " & Str(GlobalsMod.MaxVoltage(K)) & " Volts(rms). Check I/O Setup.  Block will not be saved.")
                         SaveError = True

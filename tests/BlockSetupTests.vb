@@ -362,8 +362,24 @@ Public Class BlockSetupTests
                        Assert.Equal(blocks, f.cmbBlockName.Items.Count)
                        Assert.Equal(blocks, CInt(PT.TotBlocks))
                    End Sub)
+
+            ' A power that needs more than the channel's 50 V, at the start or at the end of a
+            ' ramp, is refused: 400 W into 8 ohms is 56.6 V.
+            Ui.TakeMessages()
+            NewBlock(f, "BST Limits", 0)
+            Ui.Run(Sub()
+                       f.Pwr.Text = "400"
+                       f._Command1_3.PerformClick()
+                       f.Pwr.Text = "50"
+                       f.chkPwrRamp.CheckState = CheckState.Checked
+                       f.fpwr.Text = "400" : f.PStep.Text = "1" : f.StepDur.Text = "1"
+                       f._Command1_3.PerformClick()
+                   End Sub)
+            Assert.Equal({"Voltage requirement too high on channel  1.  Maximum of  50 Volts(rms). Check I/O Setup.  Block will not be saved.",
+                          "Voltage requirement for Final Power setting too high on channel  1.  Maximum of  50 Volts(rms). Check I/O Setup.  Block will not be saved."}, Ui.TakeMessages())
+            Assert.False(File.Exists(Header("BST Limits")))
         Finally
-            Finish(f, "BST Empty")
+            Finish(f, "BST Limits", "BST Empty")
         End Try
     End Sub
 
