@@ -36,9 +36,9 @@ Partial Friend Class PTMainForm
             ' clear out and old data further down the array so the reports don't show the old data
             VData(chn, PT.TimerPointNum(chn) + 1) = -9999
             If CalcPilotToneImpNow(chn) Then
-                ' ReDim Preserve can only change the last dimension. This grows the point count by
-                ' one for every channel.
-                ReDim Preserve PToneImp(maxchannels - 1, 1, PT2.PilotTonePtNum(chn) + 1)
+                ' ReDim Preserve can only change the last dimension. This makes room for this
+                ' channel's next point without cutting off another channel's longer list.
+                ReDim Preserve PToneImp(maxchannels - 1, 1, Math.Max(PT2.PilotTonePtNum(chn) + 1, UBound(PToneImp, 3)))
                 ' The simulated impedance starts at NomImp when the time is 0 and approaches 1.7 ×
                 ' NomImp as the time grows.
                 PToneImp(chn, 1, PT2.PilotTonePtNum(chn)) = PT.NomImp(PT.Block(chn)) + 0.5 * PT.NomImp(PT.Block(chn)) * (1 - Math.Pow(2.73, -XData(0, chn, PT.TimerPointNum(chn)))) _

@@ -275,6 +275,13 @@ Public Class RunTests
                    main.cmbMainBlockSelector.SelectedIndex = 1
                    Dim PTs = Function(ch As Integer) GlobalsMod.PT.TimerPointNum(ch)
                    Dim buttons As New List(Of String), a1 = 0, b1 = 0, a2 = 0, b2 = 0, b3 = 0, pauseTime = 0.0, aStatus = 0, aLabel = ""
+                   Dim bPilot As Single() = Nothing, aPilot = 0
+                   Dim pilots = Function(ch As Integer) GlobalsMod.PT2.PilotTonePtNum(ch)
+                   ' Both blocks take a pilot-tone impedance at every point.
+                   For b = 0 To 1
+                       GlobalsMod.PT2.CheckImpWithPilotTone(b) = True
+                       GlobalsMod.PT2.PilotTonePeriod(b) = 0
+                   Next
                    Ui.MessageBoxButton = "Yes"
                    Try
                        RunLifeTest(main,
@@ -286,15 +293,17 @@ Public Class RunTests
                                                             a1 = PTs(0) : b1 = PTs(2)
                                                             main._cmdPTBlockControl_0.PerformClick()
                                                         End Sub),
-                           Once(Function() PTs(2) >= b1 + 2, Sub()
+                           Once(Function() PTs(2) >= b1 + 2 And pilots(2) >= pilots(0) + 3, Sub()
+                                                                 aPilot = pilots(0)
                                                                  buttons.Add(main._cmdPTBlockControl_0.Text)
                                                                  aStatus = GlobalsMod.PT.ChStatus(0) : aLabel = main._lblPTStat_0.Text
                                                                  a2 = PTs(0) : b2 = PTs(2)
                                                                  main._cmdPTBlockControl_0.PerformClick()
                                                              End Sub),
-                           Once(Function() PTs(0) >= a2 + 2, Sub()
+                           Once(Function() PTs(0) >= a2 + 2 And pilots(0) > aPilot, Sub()
                                                                  buttons.Add(main._cmdPTBlockControl_0.Text)
                                                                  pauseTime = GlobalsMod.PT.TotPauseTime(0)
+                                                                 bPilot = Enumerable.Range(0, pilots(2)).Select(Function(k) GlobalsMod.PToneImp(2, 1, k)).ToArray()
                                                                  main._cmdPTBlockControl_0.PerformClick()
                                                              End Sub),
                            Once(Function() main._cmdPTBlockControl_1.Enabled, Sub()
@@ -304,6 +313,9 @@ Public Class RunTests
                            Once(Function() PTs(2) > b3, AddressOf main.Run_PowerTest.PerformClick))
                    Finally
                        Ui.MessageBoxButton = "OK"
+                       For b = 0 To 1
+                           GlobalsMod.PT2.CheckImpWithPilotTone(b) = False
+                       Next
                    End Try
 
                    ' Pause stops block A's channels while block B goes on measuring.
@@ -312,8 +324,10 @@ Public Class RunTests
                    Assert.Equal("Ch 1  OK/Paused", aLabel)
                    Assert.Equal(a1, a2)
                    Assert.True(b2 >= b1 + 2)
-                   ' Resume measures A again and counts the paused time.
+                   ' Resume measures A again and counts the paused time. B's pilot-tone points, more
+                   ' than A's by then, are all kept when A takes its next one.
                    Assert.True(pauseTime > 0)
+                   Assert.True(bPilot.Length >= aPilot + 3 And bPilot.All(Function(z) z > 0), "B's pilot-tone impedances " & String.Join(" ", bPilot))
                    ' Reset (after a pause) asks, then clears block A back to a new block; B runs on.
                    Assert.Contains(Ui.TakeMessages(), Function(m) m.StartsWith("Are you sure you want to reset block RunJob3A(1)"))
                    For ch = 0 To 1
