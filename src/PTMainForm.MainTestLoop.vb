@@ -442,7 +442,7 @@ ProcessError:
                         If CrntTime <= 0 And PT.ChStatus(CH) <> PTStatus.Finished And PT.Block(CH) <> maxchannels Then
                             tempCrntTime.Value = "0.0"
                             PT.ChStatus(CH) = PTStatus.Finished
-                            If Run_PowerTest.Text = "Stop LifeTest" Then ADev.vol(l) = -10000 'Mute audio when finished with last one to go
+                            If Run_PowerTest.Text = "Stop LifeTest" Then ADev.vol(CH) = -10000 'Mute audio when finished with last one to go
                         Else
                             ' The remaining time is scaled by the block's TimeUnitsMult and
                             ' written with three decimals.
