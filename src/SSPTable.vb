@@ -121,11 +121,10 @@ Public Class SSPTable
             LoadMTFreqResponse(PT.Block(chnnl))
             PTMainForm.GetParamsFromMultiTone(chnnl, True, False)
 
-            ' Without USB no row is added.
-            If NoUSB Then Exit Sub
-
             PT.ChStatus(chnnl) = prevstatus
             PT.DutyCycleOn(chnnl) = prevDCstat
+            ' Without USB no row is added.
+            If NoUSB Then Exit Sub
 
             ManualSSPMeas = True
             AddNewMeasurement()

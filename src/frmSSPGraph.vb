@@ -264,11 +264,11 @@ Public Class frmSSPGraph
         If ch < 0 Then Exit Sub
         Button2.Enabled = False
         Button2.Text = "Measuring"
+        ' Status and duty flag are saved so they can be put back after the channel is forced
+        ' to duty on and in progress for the measurement.
+        Dim Status As Short = PT.ChStatus(ch)
+        Dim Duty As Boolean = PT.DutyCycleOn(ch)
         Try
-            ' Status and duty flag are saved so they can be put back after the channel is forced
-            ' to duty on and in progress for the measurement.
-            Dim Status As Short = PT.ChStatus(ch)
-            Dim Duty As Boolean = PT.DutyCycleOn(ch)
             PT.DutyCycleOn(ch) = True
             PT.ChStatus(ch) = PTStatus.InProgress
             ' Order matters here. The block's response is loaded and the relay switched and
@@ -279,16 +279,19 @@ Public Class frmSSPGraph
             PauseTimer(0.25)
             PTMainForm.GetSSP(ch)
             If NoUSB Then Exit Sub
-            PT.ChStatus(ch) = Status
-            PT.DutyCycleOn(ch) = Duty
         Catch
             'Whatever error it gets just End the measurment
+            LogError("Error frmSSPGraph Measure Error = " & ErrorToString(), True, ch + 1, PT.Block(ch))
+            Exit Sub
+        Finally
+            PT.ChStatus(ch) = Status
+            PT.DutyCycleOn(ch) = Duty
+            Button2.Enabled = True
+            Button2.Text = "Measure"
         End Try
-        Button2.Enabled = True
-        Button2.Text = "Measure"
 
 
-        ' This runs whether or not the measurement above threw, since the Catch takes every error.
+        ' This runs only for a measurement that neither threw nor lost the USB connection.
         SSPTable.AddNewMeasurement()
 
         ' The flag is set only for the length of this PlotData call.

@@ -234,6 +234,25 @@ Public Class WindowsTests
                        Next
                        Assert.True(curvePixels > 20, "measured impedance not drawn")
 
+                       ' Measure, from the graph and from the table, without the USB box: no row,
+                       ' and the channel and button are as before.
+                       Dim duty = PT.DutyCycleOn(SspCh)
+                       NoUSB = True
+                       Try
+                           For Each measure In {graph.Button2, table.Button2}
+                               measure.PerformClick()
+                               Assert.Equal(PTStatus.Finished, PT.ChStatus(SspCh))
+                               Assert.Equal(duty, PT.DutyCycleOn(SspCh))
+                           Next
+                       Finally
+                           NoUSB = False
+                       End Try
+                       Assert.True(graph.Button2.Enabled)
+                       Assert.Equal("Measure", graph.Button2.Text)
+                       Assert.Equal(3, table.grdSSPs.RowCount)
+                       ' The block has no multitone response file, which each measurement reports.
+                       Assert.Equal(2, Ui.TakeMessages().Where(Function(m) m.Contains("MTFR.bin")).Count())
+
                        ' Choose the columns: Re on, ZMin off. The choice comes back on reopening.
                        table.CheckBox3.CheckState = CheckState.Checked
                        table.CheckBox4.CheckState = CheckState.Unchecked
