@@ -116,7 +116,7 @@ Partial Friend Class frmPTCal
         ' File positions are 1-based, so 41 is byte offset 40, the data-chunk size of a 44-byte
         ' canonical header. The value is in bytes, not samples.
         FileGet(8, TotalSamples, 41)
-        FileGet(8, ChTempSInt, 45)
+        Seek(8, 45)
 
         ' Each 16-bit stereo frame is 4 bytes, so a 524288-byte data chunk gives 131071 passes.
         For DataCounter = 1 To TotalSamples / 4 - 1 'Total number of data
@@ -295,8 +295,9 @@ Partial Friend Class frmPTCal
                 Loop
             Catch ex As Exception
                 LogError("Error PTCVal StartRec  Error = " & ErrorToString(), True, CShort(ChNum + 1), PT.Block(ChNum))
+                ' Like a lost USB connection, a failed recording leaves the EQ tables unchanged.
+                Exit Function
             End Try
-            ' Runs even when the recording step threw, because that catch only logs.
             LoadFFTArrayFromStereoRecBufferForCal(ChNum, RecSamps, 1.0)
             ' The current comes from the right channel only for even channels in
             ' current-monitor-only mode. The voltage below always comes from the right.
@@ -356,7 +357,7 @@ Partial Friend Class frmPTCal
             Next Z
 
             For Z = CInt(20 / FTRes) To CInt(22000 / FTRes)
-                SumI = SumI + DataArray9I(Z).GetModulusSquared * ((IEQLookUp(ChNum, Z)) ^ 2)
+                SumI = SumI + DataArray9I(Z).GetModulusSquared * ((IEQLookUp(ChNum, TempSampDiv * Z)) ^ 2)
             Next Z
             SumI = SumI ^ 0.5
             ' Sets the weighted band RMS of the current to 1 / CalLoadImp.
