@@ -249,7 +249,8 @@ GetCapNotify:
             Dim ss0() As Short
             Call LoadArrayFromWaveFile(SampRate, Length, ss0, DataStoreRoot & "\PTest Signals\" & PT.SignalName(blk))
 
-            Ht1 = 44100 / SampRate
+            ' Ht1 is the width of one FFT bin in hertz, so frequencies divided by it are bins.
+            Ht1 = SampRate / 2 ^ (Math.Floor(Math.Log(SampRate) / Math.Log(2)))
             Divisor1 = 44100 / PT.RecSamples(blk)
 
             ' The FFT length is the largest power of two not above the sample rate: 44100 gives
@@ -262,7 +263,8 @@ GetCapNotify:
             Next
             Fourier.FFT(arr, SampRate, FourierDirection.Forward)
             Cnt = 0
-            ' With a 44100 Hz file Ht1 is 1, so bins 18 to 21000 are used.
+            ' With a 44100 Hz file Ht1 is 44100 / 32768, so bins 13 to 15603 (18 Hz to 21 kHz) are
+            ' used, all below the Nyquist bin 16384.
             For k = 18 / Ht1 To 21000 / Ht1
                 Mag = Mag + arr(k).GetModulusSquared
                 Cnt = Cnt + 1
