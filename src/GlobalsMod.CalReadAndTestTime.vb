@@ -160,7 +160,8 @@ Partial Module GlobalsMod
 
     ''' <summary>
     ''' Returns minutes counted from an epoch tied to the last three digits of the year. Every year
-    ''' counts as 365 days, so only differences between values are meaningful. Returns 0 on error.
+    ''' counts as 365 days plus the leap days before it, so only differences between values are
+    ''' meaningful. Returns 0 on error.
     ''' </summary>
     Public Function MinutesSinceStart() As Double
         Try
@@ -199,7 +200,7 @@ Partial Module GlobalsMod
                 End Select
             Next
             Dim days As Double = TotalDays + DateAndTime.Day(theDay)
-            Dim mins As Double = days + (Right(theDay.Year, 3) - 9) * 365
+            Dim mins As Double = days + (Right(theDay.Year, 3) - 9) * 365 + (Right(theDay.Year, 3) - 1) \ 4
 
             ' For example, at 01:30:30 this adds 60 + 30 + 0.5 = 90.5 minutes to days * 1440.
             Return (mins * 24 * 60) + theDay.Hour * 60 + theDay.Minute + theDay.Second / 60
