@@ -178,11 +178,13 @@ Partial Friend Class PTMainForm
                     ' Substring throws, and the error is logged with Loc "B".
                     ss = PT.SignalName(PT.Block(chn)).Substring(3, PT.SignalName(PT.Block(chn)).IndexOf("Hz") - 3)
                     If InStr(ss, " ") Then
-                        ss = ss.Substring(ss.IndexOf(" "))
+                        ss = ss.Replace(" ", "")
                     ElseIf InStr(ss, "-") Then
                         ss = ss.Substring(ss.IndexOf("-"))
                     End If
                     F = Val(ss)
+                    ' A "K" before "Hz" (10KHz) means kilohertz.
+                    If InStr(UCase(ss), "K") <> 0 Then F = F * 1000
                     ' RecSamples cancels, so the bin index is F * 65536 / 44100. For a 1000 Hz
                     ' tone that is about 1486.08, which CShort rounds to 1486.
                     yy = F / bb1 * 65536 / PT.RecSamples(PT.Block(chn))

@@ -77,7 +77,7 @@ Partial Friend Class PTMainForm
                     TempString1 = PT.SignalName(PT.Block(chn)).Substring(3, PT.SignalName(PT.Block(chn)).IndexOf("Hz") - 3)
                     'eliminate the the space in test names like 10 KHz, -10KHz-KT.. 10HKz, -10HKz-KT...
                     If InStr(TempString1, " ") <> 0 Then
-                        TempString1 = TempString1.Substring(TempString1.IndexOf(" "))
+                        TempString1 = TempString1.Replace(" ", "")
                     'eliminate the "-" in for instance 10KHz-KT  (so 10KHz)
                     ElseIf InStr(TempString1, "-") <> 0 Then
                         ' The substring keeps the "-". The Trim below removes it.
@@ -88,6 +88,8 @@ Partial Friend Class PTMainForm
                     ' Val reads the leading number and stops at the first non-numeric character.
                     ' It returns 0 when there are no digits.
                     FrequencyInHz = Val(TempString1)
+                    ' A "K" before "Hz" (10KHz) means kilohertz.
+                    If InStr(UCase(TempString1), "K") <> 0 Then FrequencyInHz = FrequencyInHz * 1000
 
                     'calculate bin
                     locker = PT.RecSamples(PT.Block(chn))
