@@ -381,12 +381,12 @@ Public Class SSPTable
                 FileGet(1, i)
                 SetChkBoxState(chan, i)
             Next
-            ' The flag is cleared before the 17th value is applied with chan at 17, so a change to
-            ' CheckBox17 runs the check-state handler.
-            AutoChangeTxtBox = False
+            ' The 17th value is applied with chan at 17. The flag is cleared only after file 1 is
+            ' closed, as the check-state handler opens it again.
             FileGet(1, i)
             SetChkBoxState(chan, i)
             FileClose(1)
+            AutoChangeTxtBox = False
             RefreshVisibleGridColumns()
             SSPData_MDI.ArrangeForms()
         Catch
