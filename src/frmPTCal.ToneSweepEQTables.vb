@@ -203,6 +203,7 @@ Partial Friend Class frmPTCal
                                 'do nothing--> Will cycle through the loop again
                             Else
                                 StopTone(ChNum, CalFreqReal)
+                                NewEQTable = False
                                 GoTo GETOUT
                             End If
 
@@ -354,6 +355,8 @@ Partial Friend Class frmPTCal
             NewEQTable = False
         End Try
 GETOUT:
+        ' The I-V file (15) is open when a later tone ends the sweep early.
+        FileClose(15)
 
     End Function
 

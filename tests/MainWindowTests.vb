@@ -176,7 +176,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub CalibrationNeedsAChannelAndALoad()
+    Public Sub CalibrationNeedsAChannelALoadAndAMeasuredVoltage()
         Dim main = Program.Main()
         OnUi(Sub()
                  GlobalsMod.SetupPassword = ""
@@ -194,9 +194,38 @@ Public Class MainWindowTests
                      cal.Command1(0).PerformClick()
                      Assert.Equal(0.0F, GlobalsMod.PTAmp1VLeveldB(3))
                      Assert.False(cal.lblRecNotice.Visible)
+
+                     ' Channel 1 plays on the left only, which the stand-in records as the current:
+                     ' the sweep stops at the first tone whose voltage it checks, and stops the same
+                     ' way when run again. A voltage entered out of range and then cancelled stops it
+                     ' too. None of them saves the tables.
+                     File.Delete(Store & "\Cal\VEQTables.bin")
+                     For ch = 0 To 1
+                         Play_Rec.ADev.PlayDeviceNameForChannel(ch) = "Primary Sound Driver"
+                         Play_Rec.ADev.CapDeviceNameForChannel(ch) = "Primary Sound Capture Driver"
+                     Next
+                     Play_Rec.SetUpAudioDevices()
+                     cal.Option1(0).Checked = True
+                     GlobalsMod.PTDBug = False
+                     Ui.Answer = Typing("8")
+                     For Each pass In {1, 2}
+                         cal.Command1(0).PerformClick()
+                         Assert.Equal({"Current Recording Is Low.  Check Setup."}, Ui.TakeMessages().Distinct())
+                     Next
+                     cal.chkAmpFreqResp.Checked = True
+                     Ui.MessageBoxButton = "Cancel"
+                     cal.Command1(0).PerformClick()
+                     Assert.Equal({"Invalid Voltage.  Hit OK to repeat step, or Cancel to stop calibration"}, Ui.TakeMessages())
+                     Assert.False(File.Exists(Store & "\Cal\VEQTables.bin"))
                  Finally
+                     GlobalsMod.PTDBug = True
+                     Ui.MessageBoxButton = "OK"
                      Ui.Answer = Nothing
+                     cal.chkAmpFreqResp.Checked = False
                      cal.Close()
+                     For Each f In Directory.GetFiles(".", "*.wav").Where(Function(n) Path.GetFileName(n).StartsWith(Store & "\Cal\"))
+                         File.Delete(f)
+                     Next
                  End Try
              End Sub)
     End Sub
