@@ -676,18 +676,17 @@ Friend Class PTGraphSetup
                 If PT.Block(X) = j Then
                     For m = 0 To PT.TimerPointNum(X)
                         If RadioButton1.Checked Then
-                            ' The first -9999 marker ends the whole scan, not only this channel.
-                            If VData(X, m) = -9999 Then GoTo ScanDone
+                            ' A -9999 marker ends this channel's points; the next channel is scanned.
+                            If VData(X, m) = -9999 Then Exit For
                             If VData(X, m) > MaxY Then MaxY = VData(X, m)
                         Else
-                            If YData(0, X, m) = -9999 Then GoTo ScanDone
+                            If YData(0, X, m) = -9999 Then Exit For
                             If YData(0, X, m) > MaxY Then MaxY = YData(0, X, m)
                         End If
                     Next m
                 End If
             Next X
         Next j
-ScanDone:
         ' A zero peak leaves the current limits unchanged.
         If MaxY = 0.0! Then Exit Sub
         ' 10 % headroom. A peak of 2.34 gives 2.574, shown as "2.6". GSU then takes the rounded

@@ -368,6 +368,14 @@ Public Class GraphTests
                        Assert.Equal("Pwr(W)", GlobalsMod.GSU.YLabel(0, 0))
                        Assert.InRange(MainHits(main, 0.5, 0, 10, GlobalsMod.MypenY0.Color), 1, 2)
                        Assert.Equal(0, MainHits(main, 0.5, 0, 5, GlobalsMod.MypenY0.Color))
+
+                       ' Auto-scaled over all blocks, the current axis reaches GraphB's 8 A, though
+                       ' GraphA's points end at the end marker.
+                       setup.RadioButton2.Checked = True
+                       main.cmbMainBlockSelector.SelectedIndex = 0
+                       GlobalsMod.YData(0, 0, 10) = -9999
+                       setup.AutoSetY0.PerformClick()
+                       Assert.Equal("8.8", setup.Y0AxisMax.Text)
                    Finally
                        If setup IsNot Nothing Then setup.Close()
                        Global.LifeTest.My.MyProject.Forms.frmMyOKBox.Close()
