@@ -66,9 +66,9 @@ Partial Friend Class PTMainForm
                     End If
                     rch = chn
                 Else
-                    ' For an odd channel the name uses rch and rch + 1, so chn 5 gives "Ch 4_
-                    ' 5(MT).wav".
-                    SSPFileName = DataStoreRoot & "\PTest Signals\MT\Ch" & Str(rch) & "_" & Str(rch + 1) & "(MT).wav"
+                    ' For an odd channel the name uses the pair's numbers like the even branch, so
+                    ' chn 5 gives "Ch 5_ 6(MT).wav".
+                    SSPFileName = DataStoreRoot & "\PTest Signals\MT\Ch" & Str(rch + 1) & "_" & Str(rch + 2) & "(MT).wav"
                     PlaySSPSignal(chn) = True
                     If StartUpOnly Then
                         MuteChannel(chn - 1) = True
