@@ -249,13 +249,15 @@ GetCapNotify:
             Dim ss0() As Short
             Call LoadArrayFromWaveFile(SampRate, Length, ss0, DataStoreRoot & "\PTest Signals\" & PT.SignalName(blk))
 
-            ' Ht1 is the width of one FFT bin in hertz, so frequencies divided by it are bins.
-            Ht1 = SampRate / 2 ^ (Math.Floor(Math.Log(SampRate) / Math.Log(2)))
+            ' Ht1 takes the file's sample rate here and the FFT length below it.
+            Ht1 = SampRate
             Divisor1 = 44100 / PT.RecSamples(blk)
 
             ' The FFT length is the largest power of two not above the sample rate: 44100 gives
             ' 32768, and the file must hold that many samples.
             SampRate = 2 ^ (Math.Floor(Math.Log(SampRate) / Math.Log(2)))
+            ' Ht1 is now the width of one FFT bin in hertz, so frequencies divided by it are bins.
+            Ht1 = Ht1 / SampRate
             Dim arr(SampRate - 1) As Exocortex.DSP.Complex
             For j1 = 0 To SampRate - 1
                 arr(j1).Re = ss0(j1)
