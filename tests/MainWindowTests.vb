@@ -112,6 +112,22 @@ Public Class MainWindowTests
              End Sub)
     End Sub
 
+    ' Every channel plays and records on the sound card, as I/O setup's device boxes set them.
+    Private Shared Sub GiveEveryChannelTheSoundCard()
+        For ch = 0 To GlobalsMod.maxchannels - 1
+            Play_Rec.ADev.PlayDeviceNameForChannel(ch) = "Primary Sound Driver"
+            Play_Rec.ADev.CapDeviceNameForChannel(ch) = "Primary Sound Capture Driver"
+        Next
+        Play_Rec.SetUpAudioDevices()
+    End Sub
+
+    ' The calibration sweep's tone files (over 90 MB).
+    Private Shared Sub DeleteSweepToneFiles()
+        For Each f In Directory.GetFiles(".", "*.wav").Where(Function(n) Path.GetFileName(n).StartsWith(Store & "\Cal\"))
+            File.Delete(f)
+        Next
+    End Sub
+
     <Fact>
     Public Sub CalibrationWritesTheEQTablesAndLevelThatTheNextStartLoads()
         Dim main = Program.Main()
@@ -119,11 +135,7 @@ Public Class MainWindowTests
                  GlobalsMod.SetupPassword = ""
                  ' The calibration window lists the Cal folder when it loads.
                  My.Computer.FileSystem.CreateDirectory(Store & "\Cal\")
-                 For ch = 0 To GlobalsMod.maxchannels - 1
-                     Play_Rec.ADev.PlayDeviceNameForChannel(ch) = "Primary Sound Driver"
-                     Play_Rec.ADev.CapDeviceNameForChannel(ch) = "Primary Sound Capture Driver"
-                 Next
-                 Play_Rec.SetUpAudioDevices()
+                 GiveEveryChannelTheSoundCard()
                  GlobalsMod.PTAmp1VLeveldB(1) = 0
                  main.CalibrationToolStripMenuItem.PerformClick()
                  Dim cal = Global.LifeTest.My.MyProject.Forms.frmPTCal
@@ -167,10 +179,7 @@ Public Class MainWindowTests
                      Assert.False(cal.Visible)
                  Finally
                      cal.Close()
-                     ' The sweep's tone files (over 90 MB).
-                     For Each f In Directory.GetFiles(".", "*.wav").Where(Function(n) Path.GetFileName(n).StartsWith(Store & "\Cal\"))
-                         File.Delete(f)
-                     Next
+                     DeleteSweepToneFiles()
                  End Try
              End Sub)
     End Sub
@@ -200,11 +209,7 @@ Public Class MainWindowTests
                      ' way when run again. A voltage entered out of range and then cancelled stops it
                      ' too. None of them saves the tables.
                      File.Delete(Store & "\Cal\VEQTables.bin")
-                     For ch = 0 To 1
-                         Play_Rec.ADev.PlayDeviceNameForChannel(ch) = "Primary Sound Driver"
-                         Play_Rec.ADev.CapDeviceNameForChannel(ch) = "Primary Sound Capture Driver"
-                     Next
-                     Play_Rec.SetUpAudioDevices()
+                     GiveEveryChannelTheSoundCard()
                      cal.Option1(0).Checked = True
                      GlobalsMod.PTDBug = False
                      Ui.Answer = Typing("8")
@@ -223,9 +228,7 @@ Public Class MainWindowTests
                      Ui.Answer = Nothing
                      cal.chkAmpFreqResp.Checked = False
                      cal.Close()
-                     For Each f In Directory.GetFiles(".", "*.wav").Where(Function(n) Path.GetFileName(n).StartsWith(Store & "\Cal\"))
-                         File.Delete(f)
-                     Next
+                     DeleteSweepToneFiles()
                  End Try
              End Sub)
     End Sub
