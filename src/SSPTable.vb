@@ -202,7 +202,7 @@ Public Class SSPTable
                     Chan = j
                     ' A change of index raises ComboBox2_SelectedIndexChanged_1, which reloads the
                     ' rows for that channel before the new row is added.
-                    ComboBox2.SelectedIndex = PT.Block(Chan)
+                    ComboBox2.SelectedIndex = ComboBox2.Items.IndexOf((Chan + 1 + BaseChannel).ToString)
                     Exit For
                 End If
             Next
@@ -234,7 +234,7 @@ Public Class SSPTable
 
         Dim p1 As Short, j As Short, Chan As Short
         Dim xwidth As Short, col As Short
-        Chan = Val(ComboBox2.Text) - 1
+        Chan = Val(ComboBox2.Text) - 1 - BaseChannel
         ' Starts from the row header width even though headers are hidden; each checked column
         ' adds 50. A header width of 40 and 5 checked columns give 290, and a form width of 290 +
         ' 10 + 128 + 50 = 478.

@@ -253,6 +253,20 @@ Public Class WindowsTests
                        ' The block has no multitone response file, which each measurement reports.
                        Assert.Equal(2, Ui.TakeMessages().Where(Function(m) m.Contains("MTFR.bin")).Count())
 
+                       ' A new point while no channel is chosen, and channel 1 unused, goes to the
+                       ' channel in progress with SSP monitoring, which the list then shows.
+                       Dim block0 = PT.Block(0)
+                       PT.Block(0) = maxchannels
+                       PT.ChStatus(SspCh) = PTStatus.InProgress
+                       table.ComboBox2.SelectedIndex = -1
+                       Try
+                           table.AddNewMeasurement()
+                       Finally
+                           PT.Block(0) = block0
+                           PT.ChStatus(SspCh) = PTStatus.Finished
+                       End Try
+                       Assert.Equal("6", table.ComboBox2.Text)
+
                        ' Choose the columns: Re on, ZMin off. The choice comes back on reopening.
                        table.CheckBox3.CheckState = CheckState.Checked
                        table.CheckBox4.CheckState = CheckState.Unchecked
@@ -260,10 +274,15 @@ Public Class WindowsTests
                        Assert.True(table.grdSSPs.Columns(2).Visible)
                        Assert.False(table.grdSSPs.Columns(3).Visible)
                        Forms.SSPData_MDI.ExitToolStripMenuItem.PerformClick()
+                       ' On a second PC (base channel 8) the list numbers the channel from there.
+                       BaseChannel = 8
                        main.SSPMonitorToolStripMenuItem.PerformClick()
                        table = Forms.SSPTable
                        Assert.Equal(chosen, ColumnChoice(table))
                        Assert.False(table.grdSSPs.Columns(3).Visible)
+                       table.ComboBox2.SelectedItem = "14"
+                       table.CheckBox4.CheckState = CheckState.Checked
+                       Assert.True(table.grdSSPs.Columns(3).Visible)
 
                        ' Arrange puts the graph beside the table; Clear empties the channel's table.
                        Forms.frmSSPGraph.Left = 0
@@ -276,6 +295,7 @@ Public Class WindowsTests
                        Assert.Empty(Ui.TakeMessages())
                    Finally
                        If Forms.SSPData_MDI.IsHandleCreated Then Forms.SSPData_MDI.Close()
+                       BaseChannel = 0
                        ForgetSspPoints()
                    End Try
                End Sub)
