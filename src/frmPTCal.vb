@@ -48,10 +48,10 @@ Partial Friend Class frmPTCal
         With ADev
             .PlayBuf(.PlayDeviceForChannel(Ch)) = New Microsoft.DirectX.DirectSound.SecondaryBuffer(CalPath, .PlayBufdesc, .PlayDevice(.PlayDeviceForChannel(Ch)))
             ' DirectSound volume is in hundredths of a dB, from -10000 up to 0, so the bracketed
-            ' dB sum must land between -100 and 0. The tone voltage must be positive, since Log10
-            ' of zero is negative infinity. For 1 V the log term is 0 and the volume is 100 *
+            ' dB sum must not rise above 0. A tone of 0 V (Log10 of zero is negative infinity)
+            ' plays at -10000, silence. For 1 V the log term is 0 and the volume is 100 *
             ' (PTAmp1VLeveldB(Ch) + 3).
-            .PlayBuf(.PlayDeviceForChannel(Ch)).Volume = 100 * (20 * Math.Log10(TestToneV) + PTAmp1VLeveldB(Ch) + 3)
+            .PlayBuf(.PlayDeviceForChannel(Ch)).Volume = Math.Max(-10000, 100 * (20 * Math.Log10(TestToneV) + PTAmp1VLeveldB(Ch) + 3))
 
             If Ch Mod 2 = 0 Then
                 ' Full left for even channels and full right for odd ones, matching the slot the

@@ -169,6 +169,11 @@ Public Class MainWindowTests
                      Assert.Equal(veq, GlobalsMod.VEQTable(1, 1, 19))
                      Assert.True(veq > 0)
 
+                     ' The box's 0 V plays silence; 1 V is heard.
+                     Assert.Equal("0", cal.txtTestToneVolts.Text)
+                     cal.Command1(1).PerformClick()
+                     Assert.Equal("Stop Test Tone", cal.Command1(1).Text)
+                     cal.Command1(1).PerformClick()
                      cal.txtTestToneVolts.Text = "1"
                      cal.Command1(1).PerformClick()
                      Assert.Equal("Stop Test Tone", cal.Command1(1).Text)
