@@ -433,7 +433,7 @@ Partial Friend Class PTBlock
                 PilotToneVoltage = Val(Me.txtPilotVoltage.Text)
                 ' PowerUnits was already stored from the Units label above, so this reads the
                 ' units just chosen. In the Watts branch, the larger of initial and final power is
-                ' turned into a voltage with sqrt(P * Z).
+                ' turned into a voltage with sqrt(P * Z); in the Vrms branch the larger is taken.
                 If Trim(GlobalsMod.PT.PowerUnits(Me.cmbBlockName.SelectedIndex)) = "" Or Trim(GlobalsMod.PT.PowerUnits(cmbBlockName.SelectedIndex)) = "Watts" Then
                     PotentialSPL = Val(Me.Pwr.Text) ' This var is speaker power. For MTF blocks it's speaker voltage^2
                     PotentialCurrent = Val(Me.fpwr.Text)
@@ -445,6 +445,8 @@ Partial Friend Class PTBlock
 
                 ElseIf Trim(GlobalsMod.PT.PowerUnits(cmbBlockName.SelectedIndex)) = "Vrms" Then
                     PilotToneVoltage = Val(Me.txtPilotVoltage.Text)
+                    PotentialSPL = Val(Me.Pwr.Text)
+                    PotentialCurrent = Val(Me.fpwr.Text)
                     If PotentialCurrent > PotentialSPL Then
                         FinalPilotVoltage = Val(Me.fpwr.Text)
                     Else

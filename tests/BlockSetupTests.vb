@@ -377,6 +377,16 @@ Public Class BlockSetupTests
                    End Sub)
             Assert.Equal({"Voltage requirement too high on channel  1.  Maximum of  50 Volts(rms). Check I/O Setup.  Block will not be saved.",
                           "Voltage requirement for Final Power setting too high on channel  1.  Maximum of  50 Volts(rms). Check I/O Setup.  Block will not be saved."}, Ui.TakeMessages())
+            ' So is a pilot tone that takes 45 Vrms past 50 V: 30 V of pilot makes 54 V.
+            Ui.Run(Sub()
+                       f.chkPwrRamp.CheckState = CheckState.Unchecked
+                       Press(f._Units_1)
+                       f.Pwr.Text = "45" : f.fpwr.Text = "0"
+                       f.chkUsePilotTone.Checked = True
+                       f.txtPilotFreq.Text = "40" : f.txtPilotPeriod.Text = "1" : f.txtPilotVoltage.Text = "30"
+                       f._Command1_3.PerformClick()
+                   End Sub)
+            Assert.Equal({"Pilot Tone Voltage and Test Voltage exceed Maximum of  50 Volts(rms). Check I/O Setup.  Block will not be saved."}, Ui.TakeMessages())
             Assert.False(File.Exists(Header("BST Limits")))
         Finally
             Finish(f, "BST Limits", "BST Empty")
