@@ -1105,8 +1105,10 @@ Partial Friend Class PTBlock
             If ErrorToString().Contains("cannot be") Then
                 MsgBox("Signal File or Playback file cannot be opend.  Make sure it's not in use by another program.")
             End If
+            SaveError = True
+            Exit Sub
         End Try
-        ' This runs after a save and after a caught exception. The validation exits above skip it.
+        ' This runs only after a save. The validation exits above and a caught exception skip it.
         LogError("Saved Block " & GlobalsMod.PT.BlockName(cmbBlockName.SelectedIndex), False, 0, 0)
 
     End Sub
