@@ -202,7 +202,7 @@ Partial Friend Class PTMainForm
 				ACrms = 0
 				MaxAmp = 0
 				For i = 0 To (PT.RecSamples(PT.Block(chn)) - 1)
-					CurSample = TimeArrayRealLeft(i)
+					CurSample = If(CMonOnly And chn Mod 2 = 1, TimeArrayRealRight(i), TimeArrayRealLeft(i))
 					CurSampC = Math.Abs(CurSample)
 					If CurSampC > MaxAmp Then
 						MaxAmp = CurSampC
@@ -218,7 +218,7 @@ Partial Friend Class PTMainForm
 					Else
 						ChipSamp = SinSamp
 					End If
-					MaxAmpDiffArrayTB(i).Re = TimeArrayRealLeft(ChipSamp)
+					MaxAmpDiffArrayTB(i).Re = If(CMonOnly And chn Mod 2 = 1, TimeArrayRealRight(ChipSamp), TimeArrayRealLeft(ChipSamp))
 					CMTB4(i) = MaxAmpDiffArrayTB(i).Re
 					ACrms = ACrms + MaxAmpDiffArrayTB(i).Re ^ 2
 					
@@ -238,8 +238,8 @@ Partial Friend Class PTMainForm
 				ACrms = 0
 				MaxAmp = 0
 				For i = 0 To (PT.RecSamples(PT.Block(chn)) - 1)
-					' In current-monitor-only mode, odd channels read the right buffer. The
-					' tone-burst path always reads the left buffer.
+					' In current-monitor-only mode, odd channels read the right buffer, in the
+					' tone-burst path too.
 					If CMonOnly And chn Mod 2 = 1 Then
 						MaxAmpDiffArray(i).Re = TimeArrayRealRight(i)
 					Else
