@@ -197,12 +197,14 @@ Partial Friend Class PTMainForm
 				
 				Dim CMTB4((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Short
 				Dim MaxAmpDiffArrayTB((PT.TBBurstSamples(PT.Block(chn)) - 1)) As Exocortex.DSP.Complex
+				' In current-monitor-only mode odd channels read the right buffer, as below.
+				Dim TBSamples() As Single = If(CMonOnly And chn Mod 2 = 1, TimeArrayRealRight, TimeArrayRealLeft)
 				chn = chn
 				
 				ACrms = 0
 				MaxAmp = 0
 				For i = 0 To (PT.RecSamples(PT.Block(chn)) - 1)
-					CurSample = If(CMonOnly And chn Mod 2 = 1, TimeArrayRealRight(i), TimeArrayRealLeft(i))
+					CurSample = TBSamples(i)
 					CurSampC = Math.Abs(CurSample)
 					If CurSampC > MaxAmp Then
 						MaxAmp = CurSampC
@@ -218,7 +220,7 @@ Partial Friend Class PTMainForm
 					Else
 						ChipSamp = SinSamp
 					End If
-					MaxAmpDiffArrayTB(i).Re = If(CMonOnly And chn Mod 2 = 1, TimeArrayRealRight(ChipSamp), TimeArrayRealLeft(ChipSamp))
+					MaxAmpDiffArrayTB(i).Re = TBSamples(ChipSamp)
 					CMTB4(i) = MaxAmpDiffArrayTB(i).Re
 					ACrms = ACrms + MaxAmpDiffArrayTB(i).Re ^ 2
 					
